@@ -1,0 +1,542 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+
+    ''Directories
+
+
+
+    ''' <summary>
+    ''' Each step below runs in order. An exception anywhere inside the Try goes to ErrorEvent and
+    ''' skips every later step, so the timers would stay off.
+    ''' </summary>
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        'Display the version in lblVersion
+        lblVersion.Text = "[v" & My.Application.Info.Version.Major & "." & _
+            My.Application.Info.Version.Minor & "." & _
+            My.Application.Info.Version.Build & " " & _
+            lblVersion.Text
+
+        'If it has a revision number (aka the last build used in VB 2010)
+        If My.Application.Info.Version.Revision > 0 Then
+            'Save the revision number to lblRevision
+            lblRevision.Text = "Revision " & My.Application.Info.Version.Revision
+        Else
+            ' A revision of 0 leaves the label blank rather than showing "Revision 0".
+            lblRevision.Text = ""
+        End If
+
+        ' An argument that starts with a dash has that first character removed before it is
+        ' compared by name.
+        For Each strCommand As String In My.Application.CommandLineArgs
+
+            If strCommand.ToLower.StartsWith("-") Then
+                Dim sCommand As String = strCommand.Remove(0, 1)
+                If sCommand = "usedesktopdat" Then
+
+                End If
+            End If
+
+
+        Next
+
+        ' With no settings directory already set, settings live beside the executable.
+        If strSettingsDir = "" Then
+            strSettingsDir = Application.StartupPath
+        End If
+
+        Try
+            'Show the settings form
+            frmSettings.Show()
+
+            ' The Character tab and the Equipped page stay hidden until a save loads;
+            ' lstCharList_SelectedIndexChanged puts Character back at tab index 1.
+            tabMain.TabPages.Remove(Character)
+            tabInventory.TabPages.Remove(pagEquipped)
+            mnuCharacterFixAllSkins.Visible = False
+            ToolStripMenuItem5.Visible = False
+            lblAllSkinsMod.Visible = False
+            btnFixAllSkins.Visible = False
+            btnResetAllSkins.Visible = False
+
+            'Initialize the City Collection
+            InitializeCityCollection()
+
+            'Get the latest news
+            If frmSettings.chkDisableNewsVersion.Checked = False Then
+                ' Calls the news button handler directly, passing this form as the sender.
+                cmdGetNews_Click(Me, e)
+            Else
+                ' Selecting all the text first makes the colour apply to the whole message.
+                rtfLatestNews.Text = "Feature has been disabled, go to the 'Settings' tab to enable."
+                rtfLatestNews.SelectAll()
+                rtfLatestNews.SelectionColor = Color.IndianRed
+            End If
+
+            'Get quote of the day
+            'tmrQOTD.Tag = Picks the quote to get
+            'This if statement makes sure it doesn't pick a new quote while getting one already.
+            If frmSettings.chkDisableQuote.Checked = False Then
+                GetQuote()
+                'tmrQOTD.tag = Quote to look for
+                'This if statement makes sure it doesn't pick a new quote while getting one already.
+                If Not tmrQOTD.Tag = "" Then
+                    tmrQOTD.Enabled = True
+                End If
+            Else
+                lblQOTD.Text = "[Disabled]"
+                lblQOTD.ForeColor = System.Drawing.Color.Red
+            End If
+
+            'Get download captions
+            GetDownloadCaptions()
+
+            'Disable copy to main quest
+            mnuCharacterCopyToMainQuest.Enabled = False
+
+            'Enable fix me timer
+            tmrFixMe.Enabled = True
+
+            'Display the survey form
+            If Now.Year = 2011 Then
+                If Now.Month = 7 Or Now.Month = 8 Then
+                    ' Disabling this form and pumping messages until the survey hides makes the
+                    ' survey act modal, while the load handler itself waits in the loop.
+                    Me.Enabled = False
+                    frmSurvey.Show(Me)
+                    While frmSurvey.Visible
+                        Application.DoEvents()
+                    End While
+                    ' Focus comes back here once the survey is gone, so the main window is active
+                    ' again.
+                    Me.Enabled = True
+                    Me.Focus()
+                End If
+            End If
+
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred during program initialization.", "(Initialization Error)", Nothing)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Shared by the three difficulty options. The sender's Tag holds the difficulty number as
+    ''' text, and an empty Tag means the option is not ready and nothing is loaded. Because e is
+    ''' optional, the handler can also be called directly.
+    ''' </summary>
+    Public Sub optWPs_CheckedChanged(ByVal sender As Object, Optional ByVal e As System.EventArgs = Nothing) _
+        Handles optWPsNormal.CheckedChanged, optWPsEpic.CheckedChanged, optWPsLegendary.CheckedChanged
+
+        If sender.Tag = "" Then
+            Exit Sub
+        End If
+
+        Try
+
+            'Remember the state of the waypoints tab
+            fraSelectDifficulty.Tag = CInt(sender.Tag)
+
+            ' y is the 0-based waypoint number passed to GetWaypoint, while the Collection is
+            ' 1-based, so waypoint 0 maps to item 1.
+            Dim y As Short
+            For y = 0 To colCity.Count - 1
+                ' With Tag "1", each city box shows whether waypoint y is set for difficulty 1.
+                If TQChar.GetWaypoint(CShort(sender.Tag), y) Then
+                    colCity.Item(y + 1).Checked = True
+                Else
+                    colCity.Item(y + 1).Checked = False
+                End If
+            Next y
+
+            ' The region check-all boxes are cleared because they no longer match the newly loaded
+            ' waypoint states.
+            chkCheckAllGreece.Checked = False
+            chkCheckAllEgypt.Checked = False
+            chkCheckAllOrient.Checked = False
+            chkCheckAllHades.Checked = False
+
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to load selected difficulty's waypoints.", "(Difficulty Tab Click Error)", Nothing)
+        End Try
+
+    End Sub
+
+    Private Sub cboHighestDifficulty_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles cboHighestDifficulty.SelectedIndexChanged
+
+        ' Leaves early when the file is gone, when the selection already equals the stored
+        ' difficulty, when the stored difficulty is -1 (the repair path handles that), or when no
+        ' item is chosen. The equality test also stops the re-entry caused when this handler or
+        ' the repair code sets SelectedIndex itself.
+        If Exists(TQChar.File) = False Or cboHighestDifficulty.SelectedIndex = TQChar.Difficulty Or TQChar.Difficulty = -1 Or cboHighestDifficulty.Text = "" Then
+            Exit Sub
+        End If
+
+        Dim fNum As Integer
+
+        Try 'Check if running
+            ' Runs first, so its check comes before both the backup and the write.
+            CheckIsRunning()
+
+            'Make sure they really wanna change it!
+            If MsgBox("This will change the highest difficulty to " & cboHighestDifficulty.Items.Item(cboHighestDifficulty.SelectedIndex) & "!  Are you sure you want to do this?" _
+                      & vbNewLine & vbNewLine & "NOTE: This will delete your character's 'Backup' folder if it exists!", vbExclamation + MsgBoxStyle.YesNo, "Change Highest Difficulty") = MsgBoxResult.No Then
+                ' Puts the old choice back. That raises this event again, but the equality guard
+                ' above returns at once.
+                cboHighestDifficulty.SelectedIndex = TQChar.Difficulty
+                Exit Sub
+            End If
+
+            'Since the file was loaded, back it up
+            TQChar.BackupCharacter("difficultybak")
+
+            'Get a new file number
+            fNum = FreeFile()
+
+            'Open for aquisition
+            FileOpen(fNum, TQChar.File, OpenMode.Binary)
+
+            'Put the new value into the file
+            FilePut(fNum, cboHighestDifficulty.SelectedIndex, TQChar.locDifficulty)
+
+            'Indicate that the difficulty has changed
+            TQChar.Difficulty = cboHighestDifficulty.SelectedIndex
+
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while changing highest difficulty.", "(Highest Difficulty Error)", Nothing)
+        End Try
+
+        ' Sits outside the Try so the file closes after either success or an error. The Exit Sub
+        ' on "No" returns before any file is opened.
+        FileClose(fNum) 'Close the file
+
+    End Sub
+
+    ''' <summary>
+    ''' lstCharList shows names and lstCharFiles holds the matching paths at the same indexes. The
+    ''' list and the form are disabled while the save loads, and label 2 is the shared cleanup for
+    ''' every failure.
+    ''' </summary>
+    Private Sub lstCharList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles lstCharList.SelectedIndexChanged
+
+        If lstCharList.Text = "" Then
+            Exit Sub
+        End If
+
+        lstCharList.Enabled = False
+        ' Keeps the hidden path list in step with the visible name list, so lstCharFiles.Text
+        ' becomes the chosen save's path.
+        lstCharFiles.SelectedIndex = lstCharList.SelectedIndex
+
+        TQChar.Clear()
+
+        TQChar.File = lstCharFiles.Text
+        lblCharacterName.Text = ""
+
+        Me.Enabled = False
+
+        If Not Exists(TQChar.File) Then
+            MsgBox("Character no longer exists or folder is empty!", MsgBoxStyle.Exclamation, "Character Missing!")
+            GoTo 2
+        End If
+
+        TQChar.LoadChar(False)
+        ' LoadChar leaves File empty when loading fails, which is what this test relies on.
+        If TQChar.File = "" Then
+            'File failed to load
+            Me.Enabled = True
+            Exit Sub
+        End If
+
+        ' The tab is inserted only when absent, so choosing another character does not add a
+        ' second copy.
+        If tabMain.TabPages.IndexOf(Character) < 0 Then
+            tabMain.TabPages.Insert(1, Character)
+        End If
+
+        ' An empty texture string is treated as missing appearance data and triggers the repair
+        ' offer.
+        If TQChar.CharacterTexture = "" Then
+            If MsgBox("Your character texture was not found.  Do you wish to attempt a recovery?  (A backup will be made before the attempt.)", vbYesNo, "Data Not Found Or Data Corrupted") = MsgBoxResult.Yes Then
+                Try
+                    'Backup from where we load the file
+                    TQChar.BackupCharacter("texturefixbak")
+                    'Encase they actually know how to play TQ (Not likely tho)
+                    If TQChar.Gender = GenderEnum.Female Then
+                        TQChar.CharacterTexture = "Creatures\PC\Female\FemalePC01_White.tex"
+                    Else
+                        TQChar.CharacterTexture = "Creatures\PC\Male\MalePC01_White.tex"
+                    End If
+
+                    'Close the memory stream/file
+                    TQChar.fMemoryStream.Close()
+
+                    'Because of the unknown value, we must fix our file junk
+                    Dim fNum2, fNum3 As Integer
+                    fNum2 = FreeFile()
+                    ' FreeFile keeps returning the same number until a file is opened on it, and
+                    ' both calls come before any FileOpen, so adding 1 keeps the two numbers
+                    ' distinct.
+                    fNum3 = FreeFile() + 1
+                    FileOpen(fNum2, TQChar.File, OpenMode.Binary)
+                    FileOpen(fNum3, TQChar.GetTempFile, OpenMode.Binary)
+
+                    Dim lngLoop As Long
+                    'Get everything before the texture string
+                    For lngLoop = 1 To TQChar.locCharacterTexture - 1
+                        Dim bytOne As Byte
+                        FileGet(fNum2, bytOne, lngLoop)
+                        FilePut(fNum3, bytOne)
+                    Next lngLoop
+                    'Get the new texture string, making sure to put the string length in bytes first
+                    FilePut(fNum3, Len(TQChar.CharacterTexture))
+                    FilePut(fNum3, TQChar.CharacterTexture, , False)
+                    'Get the rest of the data
+                    For lngLoop = TQChar.locCharacterTexture + 4 To LOF(fNum2)
+                        Dim bytOne As Byte
+                        FileGet(fNum2, bytOne, lngLoop)
+                        FilePut(fNum3, bytOne)
+                    Next lngLoop
+                    ' Both files are closed before the original is deleted and replaced.
+                    FileClose(fNum3)
+                    FileClose(fNum2)
+
+                    'Clean up
+                    Kill(TQChar.File)
+                    FileCopy(TQChar.GetTempFile, TQChar.File)
+                    Kill(TQChar.GetTempFile)
+
+                    MsgBox("New character texture saved.  Recovery successful.", MsgBoxStyle.OkOnly, "Success!")
+                    ' The repaired file's path is recorded in the timer's Tag.
+                    tmrFixMe.Tag = TQChar.File
+                Catch ex As Exception
+                    ErrorEvent(ex, "Error occurred while attempting to fix character texture.", "(Open Error)", Nothing)
+                    GoTo 2
+                End Try
+                ' Returns right after the texture repair, so the difficulty check below is not
+                ' reached in the same pass.
+                Exit Sub
+            End If
+        End If
+
+        'This starts the fixing procedure for characters with issues / suspected issues
+        If TQChar.Difficulty = -1 Then
+            'Difficulty variables
+            If MsgBox("The character's difficulty is out of range.  Do you wish to attempt a recovery?  (A backup will be made before the attempt.)", vbYesNo, "Data Not Found Or Data Corrupted") = MsgBoxResult.Yes Then
+                Dim intDifficulty As Byte
+                Try
+                    ' CByte throws on an empty answer, which is what Cancel returns, on
+                    ' non-numeric text, and on values outside 0-255; all of these fall back to 0
+                    ' in the Catch.
+                    intDifficulty = CByte(InputBox("Please enter a value for the difficulty below:" & vbNewLine & "0=Normal    1=Epic    2=Legendary", "Difficulty Value"))
+                Catch ex As Exception
+                    'User put in an invalid value.
+                    MsgBox("Invalid value entered, setting to normal difficulty.")
+                    intDifficulty = 0
+                End Try
+                ' A Byte cannot be negative, so in practice this rejects 3 to 255; entering "5"
+                ' cancels the repair.
+                If intDifficulty < 0 Or intDifficulty > 2 Then
+                    MsgBox("Invalid value, cancelling.", MsgBoxStyle.Exclamation, "Invalid Value")
+                    Exit Sub
+                End If
+                'Try to fix difficulty
+                Dim fNum As Integer
+                Try
+                    'Backup
+                    TQChar.BackupCharacter("difficultyfixbak")
+                    'Close memory stream
+                    TQChar.fMemoryStream.Close()
+                    fNum = FreeFile() + 3
+                    FileOpen(fNum, TQChar.File, OpenMode.Binary)
+                    'Save file!
+                    FilePut(fNum, intDifficulty, TQChar.locDifficulty)
+                    FileClose(fNum)
+                    TQChar.Difficulty = intDifficulty
+
+                    ' TQChar.Difficulty is updated first, so the combo handler's equality guard
+                    ' returns when this change fires it, and the user is not asked again.
+                    cboHighestDifficulty.SelectedIndex = intDifficulty
+
+                    MsgBox("New difficulty saved.  Recovery successful.", MsgBoxStyle.OkOnly, "Success!")
+
+                    tmrFixMe.Tag = TQChar.File
+
+                Catch ex As Exception
+                    ErrorEvent(ex, "Error occurred while attempting to fix difficulty.", "(Open Error)", Nothing)
+                    GoTo 2
+                End Try
+            End If
+        End If
+
+        ' This path keeps the Character tab and the loaded data and re-enables only the list.
+        lstCharList.Enabled = True
+        Exit Sub
+
+2:      tabMain.TabPages.Remove(Character)
+        TQChar.Clear()
+        lblCharacterName.Visible = True
+        lstCharList.Enabled = True
+        Me.Enabled = True
+
+    End Sub
+
+    Private Sub mnuMainSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        frmSettings.Show()
+        frmSettings.Focus()
+        ' The main window hides while the settings form is shown.
+        Me.Visible = False
+    End Sub
+
+    Private Sub mnuMainExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Reuses the Exit button's handler so both exits behave the same.
+        cmdExit.PerformClick()
+    End Sub
+
+    Private Sub lblPatchGameInformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles lblPatchGameInformation.Click
+        ' Only shows a fixed informational message; no other action is taken.
+        MsgBox("This program's primary means of fixing characters after they have been corrupted or edited for Titan Quest, the 'Patch Game' feature works by patching the game's memory and blocking its ability to authenticate changes made to character files as well as the CD-Keys linked to them, allowing you to enter the game and resave the character with the newly made changes or new CD-Key linked.  To use it, simply run the game and stop at the main menu, after the game is running alt-tab back to this program and click 'Patch Game' and you're done!  Any changes you make to characters will not be recognized by the game.  (Make sure you are patching the correct version of Titan Quest.)  This is only a temporary patch to the memory, not to the files themselves, so if you close Titan Quest you will need to patch it again if you make changes after closing the game.  Also, to save changes to your characters, you must enter the game with them so the game resaves them." & vbNewLine & vbNewLine & "NOTE: This feature is not used for Immortal Throne!", MsgBoxStyle.Information, "Patch Game Information")
+    End Sub
+
+    Private Sub lblFixAllInformation_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles lblFixAllInformation.Click
+        MsgBox("This program's primary means of fixing caravan files, the 'Fix All Caravan Files' will check every caravan file of every character to make sure the correct path is entered, fix it if it isn't, and recalculate the integrity check so the game does not wipe the file out.  It also checks the same criteria for the shared caravan storage.  This is extremely useful if you have reinstalled a new OS or even an old OS with a new username, or moved the character from another computer.  You do not have to use this feature after renaming or copying characters as the Defiler does this automatically.", MsgBoxStyle.Information, "Fix All Caravan Files Information")
+    End Sub
+
+    Private Sub mnuMainRunTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' This string is passed as-is when no custom command line is enabled; an enabled one
+        ' replaces it, preceded by a space.
+        Dim strCommandLine As String = "&H0"
+
+
+        If strTQCL <> "" And frmSettings.chkTQCL.Checked = True Then
+            strCommandLine = " " & strTQCL
+        End If
+
+        'Set appropriate game dir
+        Dim strGame As String = strGameDir
+        ' The start-directory override applies only to the configured launcher; the fallback
+        ' executables always start in strGameDir.
+        If strTQExeSD <> "" Then
+            strGame = strTQExeSD
+        End If
+
+        Try
+            If strTQExe <> "" And Exists(strTQExe) = True Then
+                ' Tried in order: the configured launcher, then Titan QuestD.exe, then Titan
+                ' Quest.exe. When none exists, nothing starts and no message appears.
+                ShellExecute(0, "Open", strTQExe, strCommandLine, strGame, 0)
+            ElseIf Exists(strGameDir & "\Titan QuestD.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strGameDir & "\Titan QuestD.exe"), strCommandLine, strGameDir, 0)
+            ElseIf Exists(strGameDir & "\Titan Quest.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strGameDir & "\Titan Quest.exe"), strCommandLine, strGameDir, 0)
+            End If
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while launching TQ.", "(Run Titan Quest Error)", Nothing)
+        End Try
+
+
+    End Sub
+
+    Private Sub mnuMainRunTQPVP_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim strCommandLine As String = " /pvp"
+
+        If strTQCL <> "" And frmSettings.chkTQCL.Checked = True Then
+            ' The custom line is added after the switch, so a custom line "-x" gives " /pvp -x".
+            strCommandLine = strCommandLine & " " & strTQCL
+
+        End If
+
+        'Set appropriate game dir
+        Dim strGame As String = strGameDir
+        If strTQExeSD <> "" Then
+            strGame = strTQExeSD
+        End If
+
+
+        Try
+            If strTQExe <> "" And Exists(strTQExe) = True Then
+                ShellExecute(0, "Open", strTQExe, strCommandLine, strGame, 0)
+            ElseIf Exists(strGameDir & "\Titan QuestD.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strGameDir & "\Titan QuestD.exe"), strCommandLine, strGameDir, 0)
+            ElseIf Exists(strGameDir & "\Titan Quest.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strGameDir & "\Titan Quest.exe"), strCommandLine, strGameDir, 0)
+            End If
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while launching TQ with PvP.", "(Run Titan Quest With PvP Error)", Nothing)
+        End Try
+
+    End Sub
+
+    Private Sub mnuMainRunIT_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Same rule as the TQ launcher: this default applies unless the IT custom command line is
+        ' set and enabled.
+        Dim strCommandLine As String = "&H0"
+
+        If strITCL <> "" And frmSettings.chkITCL.Checked = True Then
+            strCommandLine = " " & strITCL
+        End If
+
+        'Set appropriate game dir
+        Dim strGame As String = strITGameDir
+        If strITExeSD <> "" Then
+            strGame = strITExeSD
+        End If
+
+        Try
+            ' Tried in order: the configured IT launcher, then TqitD.exe, then Tqit.exe, under
+            ' strITGameDir.
+            If strITExe <> "" And Exists(strITExe) = True Then
+                ShellExecute(0, "Open", strITExe, strCommandLine, strGame, 0)
+            ElseIf Exists(strITGameDir & "\TqitD.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strITGameDir & "\TqitD.exe"), strCommandLine, strITGameDir, 0)
+            ElseIf Exists(strITGameDir & "\Tqit.exe") = True Then
+                ShellExecute(0, "Open", CleanStr(strITGameDir & "\Tqit.exe"), strCommandLine, strITGameDir, 0)
+            End If
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while launching IT.", "(Run Immortal Throne Error)", Nothing)
+        End Try
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Toggles the intro videos by renaming the Videos folder to VideosDis and back.
+    ''' </summary>
+    Private Sub mnuMainDisableTQIntroVideos_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        If Exists(strGameDir) = False Then
+            MsgBox("The given game directory does not exist!  Please change your game directory via the 'Settings...' menu!", vbExclamation, "Error!")
+            Exit Sub
+        End If
+
+        'Delete duplicates
+        If Exists(strGameDir & "\Videos") = True And Exists(strGameDir & "\VideosDis") = True Then
+            MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
+            FileIO.FileSystem.DeleteDirectory(strGameDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
+        End If
+
+        Try
+            If Exists(strGameDir & "\Videos") = True Then
+                ' RenameDirectory takes only the new name, so the folder stays in strGameDir.
+                FileIO.FileSystem.RenameDirectory(strGameDir & "\Videos", "VideosDis")
+            ElseIf Exists(strGameDir & "\VideosDis") = True Then
+                FileIO.FileSystem.RenameDirectory(strGameDir & "\VideosDis", "Videos")
+            Else
+                MsgBox("Videos directory does not exist or was already renamed/deleted by something else!", MsgBoxStyle.Information, "Error!")
+            End If
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to disable TQ videos.", "(Disable TQ Intro Videos Error)", Nothing)
+        End Try
+
+    End Sub
+
+
+End Class
