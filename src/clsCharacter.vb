@@ -2655,3 +2655,11 @@ superExit:
 
     End Function
 End Class
+
+''' <summary>
+''' The gender/class byte that LoadChar reads at locGender (7 = "Warrior", 9 = "Sorceress").
+''' </summary>
+Public Enum GenderEnum
+    Male = 7
+    Female = 9
+End Enum

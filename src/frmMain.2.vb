@@ -10,7 +10,7 @@ Partial Public Class frmMain
     ''' Each step below runs in order. An exception anywhere inside the Try goes to ErrorEvent and
     ''' skips every later step, so the timers would stay off.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Display the version in lblVersion
         lblVersion.Text = "[v" & My.Application.Info.Version.Major & "." & _
@@ -384,14 +384,14 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuMainSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainSettings.Click
         frmSettings.Show()
         frmSettings.Focus()
         ' The main window hides while the settings form is shown.
         Me.Visible = False
     End Sub
 
-    Private Sub mnuMainExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainExit.Click
         ' Reuses the Exit button's handler so both exits behave the same.
         cmdExit.PerformClick()
     End Sub
@@ -407,7 +407,7 @@ Partial Public Class frmMain
         MsgBox("This program's primary means of fixing caravan files, the 'Fix All Caravan Files' will check every caravan file of every character to make sure the correct path is entered, fix it if it isn't, and recalculate the integrity check so the game does not wipe the file out.  It also checks the same criteria for the shared caravan storage.  This is extremely useful if you have reinstalled a new OS or even an old OS with a new username, or moved the character from another computer.  You do not have to use this feature after renaming or copying characters as the Defiler does this automatically.", MsgBoxStyle.Information, "Fix All Caravan Files Information")
     End Sub
 
-    Private Sub mnuMainRunTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainRunTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainRunTQ.Click
 
         ' This string is passed as-is when no custom command line is enabled; an enabled one
         ' replaces it, preceded by a space.
@@ -443,7 +443,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuMainRunTQPVP_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainRunTQPVP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainRunTQPVP.Click
 
         Dim strCommandLine As String = " /pvp"
 
@@ -474,7 +474,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuMainRunIT_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainRunIT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainRunIT.Click
 
         ' Same rule as the TQ launcher: this default applies unless the IT custom command line is
         ' set and enabled.
@@ -510,7 +510,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Toggles the intro videos by renaming the Videos folder to VideosDis and back.
     ''' </summary>
-    Private Sub mnuMainDisableTQIntroVideos_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMainDisableTQIntroVideos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainDisableTQIntroVideos.Click
 
         If Exists(strGameDir) = False Then
             MsgBox("The given game directory does not exist!  Please change your game directory via the 'Settings...' menu!", vbExclamation, "Error!")
@@ -538,5 +538,19 @@ Partial Public Class frmMain
 
     End Sub
 
+
+    ''' <summary>
+    ''' Item i + 1 of colCity is chkCity i, the box of waypoint i (see optWPs_CheckedChanged).
+    ''' </summary>
+    Private Sub InitializeCityCollection()
+        colCity = New Collection
+        For Each chkCity As CheckBox In New CheckBox() {chkCity0, chkCity1, chkCity2, chkCity3, chkCity4, chkCity5, chkCity6, chkCity7, chkCity8, chkCity9, chkCity10, chkCity11, chkCity12, chkCity13, chkCity14, chkCity15, chkCity16, chkCity17, chkCity18, chkCity19, chkCity20, chkCity21, chkCity22, chkCity23, chkCity24, chkCity25, chkCity26, chkCity27, chkCity28, chkCity29}
+            colCity.Add(chkCity)
+        Next
+    End Sub
+
+    ' Placeholder: filled by the issue "frmMain: the character list, the Character tab and its edits".
+    Public Sub FixMe()
+    End Sub
 
 End Class

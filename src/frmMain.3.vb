@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' patched. Each stage has its own Try, so a failure while backing up stops before anything is
     ''' overwritten.
     ''' </summary>
-    Private Sub mnuCharacterCopyToMainQuest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterCopyToMainQuest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterCopyToMainQuest.Click
         Dim filehandle As Integer, temp As Long, startpack As Byte, backuphandle As Integer, CharDir As String
         ' The game is treated as running when FindWindow returns a nonzero handle for a window
         ' whose class and title match. TQChar.IT picks which window is checked and which save root
@@ -142,7 +142,7 @@ Partial Public Class frmMain
     ''' player.tmp with the new name spliced in, copies the whole folder, then swaps player.tmp in
     ''' for the copied player.chr.
     ''' </summary>
-    Private Sub mnuCharacterMakeACopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterMakeACopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterMakeACopy.Click
         Dim filehandle As Integer, backuphandle As Integer, CharName As String, filetopos As Long, startpack As Byte, loadhere As Integer, temp As Long
         ' Unlike the main-quest copy, both game windows are checked here whatever TQChar.IT is.
         If Exists(TQChar.File) = False Then Exit Sub
@@ -253,7 +253,7 @@ Partial Public Class frmMain
     ''' Backup-ORIG. Only player.ORIG is required. Each folder is restored only if its -ORIG copy
     ''' exists.
     ''' </summary>
-    Private Sub mnuCharacterRestoreORIG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterRestoreORIG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterRestoreORIG.Click
         Try
             ' Cutting the last three characters turns "player.chr" into "player." so that "ORIG"
             ' makes "player.ORIG" in the same folder.

@@ -1,7 +1,7 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub mnuCharacterResetUniqueID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterResetUniqueID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterResetUniqueID.Click
         If Exists(TQChar.File) = False Then Exit Sub
 
         Dim strGameWinCaption As String = "Titan Quest"
@@ -39,7 +39,7 @@ Partial Public Class frmMain
         FileClose(nFile)
     End Sub
 
-    Private Sub mnuCharacterDeleteCharacter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterDeleteCharacter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterDeleteCharacter.Click
         If lstCharList.Items.Count = 0 Then Exit Sub
 
         Try
@@ -55,7 +55,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuCharacterDeleteORIGBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterDeleteORIGBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterDeleteORIGBackup.Click
         If Exists(Strings.Left(TQChar.File, Len(TQChar.File) - 3) & "ORIG") = False Then
             MsgBox("Your character has not been edited yet and does not have an original backup, you are not ready for this feature yet.", MsgBoxStyle.OkOnly, "No ORIG Backup Found")
             Exit Sub

@@ -15,7 +15,7 @@ Partial Public Class frmMain
     ''' of yes/no prompts. Each file is backed up, patched as a temporary copy, given a new checksum
     ''' and then moved over the original.
     ''' </summary>
-    Private Sub mnuCharacterExpandCaravan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterExpandCaravan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterExpandCaravan.Click
         If TQChar.File = "" Then
             MsgBox("A character must be selected before using this option!", MsgBoxStyle.Information, "No Character Selected!")
             Exit Sub
@@ -142,7 +142,7 @@ Partial Public Class frmMain
     ''' ITCharPath, and it offers just two choices: max (9X15) or starting size (6X12). The
     ''' game-window check and the prompts come before the file-existence check.
     ''' </summary>
-    Private Sub mnuCharacterExpandSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterExpandSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterExpandSS.Click
         Dim hWND As Long
         hWND = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
         If hWND <> 0 Then
@@ -278,7 +278,7 @@ Partial Public Class frmMain
     ''' is set and the game DLLs can be opened for writing. The main form is hidden rather than
     ''' closed while the mod form is shown.
     ''' </summary>
-    Private Sub mnuModsBy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuModsBy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuModsBy.Click
         ' Stops when both paths are blank or when neither path exists; one usable path is enough
         ' to go on.
         If (strGameDir = "" And strITGameDir = "") Or (Exists(strGameDir) = False And Exists(strITGameDir) = False) Then

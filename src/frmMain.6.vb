@@ -101,19 +101,19 @@ Partial Public Class frmMain
             ' Renames the character folder. The first path is the folder holding player.chr, and
             ' the second is its parent followed by "_" and the new name. The next lines expect the
             ' rewritten copy inside the moved folder as player.tmp.
-            FileIO.FileSystem.MoveDirectory(Left(TQChar.File, Len(TQChar.File) - Len("player.chr") - 1), Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName)
+            FileIO.FileSystem.MoveDirectory(Strings.Left(TQChar.File, Len(TQChar.File) - Len("player.chr") - 1), Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName)
             ' player.chr is deleted before the copy, so between these two lines only player.tmp
             ' holds the save.
-            Kill(Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr")
-            FileCopy(Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.tmp", Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr")
-            Kill(Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.tmp")
+            Kill(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr")
+            FileCopy(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.tmp", Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr")
+            Kill(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.tmp")
 
             ' Only expansion characters get this follow-up call, which is passed the new folder
             ' path.
-            If TQChar.IT Then TQChar.FixCaravanFiles(Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName, False, "", 1)
+            If TQChar.IT Then TQChar.FixCaravanFiles(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName, False, "", 1)
             ' Set last in the Try block, so the Tag holds the new player.chr path only when every
             ' step above succeeded. TQChar keeps its old Name and File in this method.
-            tmrFixMe.Tag = Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr"
+            tmrFixMe.Tag = Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr"
 
         Catch ex As Exception
 
@@ -228,7 +228,7 @@ Partial Public Class frmMain
     End Sub
 
     'check to see if the game's data is available, if so set the menu options to the proper checks
-    Private Sub mnuMain_DropDownOpened(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuMain_DropDownOpened(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMain.DropDownOpened
         ' Any failure in the checks below is skipped and the next statement runs, so a bad path
         ' can leave an item in its previous state.
         On Error Resume Next

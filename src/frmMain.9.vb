@@ -5,7 +5,7 @@ Partial Public Class frmMain
     ''' Shared by the five item lists: the sender's control name chooses which clsCharacter.Item
     ''' array to read, so a renamed list matches no Case and leaves Parent as Nothing.
     ''' </summary>
-    Private Sub lstItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstInventory.SelectedIndexChanged, lstBag1.SelectedIndexChanged, lstBag2.SelectedIndexChanged, lstBag3.SelectedIndexChanged, lstEquipped.SelectedIndexChanged
         ' Any error, such as no matching array, skips the failing statement and goes on to the
         ' next one, so the handler never raises.
         On Error Resume Next
@@ -37,7 +37,7 @@ Partial Public Class frmMain
         ' characters) keeps its right 4 and becomes "Bag1".
         MsgBox(strInfo, vbInformation + vbOKOnly, Strings.Right(sender.name, Len(sender.name) - 3))
     End Sub
-    Private Sub mnuCharacterTitanCalcLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCharacterTitanCalcLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterTitanCalcLink.Click
         Try
             Dim intLink As String = "http://www.titancalc.com/TitanCalc.asp?mastery="
             ' InputBox shows the link in an editable, selectable box so it can be copied; the
@@ -60,7 +60,7 @@ Partial Public Class frmMain
             ErrorEvent(ex, "intBoo=strTest", "Test Error", Me)
         End Try
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
             Call Test()
         Catch ex As Exception
@@ -71,7 +71,7 @@ Partial Public Class frmMain
     ''' Encrypts test.txt from the working directory into test2.txt with RC2 and the key and IV that
     ''' RC2.Create generates for this object.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim objRC2Encrypt As System.Security.Cryptography.RC2 = System.Security.Cryptography.RC2.Create()
         Dim fstmInput As System.IO.FileStream = Nothing
         Dim fstmOutput As System.IO.FileStream = Nothing
@@ -102,7 +102,7 @@ Partial Public Class frmMain
     ''' Makes the mailer behave like a modal dialog: the main form is disabled, and messages are
     ''' pumped until the mailer hides, so both forms keep repainting.
     ''' </summary>
-    Private Sub mnuMailerTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMailerTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMailerTool.Click
         Me.Enabled = False
         frmMailer.Show(Me)
         While frmMailer.Visible
@@ -113,17 +113,17 @@ Partial Public Class frmMain
         Me.Enabled = True
         Me.Focus()
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Shows the code page number and then the name of the system's default ANSI encoding, in
         ' two separate boxes.
         MsgBox(System.Text.Encoding.Default.CodePage)
         MsgBox(System.Text.Encoding.Default.EncodingName)
     End Sub
-    Private Sub cmdMailerTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdMailerTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMailerTool.Click
         ' Routes the button through the menu item so both paths share one handler.
         mnuMailerTool.PerformClick()
     End Sub
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim hex As String = "00E01400FC100000B04A1A0070617463682E646C6C00000070617463680016B0310000000000A8591A000000000000000000BE5C1A0030EE1400C45A1A0000000000000000000E5D1A004CEF140048591A000000000000000000785E1A00D0ED1400884B1A000000000000000000881A1B0010E01400E45A1A000000000000000000F2351B006CEF1400F8591A0000000000000000001E361B0080EE1400005A1A000000000000000000F8371B0088EE1400784B1A000000000000000000F6391B0000E01400DC5A1A000000000000000000203A1B0064EF14001EB0310000000000000000000CB031001EB03100000000000000000000000000000000000000"
         Dim val As String = "{"
         ' Reads the text two hex digits at a time and appends each byte as a decimal preceded by a
@@ -134,7 +134,7 @@ Partial Public Class frmMain
         val &= "}"
         Debug.Print(val)
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             Dim psi As System.Diagnostics.ProcessStartInfo = New System.Diagnostics.ProcessStartInfo()
 
@@ -152,10 +152,10 @@ Partial Public Class frmMain
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
         End Try
     End Sub
-    Private Sub mnuLinksUpdatedCommunityPatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuLinksUpdatedCommunityPatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLinksUpdatedCommunityPatch.Click
         OpenWeb("http://www.titanquest.net/tq-forum/threads/43479-REL-Patchfix-for-Fanpatch-1-17")
     End Sub
-    Private Sub btnResetDeaths_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnResetDeaths_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnResetDeaths.Click
         ' Does nothing when the character's save file is not on disk.
         If Not Exists(TQChar.File) Then Exit Sub
         CheckIsRunning()

@@ -119,10 +119,9 @@ Partial Public Class frmMain
 
 	''' <summary>
 	''' Public, so any code holding this form can read or replace the character object. It is
-	''' Nothing until assigned, and any member access on it before then throws
-	''' NullReferenceException.
+	''' created with the form, so it exists before any form loads.
 	''' </summary>
-	Public TQChar         As clsCharacter
+	Public TQChar         As New clsCharacter
 	''' <summary>
 	''' Collection here is the Visual Basic Collection type, whose positional indexes start at 1,
 	''' unlike the zero-based chkCity numbering above. It is Nothing until a New Collection is

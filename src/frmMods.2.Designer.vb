@@ -37,5 +37,9 @@ Partial Class frmMods
 	Friend WithEvents chkBmanFlyingBodies As System.Windows.Forms.CheckBox
 	Friend WithEvents lblBmanShowDamage As System.Windows.Forms.Label
 	Friend WithEvents chkBmanShowDamage As System.Windows.Forms.CheckBox
+	Friend WithEvents lblBmanPotionStacking As System.Windows.Forms.Label
+	Friend WithEvents chkBmanPotionStacking As System.Windows.Forms.CheckBox
+	Friend WithEvents lblBmanRelicsInUniques As System.Windows.Forms.Label
+	Friend WithEvents chkBmanRelicsInUniques As System.Windows.Forms.CheckBox
 #End Region
 End Class

@@ -22,6 +22,8 @@ Partial Class frmMods
     Friend WithEvents chkITBmanNoArtifactIngredients As System.Windows.Forms.CheckBox
     Friend WithEvents lblITBmanRockinCriticals As System.Windows.Forms.Label
     Friend WithEvents chkITBmanRockinCriticals As System.Windows.Forms.CheckBox
+    Friend WithEvents chkITBmanUniqueChanceMultiplier As System.Windows.Forms.CheckBox
+    Friend WithEvents chkITBmanShowItemsToggle As System.Windows.Forms.CheckBox
     Friend WithEvents lblD2DITBmanShowItemsToggle As System.Windows.Forms.Label
     Friend WithEvents fraITTeamAGRU As System.Windows.Forms.GroupBox
     Friend WithEvents lblITNoGoldDrops As System.Windows.Forms.Label

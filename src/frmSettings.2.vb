@@ -7,7 +7,7 @@ Partial Public Class frmSettings
     ''' not contain, rebuilds the main window title, and creates the backup folders under each save
     ''' path.
     ''' </summary>
-    Private Sub frmSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Cleared at the start of every load, whether or not the settings file exists.
         blnRefreshCharacters = False

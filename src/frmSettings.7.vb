@@ -160,7 +160,7 @@ Partial Public Class frmSettings
 
         'Determine the Titan Quest version
         If ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "GameVersion", "") = "" Then
-            MsgBox("No Titan Quest version information was found in the registry, attempting to auto-detect the game version.  Note this may require administrator rights to work correctly as well as the correct game path set.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Auto-Detect Titan Quest Version")
+            MsgBox("No Titan Quest version information was found in the registry, attempting to auto-detect the game version.  Note this may require administrator rights to work correctly as well as the correct game path set.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Auto-Detect Titan Quest Version")
             ' Tag "1" tells the auto-detect handler to skip its own message, since one was just
             ' shown; PerformClick runs that handler before returning, so it has finished before
             ' the version is tested below.
@@ -179,7 +179,7 @@ Partial Public Class frmSettings
 
         'Determine the Titan Quest Immortal Throne version
         If ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ITGameVersion", "") = "" And frmMain.strITGameDir <> "" Then
-            MsgBox("No Immortal Throne version information was found in the registry, attempting to auto-detect the game version.  Note this may require administrator rights to work correctly as well as the correct game path set.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Auto-Detect Immortal Throne Version")
+            MsgBox("No Immortal Throne version information was found in the registry, attempting to auto-detect the game version.  Note this may require administrator rights to work correctly as well as the correct game path set.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Auto-Detect Immortal Throne Version")
             cmdITAutoDetect.Tag = "1" 'Flag supressing the message box
             cmdITAutoDetect.PerformClick()
         Else

@@ -195,7 +195,7 @@ Partial Public Class frmSettings
     ''' frmMain.strTQExeSD only when the chosen path exists, and starts the dialog at the current
     ''' value if that folder is still there.
     ''' </summary>
-    Private Sub btnSetTQStartDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSetTQStartDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetTQStartDir.Click
         Try
             'Prompt for the starting directory for when using custom EXE shortcut.
             If Exists(frmMain.strTQExeSD) Then
@@ -216,14 +216,14 @@ Partial Public Class frmSettings
     ''' Shows the explanation together with the current start folders of both games, read from
     ''' frmMain.
     ''' </summary>
-    Private Sub lblStartDirHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblStartDirHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStartDirHelp.Click, lblStartDirHelp2.Click
         MsgBox("The starting directory is the directory that the custom executable will use for finding the game's files.  Leaving this to the game directory should be sufficient, but can be changed if needed." & vbCrLf & vbCrLf & "Current TQ: " & frmMain.strTQExeSD & vbCrLf & vbCrLf & "Current IT: " & frmMain.strITExeSD)
     End Sub
 
     ''' <summary>
     ''' Expansion counterpart of the start folder prompt, reading and writing frmMain.strITExeSD.
     ''' </summary>
-    Private Sub btnSetITStartDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSetITStartDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetITStartDir.Click
         Try
             'Prompt for the starting directory for when using custom EXE shortcut.
             If Exists(frmMain.strITExeSD) Then
@@ -245,7 +245,7 @@ Partial Public Class frmSettings
     ''' 4, but only when it is not already a child of the tab control, so repeated toggling never
     ''' adds a second copy.
     ''' </summary>
-    Private Sub chkDisableInventory_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkDisableInventory_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDisableInventory.CheckedChanged
         If chkDisableInventory.Checked = False Then
             If frmMain.tabStats.Contains(frmMain.Inventory) = False Then frmMain.tabStats.TabPages.Insert(4, frmMain.Inventory)
         Else

@@ -1,0 +1,57 @@
+Imports System.Linq
+Imports System.Windows.Forms
+Imports TQDefilerNET.My
+
+''' <summary>
+''' The start-up pieces: the settings form loads Settings.dat into its controls and frmMain's fields.
+''' </summary>
+<Collection("Forms")>
+Public Class StartupTests
+
+    <Fact>
+    Public Sub SettingsLoadReadsSettingsDatIntoControlsAndMainFields()
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-start-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(strDir, "Game"))
+        File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {
+            """[gamepath]=" & Path.Combine(strDir, "Game") & """",
+            """[maintag]=(Main)""",
+            """[tqcl]=-a=b""",
+            """[usetqcl]=True""",
+            """[characterpath]=" & strDir & """"})
+        MyProject.Forms.frmMain.strSettingsDir = strDir
+
+        Dim frm As New TQDefilerNET.frmSettings()
+        frm.Show()
+
+        Assert.Equal(Path.Combine(strDir, "Game"), MyProject.Forms.frmMain.strGameDir)
+        Assert.Equal(Path.Combine(strDir, "Game"), frm.lblGame.Text)
+        Assert.False(MyProject.Forms.frmMain.mnuMainRunTQ.Enabled)
+        Assert.Equal("(Main)", frm.txtMainTag.Text)
+        Assert.Equal("-a=b", MyProject.Forms.frmMain.strTQCL)
+        Assert.True(frm.chkTQCL.Checked)
+        Assert.True(Directory.Exists(Path.Combine(strDir, "Defiler Backups", "Main")))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MainFormLoadsWithSettingsHiddenAndCityBoxesInOrder()
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-main-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
+        Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
+        frm.strSettingsDir = strDir
+
+        frm.Show()
+        Application.DoEvents()
+
+        Assert.Equal(New String() {"Main", "About"}, frm.tabMain.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
+        Assert.False(MyProject.Forms.frmSettings.Visible)
+        Assert.True(MyProject.Forms.frmSettings.chkDisableNewsVersion.Checked)
+        Assert.Equal(30, frm.colCity.Count)
+        Assert.Same(frm.chkCity0, frm.colCity(1))
+        Assert.Same(frm.chkCity29, frm.colCity(30))
+        Assert.True(frm.tmrFixMe.Enabled)
+        frm.Hide()
+    End Sub
+
+End Class
