@@ -1,0 +1,82 @@
+/*
+ * Stand-in for ShellExecuteA of the Windows shell32.dll (declared in modDeclarations.vb), built
+ * into libshell32.so. An existing executable file is started with its parameters (split as a
+ * shell splits them) in the given folder; an address (http:, https:, mailto:, www.) or another
+ * existing file goes to the program in $BROWSER, else to xdg-open. Returns 42 when something was
+ * started, 2 when the file does not exist and 31 (SE_ERR_NOASSOC) when nothing can open it.
+ */
+#include <stdio.h>
+#include <stdlib.h>
+#include <string.h>
+#include <unistd.h>
+#include <sys/stat.h>
+#include <sys/wait.h>
+
+#define SE_ERR_FNF 2
+#define SE_ERR_NOASSOC 31
+#define STARTED 42
+
+static int is_address(const char *s)
+{
+    return strstr(s, "://") || strncmp(s, "mailto:", 7) == 0 || strncmp(s, "www.", 4) == 0;
+}
+
+static int in_path(const char *cmd)
+{
+    char buf[4096];
+    const char *path = getenv("PATH");
+    if (strchr(cmd, '/'))
+        return access(cmd, X_OK) == 0;
+    while (path && *path) {
+        size_t n = strcspn(path, ":");
+        snprintf(buf, sizeof buf, "%.*s/%s", (int)n, path, cmd);
+        if (access(buf, X_OK) == 0)
+            return 1;
+        path += n + (path[n] == ':');
+    }
+    return 0;
+}
+
+/* Runs "sh -c script" with $1 and $2 set, detached (the grandchild is adopted by init). */
+static void spawn(const char *dir, const char *script, const char *arg1, const char *arg2)
+{
+    pid_t pid = fork();
+    if (pid == 0) {
+        if (fork() == 0) {
+            if (dir && *dir && chdir(dir) != 0) { /* stays in the current folder */ }
+            execl("/bin/sh", "sh", "-c", script, "sh", arg1, arg2 ? arg2 : "", (char *)NULL);
+            _exit(127);
+        }
+        _exit(0);
+    }
+    if (pid > 0)
+        waitpid(pid, NULL, 0);
+}
+
+int ShellExecuteA(int hWnd, const char *lpOperation, const char *lpFile, const char *lpParameters,
+                  const char *lpDirectory, int nShowCmd)
+{
+    const char *browser = getenv("BROWSER");
+    struct stat st;
+
+    (void)hWnd; (void)lpOperation; (void)nShowCmd;
+    if (!lpFile || !*lpFile)
+        return SE_ERR_FNF;
+    if (!is_address(lpFile)) {
+        if (stat(lpFile, &st) != 0)
+            return SE_ERR_FNF;
+        if (S_ISREG(st.st_mode) && access(lpFile, X_OK) == 0) {
+            spawn(lpDirectory, "set -f; exec \"$1\" $2", lpFile, lpParameters);
+            return STARTED;
+        }
+    }
+    if (browser && *browser && in_path(browser)) {
+        spawn(NULL, "exec \"$BROWSER\" \"$1\"", lpFile, NULL);
+        return STARTED;
+    }
+    if (in_path("xdg-open")) {
+        spawn(NULL, "exec xdg-open \"$1\"", lpFile, NULL);
+        return STARTED;
+    }
+    return SE_ERR_NOASSOC;
+}
