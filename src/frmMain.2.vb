@@ -95,7 +95,8 @@ Partial Public Class frmMain
             'Disable copy to main quest
             mnuCharacterCopyToMainQuest.Enabled = False
 
-            'Enable fix me timer
+            'Enable fix me timer; its first tick fills the character list without the reload message
+            blnHideRefreshMSG = True
             tmrFixMe.Enabled = True
 
             'Display the survey form
@@ -549,8 +550,35 @@ Partial Public Class frmMain
         Next
     End Sub
 
-    ' Placeholder: filled by the issue "frmMain: the character list, the Character tab and its edits".
+    ''' <summary>
+    ''' Run by tmrFixMe and after LoadChar. Rebuilds the character list when the save folders no
+    ''' longer match it, then loads again the save whose path tmrFixMe.Tag holds (set after a repair,
+    ''' rename, copy or restore).
+    ''' </summary>
     Public Sub FixMe()
+        If CheckDirsChanged(TQChar.TQCharPath, TQChar.ITCharPath, "Main", "User", lstCharList) Then
+            lstCharList.Items.Clear()
+            lstCharFiles.Items.Clear()
+            ScanDirs(TQChar.TQCharPath, TQChar.ITCharPath, "Main", "User", lstCharList, lstCharFiles)
+            If Not blnHideRefreshMSG And Not frmSettings.chkHideRefreshMsg.Checked Then
+                MsgBox("The character list was reloaded because the save folders changed.", MsgBoxStyle.Information, "Character List Reloaded")
+            End If
+            blnHideRefreshMSG = False
+        End If
+
+        If tmrFixMe.Tag <> "" Then
+            Dim strFile As String = tmrFixMe.Tag
+            tmrFixMe.Tag = ""
+            ' Clearing the selection first makes selecting the same row load it again.
+            lstCharList.SelectedIndex = -1
+            lstCharList.SelectedIndex = lstCharFiles.Items.IndexOf(strFile)
+        End If
+    End Sub
+
+    Private Sub tmrFixMe_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrFixMe.Tick
+        tmrFixMe.Enabled = False
+        FixMe()
+        tmrFixMe.Enabled = True
     End Sub
 
 End Class

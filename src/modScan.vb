@@ -1,7 +1,8 @@
 ''' <summary>
 ''' ScanDirs fills the character lists, and CheckDirsChanged rebuilds the same entries as text
 ''' to tell whether those lists are stale. Both walk the expansion's main and user folders, then
-''' the base game's, in that order.
+''' the base game's, in that order. Folder paths are kept with "\" separators (Mono lists them
+''' with "/"), as the rest of the program splits them on "\".
 ''' </summary>
 Module modScan
 
@@ -61,7 +62,7 @@ Module modScan
                         For intCount = 0 To strDirs.Count - 1
                             ' Only subfolders holding player.chr count as characters.
                             If Exists(strDirs(intCount).ToString & "\player.chr") = True Then
-                                Dim strSplit As Object = Split(CleanStr(strDirs(intCount).ToString), "\")
+                                Dim strSplit As Object = Split(CleanStr(Replace(strDirs(intCount).ToString, "/", "\")), "\")
                                 ' The name is the folder's last path segment with its first
                                 ' character dropped, e.g. "...\_Hero" gives "Hero". Each entry
                                 ' is preceded by "*" as a separator.
@@ -79,7 +80,7 @@ Module modScan
                         Dim intCount As Short
                         For intCount = 0 To strDirs.Count - 1
                             If Exists(strDirs(intCount).ToString & "\player.chr") = True Then
-                                Dim strSplit As Object = Split(CleanStr(strDirs(intCount).ToString), "\")
+                                Dim strSplit As Object = Split(CleanStr(Replace(strDirs(intCount).ToString, "/", "\")), "\")
                                 strDirList = strDirList & "*" & Right(strSplit(UBound(strSplit)), Len(strSplit(UBound(strSplit))) - 1) & strCustomITTag
                             End If
                             My.Application.DoEvents()
@@ -102,7 +103,7 @@ Module modScan
                         Dim intCount As Short
                         For intCount = 0 To strDirs.Count - 1
                             If Exists(strDirs(intCount).ToString & "\player.chr") = True Then
-                                Dim strSplit As Object = Split(CleanStr(strDirs(intCount).ToString), "\")
+                                Dim strSplit As Object = Split(CleanStr(Replace(strDirs(intCount).ToString, "/", "\")), "\")
                                 strDirList = strDirList & "*" & Right(strSplit(UBound(strSplit)), Len(strSplit(UBound(strSplit))) - 1) & strMainTag
                             End If
                             My.Application.DoEvents()
@@ -115,7 +116,7 @@ Module modScan
                         Dim intCount As Short
                         For intCount = 0 To strDirs.Count - 1
                             If Exists(strDirs(intCount).ToString & "\player.chr") = True Then
-                                Dim strSplit As Object = Split(CleanStr(strDirs(intCount).ToString), "\")
+                                Dim strSplit As Object = Split(CleanStr(Replace(strDirs(intCount).ToString, "/", "\")), "\")
                                 strDirList = strDirList & "*" & Right(strSplit(UBound(strSplit)), Len(strSplit(UBound(strSplit))) - 1) & strCustomTag
                             End If
                             My.Application.DoEvents()
@@ -240,7 +241,7 @@ Module modScan
             If strDirs.Count > 0 Then
                 Dim intCount As Short
                 For intCount = 0 To strDirs.Count - 1
-                    Dim strDirSplit As Object = Split(CleanStr(strDirs(intCount).ToString), "\")
+                    Dim strDirSplit As Object = Split(CleanStr(Replace(strDirs(intCount).ToString, "/", "\")), "\")
                     If Exists(strDirs(intCount).ToString & "\player.chr") = True Then
                         ' The display name is the last path segment minus its first character,
                         ' followed by the tag, matching CheckDirsChanged's entries.
@@ -255,8 +256,8 @@ Module modScan
                         End If
                         ' The full file path goes in at the same index as its name in
                         ' lstNames.
-                        lstFiles.Items.Add(CleanStr(strDirs(intCount).ToString & "\player.chr"))
-                        frmSettings.lstABCharacterFiles.Items.Add(CleanStr(strDirs(intCount).ToString & "\player.chr"))
+                        lstFiles.Items.Add(CleanStr(Replace(strDirs(intCount).ToString, "/", "\") & "\player.chr"))
+                        frmSettings.lstABCharacterFiles.Items.Add(CleanStr(Replace(strDirs(intCount).ToString, "/", "\") & "\player.chr"))
                     End If
                     Application.DoEvents()
                 Next

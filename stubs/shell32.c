@@ -2,8 +2,9 @@
  * Stand-in for ShellExecuteA of the Windows shell32.dll (declared in modDeclarations.vb), built
  * into libshell32.so. An existing executable file is started with its parameters (split as a
  * shell splits them) in the given folder; an address (http:, https:, mailto:, www.) or another
- * existing file goes to the program in $BROWSER, else to xdg-open. Returns 42 when something was
- * started, 2 when the file does not exist and 31 (SE_ERR_NOASSOC) when nothing can open it.
+ * existing file goes to the program in $BROWSER, else to xdg-open. Windows "\" separators in the
+ * file and folder are read as "/". Returns 42 when something was started, 2 when the file does not
+ * exist and 31 (SE_ERR_NOASSOC) when nothing can open it.
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -37,6 +38,20 @@ static int in_path(const char *cmd)
     return 0;
 }
 
+/* A copy of a Windows path with "/" for "\\" (static buffer per slot). */
+static const char *unix_path(const char *p, int slot)
+{
+    static char buf[2][4096];
+    char *q;
+    if (!p)
+        return NULL;
+    snprintf(buf[slot], sizeof buf[slot], "%s", p);
+    for (q = buf[slot]; *q; q++)
+        if (*q == '\\')
+            *q = '/';
+    return buf[slot];
+}
+
 /* Runs "sh -c script" with $1 and $2 set, detached (the grandchild is adopted by init). */
 static void spawn(const char *dir, const char *script, const char *arg1, const char *arg2)
 {
@@ -63,6 +78,8 @@ int ShellExecuteA(int hWnd, const char *lpOperation, const char *lpFile, const c
     if (!lpFile || !*lpFile)
         return SE_ERR_FNF;
     if (!is_address(lpFile)) {
+        lpFile = unix_path(lpFile, 0);
+        lpDirectory = unix_path(lpDirectory, 1);
         if (stat(lpFile, &st) != 0)
             return SE_ERR_FNF;
         if (S_ISREG(st.st_mode) && access(lpFile, X_OK) == 0) {
