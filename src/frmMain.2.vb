@@ -393,8 +393,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuMainExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainExit.Click
-        ' Reuses the Exit button's handler so both exits behave the same.
-        cmdExit.PerformClick()
+        ' Reuses the Exit button's handler so both exits behave the same (a PerformClick would do
+        ' nothing while the button's tab page is not shown).
+        cmdExit_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Closing the main form ends the program (it is the application's main form).
+    ''' </summary>
+    Private Sub cmdExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdExit.Click, QuitToolStripMenuItem.Click
+        Me.Close()
     End Sub
 
     Private Sub lblPatchGameInformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -407,6 +415,28 @@ Partial Public Class frmMain
         Handles lblFixAllInformation.Click
         MsgBox("This program's primary means of fixing caravan files, the 'Fix All Caravan Files' will check every caravan file of every character to make sure the correct path is entered, fix it if it isn't, and recalculate the integrity check so the game does not wipe the file out.  It also checks the same criteria for the shared caravan storage.  This is extremely useful if you have reinstalled a new OS or even an old OS with a new username, or moved the character from another computer.  You do not have to use this feature after renaming or copying characters as the Defiler does this automatically.", MsgBoxStyle.Information, "Fix All Caravan Files Information")
     End Sub
+
+    Private Sub cmdFixCaravanFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFixCaravanFiles.Click
+        MsgBox(FixAllCaravanFiles() & " caravan file set(s) repaired.", MsgBoxStyle.Information, "Fix All Caravan Files")
+    End Sub
+
+    ''' <summary>
+    ''' Runs FixCaravanFiles for every listed character's folder and for the shared storage
+    ''' (ITCharPath\Sys, special-slash mode) and counts those whose path (1) or checksum (2) was
+    ''' fixed; 0 means nothing to do and 3 no caravan files.
+    ''' </summary>
+    Friend Function FixAllCaravanFiles() As Integer
+        Dim intFixed As Integer = 0
+        For Each strFile As String In lstCharFiles.Items
+            Select Case TQChar.FixCaravanFiles(Replace(strFile, "\player.chr", ""))
+                Case 1, 2 : intFixed += 1
+            End Select
+        Next
+        Select Case TQChar.FixCaravanFiles(TQChar.ITCharPath & "\Sys", True)
+            Case 1, 2 : intFixed += 1
+        End Select
+        Return intFixed
+    End Function
 
     Private Sub mnuMainRunTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainRunTQ.Click
 

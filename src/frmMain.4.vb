@@ -88,7 +88,7 @@ Partial Public Class frmMain
 
         Try
             strList = GetData(uriList)
-            aryCaptions = Split(strList, vbLf)
+            aryCaptions = Split(strList, vbCrLf)
 
             For x As Integer = 0 To UBound(aryCaptions)
                 aryCaption = Split(aryCaptions(x), "=")
@@ -222,6 +222,18 @@ Partial Public Class frmMain
 
     Private Sub cmdGetNews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetNews.Click
         GetNews()
+    End Sub
+
+    Private Sub btnUpdateNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateNow.Click
+        mnuDownloadUpdateNow.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the full version's download and closes the program, as the outdated prompt says.
+    ''' </summary>
+    Private Sub mnuDownloadUpdateNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDownloadUpdateNow.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNET.zip")
+        Me.Close()
     End Sub
 #End Region
 

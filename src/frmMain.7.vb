@@ -256,6 +256,27 @@ Partial Public Class frmMain
     Private Sub mnuLinksCommunityPatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLinksCommunityPatch.Click
         OpenWeb("http://www.titanquest.net/forums/fanpatch-projects/")
     End Sub
+    Private Sub mnuIGNWebsite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuIGNWebsite.Click
+        OpenWeb("http://www.ign.com/games/titan-quest")
+    End Sub
+    Private Sub mnuLinksGrimDawn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksGrimDawn.Click
+        OpenWeb("http://www.grimdawn.com/")
+    End Sub
+    Private Sub lblMyWebsite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblMyWebsite.LinkClicked
+        OpenWeb("http://www.kestrelvane.example/")
+    End Sub
+    Private Sub lblMyForums_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblMyForums.LinkClicked
+        OpenWeb("http://www.kestrelvane.example/forums/")
+    End Sub
+    Private Sub lblEmail_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblEmail.LinkClicked
+        OpenWeb("mailto:webmaster@kestrelvane.example")
+    End Sub
+    Private Sub picDonate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picDonate.Click
+        OpenWeb("http://www.kestrelvane.example/donate/")
+    End Sub
+    Private Sub picTwitter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picTwitter.Click
+        OpenWeb("http://twitter.com/KestrelVane")
+    End Sub
 #End Region
 
 #Region "TEMP"
@@ -287,6 +308,13 @@ Partial Public Class frmMain
         Next
         ' Used only as a copyable display; the returned text is ignored.
         InputBox("", , strTest)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the caravan checksum of the loaded character's caravan file (winsys.dxb).
+    ''' </summary>
+    Private Sub cmdCRCTest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCRCTest.Click
+        MsgBox(CreateCaravanCheck(TQChar.GetCaravanFile1()), MsgBoxStyle.Information, "Caravan Checksum")
     End Sub
 #End Region
 
@@ -356,6 +384,39 @@ Partial Public Class frmMain
 #Region "Help"
     Private Sub mnuDownloadBmansTQVault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadBmansTQVault.Click
         OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQVault.zip")
+    End Sub
+    Private Sub mnuDownloadAllSkinsIT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadAllSkinsIT.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/AllSkinsIT.zip")
+    End Sub
+    Private Sub mnuDownloadAllSkinsTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadAllSkinsTQ.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/AllSkinsTQ.zip")
+    End Sub
+    Private Sub mnuDownloadBenjaminHaischArcExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadBenjaminHaischArcExplorer.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/ARCExplorer.zip")
+    End Sub
+    Private Sub mnuDownloadBmansTQVaultS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadBmansTQVaultS.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQVaultSource.zip")
+    End Sub
+    Private Sub mnuDownloadCBFP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadCBFP.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/CBFP.zip")
+    End Sub
+    Private Sub mnuDownloadDeighvydsITCameraMod_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadDeighvydsITCameraMod.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/ITCameraMod.zip")
+    End Sub
+    Private Sub mnuDownloadDeighvydsTQCameraMod_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadDeighvydsTQCameraMod.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQCameraMod.zip")
+    End Sub
+    Private Sub mnuDownloadItemusModule_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadItemusModule.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/ItemusModule.zip")
+    End Sub
+    Private Sub mnuDownloadMaxMcGuiresTextureViewer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadMaxMcGuiresTextureViewer.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TextureViewer.zip")
+    End Sub
+    Private Sub mnuDownloadPreedsGetItAllModule_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadPreedsGetItAllModule.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/GetItAllModule.zip")
+    End Sub
+    Private Sub mnuDownloadRavensTQMercury_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadRavensTQMercury.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQMercury.zip")
     End Sub
 
 #Region "QOTD"

@@ -67,6 +67,7 @@ Module modOther
     End Function
 
     Public Sub DisplayIcon(ByVal strMessage As String, Optional ByVal strTitle As String = Nothing, Optional ByVal sysIcon As System.Windows.Forms.ToolTipIcon = ToolTipIcon.None, Optional ByVal intTimeOut As Integer = 2000)
+        frmMain.sysIcon.ShowBalloonTip(intTimeOut, strTitle, strMessage, sysIcon)
     End Sub
 
     Public Sub OpenWeb(ByVal strURL As String)
