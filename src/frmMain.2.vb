@@ -423,7 +423,8 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Runs FixCaravanFiles for every listed character's folder and for the shared storage
     ''' (ITCharPath\Sys, special-slash mode) and counts those whose path (1) or checksum (2) was
-    ''' fixed; 0 means nothing to do and 3 no caravan files.
+    ''' fixed; 0 means nothing to do and 3 no caravan files. The path is compared with the one the
+    ''' file holds, so it is given with "\" separators, as the listed paths are.
     ''' </summary>
     Friend Function FixAllCaravanFiles() As Integer
         Dim intFixed As Integer = 0
@@ -432,7 +433,7 @@ Partial Public Class frmMain
                 Case 1, 2 : intFixed += 1
             End Select
         Next
-        Select Case TQChar.FixCaravanFiles(TQChar.ITCharPath & "\Sys", True)
+        Select Case TQChar.FixCaravanFiles(Replace(TQChar.ITCharPath, "/", "\") & "\Sys", True)
             Case 1, 2 : intFixed += 1
         End Select
         Return intFixed

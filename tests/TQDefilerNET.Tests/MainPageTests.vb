@@ -271,6 +271,7 @@ Public Class MainPageTests
         Assert.True(File.Exists(strMoved & "fixbak"))
         Assert.DoesNotContain("Old", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(strRoot, "Sys", "winsys.dxb"))))
         Assert.Equal(bytFine, File.ReadAllBytes(Path.Combine(strRoot, "Main", "_Fine", "winsys.dxb")))
+        Assert.Equal(0, frm.FixAllCaravanFiles())
         frm.TQChar.ITCharPath = ""
     End Sub
 
