@@ -127,6 +127,8 @@ Public Class MainPageTests
             Assert.True(frm.lblQuoteLink.Visible)
         Finally
             p.Kill()
+            MyProject.Forms.frmSettings.chkDisableNewsVersion.Checked = True
+            MyProject.Forms.frmSettings.chkDisableQuote.Checked = True
         End Try
     End Sub
 
