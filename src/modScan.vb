@@ -134,6 +134,8 @@ Module modScan
             If Left(strDirList, 1) = "*" Then
                 strDirList = Right(strDirList, Len(strDirList) - 1)
             End If
+            ' No character folder at all matches an empty list (Split would give one empty name).
+            If strDirList = "" Then Return lstNames.Items.Count <> 0
             Dim strDirs2 As Object = Split(strDirList, "*")
             ' Equal counts lead to a position-by-position comparison, because both methods use
             ' a fixed order. The first differing entry, or a differing count, marks a change.
