@@ -1,0 +1,108 @@
+Imports System.Net.Sockets
+Imports TQDefilerNET.My
+
+''' <summary>
+''' frmMailer: Send mails the report or feedback through the SMTP server in the configuration (this
+''' project's App.config names the sink the tests start), and Send, Cancel and close clear the report.
+''' </summary>
+<Collection("Forms")>
+Public Class MailerTests
+
+    Private Const intPort As Integer = 26925
+
+    ''' <summary>Starts stubs/smtpsink.py on intPort writing into strMailDir; waits until it listens.</summary>
+    Private Shared Function StartSink(ByVal strMailDir As String) As Process
+        Dim strSink As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "smtpsink.py"))
+        Dim p As Process = Process.Start(New ProcessStartInfo("python3", """" & strSink & """ " & intPort & " """ & strMailDir & """") With {.UseShellExecute = False})
+        For i As Integer = 1 To 100
+            Try
+                Using c As New TcpClient("127.0.0.1", intPort)
+                End Using
+                Return p
+            Catch ex As SocketException
+                Threading.Thread.Sleep(50)
+            End Try
+        Next
+        p.Kill()
+        Throw New TimeoutException("SMTP sink did not start")
+    End Function
+
+    ''' <summary>Sets the mailer up as modOther.ErrorEvent does after its message box.</summary>
+    Private Shared Sub ShowReport(ByVal frm As TQDefilerNET.frmMailer, ByVal strProgramMessage As String)
+        frm.Show()
+        frm.blnError = True
+        frm.Text = "TQ Defiler Error Reporting Tool"
+        frm.strOriginalMessage &= vbCrLf & vbCrLf & "Please enter a description of what you were doing when the error occurred here and any other information you think may apply (optional)."
+        frm.txtMessage.Text = frm.strOriginalMessage
+        frm.lblMessage.Text = "Message (Optional):"
+        frm.lblStackTrace.Visible = True
+        frm.strAdditionalInfo = "Program Message: " & strProgramMessage & vbCrLf & "Exception Message: boom"
+    End Sub
+
+    Private Shared Function MailDir() As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-mail-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        Return strDir
+    End Function
+
+    <Fact>
+    Public Sub SendMailsErrorReportWithDetailsToAuthorAndClearsIt()
+        Dim strDir As String = MailDir()
+        Dim sink As Process = StartSink(strDir)
+        Try
+            Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
+            ShowReport(frm, "Failed to check for corruption.")
+            frm.txtEmail.Text = "player@home.example"
+            frm.txtMessage.Text = "I opened a save." & frm.txtMessage.Text
+
+            frm.cmdSend.PerformClick()
+
+            Dim strMail As String = File.ReadAllText(Directory.GetFiles(strDir).Single())
+            Assert.Contains("To: webmaster@kestrelvane.example", strMail)
+            Assert.Contains("Reply-To: player@home.example", strMail)
+            Assert.Contains("Subject: BelsaRia's TQ Defiler.NET Error Report", strMail)
+            Assert.Contains("I opened a save." & vbCrLf & vbCrLf & "Please enter a description", strMail)
+            Assert.Contains("Program Message: Failed to check for corruption." & vbCrLf & "Exception Message: boom", strMail)
+            Assert.False(frm.Visible)
+            Assert.False(frm.blnError)
+            Assert.Equal("", frm.strOriginalMessage)
+            Assert.Equal("", frm.strAdditionalInfo)
+            Assert.Equal("", frm.txtMessage.Text)
+            Assert.Equal("Message:", frm.lblMessage.Text)
+            Assert.False(frm.lblStackTrace.Visible)
+        Finally
+            sink.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancelAndCloseSendNothingAndNextFeedbackCarriesNoReport()
+        Dim strDir As String = MailDir()
+        Dim sink As Process = StartSink(strDir)
+        Try
+            Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
+            ShowReport(frm, "first")
+            frm.cmdCancel.PerformClick()
+            Assert.False(frm.Visible)
+            ShowReport(frm, "second")
+            frm.Close()
+            Assert.False(frm.IsDisposed)
+            Assert.False(frm.Visible)
+            Assert.Empty(Directory.GetFiles(strDir))
+
+            frm.Show()
+            Assert.Equal("TQ Defiler Mailer Tool", frm.Text)
+            frm.txtMessage.Text = "Nice tool."
+            frm.cmdSend.PerformClick()
+
+            Dim strMail As String = File.ReadAllText(Directory.GetFiles(strDir).Single())
+            Assert.Contains("Subject: BelsaRia's TQ Defiler.NET Feedback", strMail)
+            Assert.EndsWith(vbCrLf & vbCrLf & "Nice tool." & vbCrLf, strMail)
+            Assert.DoesNotContain("Program Message", strMail)
+            Assert.False(frm.Visible)
+        Finally
+            sink.Kill()
+        End Try
+    End Sub
+
+End Class
