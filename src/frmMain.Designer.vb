@@ -3046,7 +3046,6 @@ Partial Class frmMain
         Me.cmdMailerTool.TabIndex = 12
         Me.cmdMailerTool.Text = "Mailer Tool..."
         Me.cmdMailerTool.UseVisualStyleBackColor = True
-        Me.cmdMailerTool.Visible = False
         '
         'Button1
         '
