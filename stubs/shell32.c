@@ -1,7 +1,7 @@
 /*
  * Stand-in for ShellExecuteA of the Windows shell32.dll (declared in modDeclarations.vb), built
  * into libshell32.so. An existing executable file is started with its parameters (split as a
- * shell splits them) in the given folder; an address (http:, https:, mailto:, www.) or another
+ * Windows command line: blanks separate, double quotes group) in the given folder; an address (http:, https:, mailto:, www.) or another
  * existing file goes to the program in $BROWSER, else to xdg-open. Windows "\" separators in the
  * file and folder are read as "/". Returns 42 when something was started, 2 when the file does not
  * exist and 31 (SE_ERR_NOASSOC) when nothing can open it.
@@ -52,14 +52,33 @@ static const char *unix_path(const char *p, int slot)
     return buf[slot];
 }
 
-/* Runs "sh -c script" with $1 and $2 set, detached (the grandchild is adopted by init). */
-static void spawn(const char *dir, const char *script, const char *arg1, const char *arg2)
+/* Splits a Windows command line into argv[1..]: blanks separate, double quotes group. */
+static void split_args(const char *s, char *buf, char **argv, int max)
+{
+    int n = 1, quoted = 0, in_arg = 0;
+    for (; s && *s && n < max - 1; s++) {
+        if (*s == '"') {
+            quoted = !quoted;
+            if (!in_arg) { argv[n++] = buf; in_arg = 1; }
+        } else if ((*s == ' ' || *s == '\t') && !quoted) {
+            if (in_arg) { *buf++ = 0; in_arg = 0; }
+        } else {
+            if (!in_arg) { argv[n++] = buf; in_arg = 1; }
+            *buf++ = *s;
+        }
+    }
+    *buf = 0;
+    argv[n] = NULL;
+}
+
+/* Runs file with argv, detached (the grandchild is adopted by init), in folder dir. */
+static void spawn(const char *dir, const char *file, char **argv)
 {
     pid_t pid = fork();
     if (pid == 0) {
         if (fork() == 0) {
             if (dir && *dir && chdir(dir) != 0) { /* stays in the current folder */ }
-            execl("/bin/sh", "sh", "-c", script, "sh", arg1, arg2 ? arg2 : "", (char *)NULL);
+            execvp(file, argv);
             _exit(127);
         }
         _exit(0);
@@ -72,6 +91,8 @@ int ShellExecuteA(int hWnd, const char *lpOperation, const char *lpFile, const c
                   const char *lpDirectory, int nShowCmd)
 {
     const char *browser = getenv("BROWSER");
+    static char args[8192];
+    char *argv[256];
     struct stat st;
 
     (void)hWnd; (void)lpOperation; (void)nShowCmd;
@@ -83,16 +104,24 @@ int ShellExecuteA(int hWnd, const char *lpOperation, const char *lpFile, const c
         if (stat(lpFile, &st) != 0)
             return SE_ERR_FNF;
         if (S_ISREG(st.st_mode) && access(lpFile, X_OK) == 0) {
-            spawn(lpDirectory, "set -f; exec \"$1\" $2", lpFile, lpParameters);
+            argv[0] = (char *)lpFile;
+            split_args(lpParameters, args, argv, 256);
+            spawn(lpDirectory, lpFile, argv);
             return STARTED;
         }
     }
     if (browser && *browser && in_path(browser)) {
-        spawn(NULL, "exec \"$BROWSER\" \"$1\"", lpFile, NULL);
+        argv[0] = (char *)browser;
+        argv[1] = (char *)lpFile;
+        argv[2] = NULL;
+        spawn(NULL, browser, argv);
         return STARTED;
     }
     if (in_path("xdg-open")) {
-        spawn(NULL, "exec xdg-open \"$1\"", lpFile, NULL);
+        argv[0] = "xdg-open";
+        argv[1] = (char *)lpFile;
+        argv[2] = NULL;
+        spawn(NULL, "xdg-open", argv);
         return STARTED;
     }
     return SE_ERR_NOASSOC;
