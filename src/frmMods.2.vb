@@ -9,7 +9,7 @@ Partial Public Class frmMods
 #Region "Form Controls"
 
     ' Close form
-    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         ' Deleting and rewriting the profile file share one Try, so a failure in either is
         ' reported and the form still goes on to close.
         Try
@@ -20,8 +20,6 @@ Partial Public Class frmMods
             If Me.mnuProfile.ComboBox.Items.Count > 0 Then
                 Dim Index As Int16
 
-                ' If strModProfiles was never assigned, Length throws here, and the Catch below
-                ' reports the error instead of saving.
                 For Index = 0 To Me.strModProfiles.Length - 1
                     ' In VB, comparing a String with Nothing using <> treats Nothing as an empty
                     ' string, so both unset and empty entries are skipped.
@@ -46,7 +44,7 @@ Partial Public Class frmMods
         Me.Dispose()
     End Sub
 
-    Private Sub frmMods_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMods_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing the window by any means goes through the same save-and-return path as the close
         ' button.
         cmdClose_Click(Me, e)

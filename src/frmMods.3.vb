@@ -13,7 +13,7 @@ Partial Public Class frmMods
     ''' profiles. Each block reports its own failure through ErrorEvent and the next block still
     ''' runs, so a bad game path does not stop profiles from loading.
     ''' </summary>
-    Private Sub frmMods_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMods_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = frmMain.Icon
         ' Loop counter for the profile copy; as a Short it overflows past 32767 entries, and that
         ' exception is caught by the profile block's handler.
@@ -127,7 +127,7 @@ Partial Public Class frmMods
     ''' timer is started. Otherwise each page is enabled and its mods checked when its version and
     ''' path are valid, or disabled when they are not.
     ''' </summary>
-    Private Sub tmrRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRefresh.Tick
         Dim lngNWnls As Long, lngITnls As Long
         ' Stopped for the pass, so no further tick fires until the pass ends.
         tmrRefresh.Enabled = False
@@ -190,27 +190,27 @@ Partial Public Class frmMods
     ''' Each mod label handler shows a fixed information box with the mod type and a description;
     ''' none of them reads or changes any form state.
     ''' </summary>
-    Private Sub lblITSSUndoMasteryAnytime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSUndoMasteryAnytime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSUndoMasteryAnytime.Click
         MsgBox("Mod Type: Executable" & vbNewLine & "Description: Makes the 'Undo Mastery Selection' button always available to use on the skills screen in the game.  This allows you to pick a new mastery at any time you wish, remember to buyback your skills first otherwise they will still be available even after picking a new mastery.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSDisableZeusSpeech_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSDisableZeusSpeech_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSDisableZeusSpeech.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Disables the speech Zeus gives after defeating Typhon.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSMoneyNeverGoesDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSMoneyNeverGoesDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSMoneyNeverGoesDown.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: This makes your money never drop when buying things.  When you sell or pick up money it will still go up however.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSUnlimitedHealthPlayerMonsters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSUnlimitedHealthPlayerMonsters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSUnlimitedHealthPlayerMonsters.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Makes you and monsters invincible.  A player-only version is planned for a later release.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSUnlimitedEnergyPlayerMonsters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSUnlimitedEnergyPlayerMonsters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSUnlimitedEnergyPlayerMonsters.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Makes you and monsters never run out of energy.  A player-only version is planned for a later release.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSRemoveSkillCooldown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSRemoveSkillCooldown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSRemoveSkillCooldown.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Remove the cooldown for your skills.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
@@ -224,15 +224,15 @@ Partial Public Class frmMods
     ''' The expansion text also mentions the tombstone, which the base game version below leaves
     ''' out.
     ''' </summary>
-    Private Sub lblITSSRemoveDeathPenalty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSRemoveDeathPenalty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSRemoveDeathPenalty.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Remove experience penalty you receive from dying.  Also removes the tombstone normally placed when you die.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSIgnoreItemRequirements_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSIgnoreItemRequirements_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSIgnoreItemRequirements.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Forces the game to ignore item requirements when checking if something can be worn by you.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITSSNoArtifactIngredients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITSSNoArtifactIngredients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITSSNoArtifactIngredients.Click
         MsgBox("Mod Type: Executable" & vbNewLine & "Description: Allows you to create artifacts without having the required reagents.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
@@ -272,23 +272,23 @@ Partial Public Class frmMods
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Removes the broken (grey) items from both chests and monsters.  This will make the monsters tougher as they will be wearing items of higher quality than normal.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITBmanRemoveCommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITBmanRemoveCommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITDortadorRemoveCommonItems.Click
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Removes the broken (grey) and common (white) items from both chests and monsters.  This will make the monsters tougher as they will be wearing items of higher quality than normal.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITBmanRemoveUncommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITBmanRemoveUncommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITDortadorRemoveUncommonItems.Click
         ' This is the other half of the pair that load refuses to leave both checked; when both
         ' are checked, this one is kept.
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Removes the uncommon (yellow) items from both chests and monsters.  This will make the monsters tougher as they will be wearing items of higher quality than normal.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITBmanUniqueChanceMultiplier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITBmanUniqueChanceMultiplier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITDortadorUniqueChanceMultiplier.Click
         ' This multiplier applies to monsters, while the Raven chance multiplier further down
         ' applies to chests and monster orbs.
         MsgBox("Mod Type: DLL" & vbNewLine & "Description: Multiplies the already existing chance of a unique item being created by the entered value on a monster.  This will make the monsters in the game notably more difficult.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub lblITBmanShowItemsToggle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblITBmanShowItemsToggle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblITDortadorShowItemsToggle.Click
         MsgBox("Mod Type: Executable" & vbNewLine & "Description: Turns the in-game 'Show Items' or 'Filter Key' into a toggle.  Simply press it once to always display items, or once to turn it off rather than holding it down.", MsgBoxStyle.Information, "Mod Information")
     End Sub
 
