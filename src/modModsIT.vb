@@ -50,10 +50,10 @@ Module modModsIT
                 ' A .bak is made only when none exists and the source file is present. The first
                 ' run copies the file as it is at that moment, and later runs never overwrite that
                 ' copy, even after mods have changed game.dll.
-                If Exists(frmMain.strITGameDir & "\game.bak") = False And Exists(frmMain.strITGameDir & "\game.dll") = True Then
+                If Exists(frmMain.strITGameDir & "\Game.bak") = False And Exists(frmMain.strITGameDir & "\Game.dll") = True Then
                     ' CleanStr is applied to both paths passed to FileCopy, while the existence
                     ' tests use the raw concatenated strings.
-                    FileCopy(CleanStr(frmMain.strITGameDir & "\game.dll"), CleanStr(frmMain.strITGameDir & "\game.bak"))
+                    FileCopy(CleanStr(frmMain.strITGameDir & "\Game.dll"), CleanStr(frmMain.strITGameDir & "\Game.bak"))
                     ' MsgBox is modal, so the scan waits here until the user dismisses the notice.
                     ' The notice appears only on the run that creates the backup.
                     MsgBox("A backup file of your IT game.dll has been created for your convenience, if you encounter any problems, simply restore this file (game.bak).", MsgBoxStyle.OkOnly, "File Backup")
@@ -61,8 +61,8 @@ Module modModsIT
 
                 ' Same rule for engine.dll, with its own message so the user knows which backup
                 ' was created.
-                If Exists(frmMain.strITGameDir & "\engine.bak") = False And Exists(frmMain.strITGameDir & "\engine.dll") = True Then
-                    FileCopy(CleanStr(frmMain.strITGameDir & "\engine.dll"), CleanStr(frmMain.strITGameDir & "\engine.bak"))
+                If Exists(frmMain.strITGameDir & "\Engine.bak") = False And Exists(frmMain.strITGameDir & "\Engine.dll") = True Then
+                    FileCopy(CleanStr(frmMain.strITGameDir & "\Engine.dll"), CleanStr(frmMain.strITGameDir & "\Engine.bak"))
                     MsgBox("A backup file of your IT engine.dll has been created for your convenience, if you encounter any problems, simply restore this file (engine.bak).", MsgBoxStyle.OkOnly, "File Backup")
                 End If
 
@@ -82,7 +82,7 @@ Module modModsIT
             ' *****************************************************************************************************
 
             ' CHECK MODS IN GAME.DLL
-            If Exists(frmMain.strITGameDir & "\game.dll") = True And frmMain.TQChar.ITVersion <> "N/A" Then
+            If Exists(frmMain.strITGameDir & "\Game.dll") = True And frmMain.TQChar.ITVersion <> "N/A" Then
 
                 ' The game.dll section runs only when the file exists and a version was detected,
                 ' meaning ITVersion is not "N/A".
@@ -91,12 +91,12 @@ Module modModsIT
                     ' The file is opened read-only with FileShare.ReadWrite. Other handles can
                     ' therefore still open it for writing while it is being scanned, including the
                     ' legacy FileOpen below.
-                    fs = New System.IO.FileStream(frmMain.strITGameDir & "\game.dll", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                    fs = New System.IO.FileStream(frmMain.strITGameDir & "\Game.dll", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                     br = New System.IO.BinaryReader(fs)
 
                 Catch ex As Exception
 
-                    ErrorEvent(ex, "Failed to open IT game.dll file to determine mods' status.  Please make sure the file exists and is not in use." & vbCrLf & vbCrLf & "File: " & frmMain.strITGameDir & "\game.dll", "(CheckITMods() Error)", Nothing)
+                    ErrorEvent(ex, "Failed to open IT game.dll file to determine mods' status.  Please make sure the file exists and is not in use." & vbCrLf & vbCrLf & "File: " & frmMain.strITGameDir & "\Game.dll", "(CheckITMods() Error)", Nothing)
                     ' A failed open skips every game.dll check and jumps straight to the
                     ' CloseGameDll label.
                     GoTo CloseGameDll
@@ -121,7 +121,7 @@ Module modModsIT
                         ' In OpenMode.Binary, FilePut addresses bytes by 1-based position.
                         ' Position 514688 in the writes below is therefore zero-based byte 514687,
                         ' the one just read and matched, and 514689 is the byte after it.
-                        FileOpen(intFpointer, frmMain.strITGameDir & "\game.dll", OpenMode.Binary)
+                        FileOpen(intFpointer, frmMain.strITGameDir & "\Game.dll", OpenMode.Binary)
 
                         ' The notice is shown before the writes, while the legacy handle is
                         ' already open.
@@ -1224,18 +1224,18 @@ CloseGameDll:
             ' *****************************************************************************************************
 
             ' CHECK MODS IN ENGINE.DLL
-            If Exists(frmMain.strITGameDir & "\engine.dll") = True And frmMain.TQChar.ITVersion <> "N/A" Then
+            If Exists(frmMain.strITGameDir & "\Engine.dll") = True And frmMain.TQChar.ITVersion <> "N/A" Then
 
                 ' The engine.dll section mirrors game.dll: the same existence and version test,
                 ' the same read-only shared open, and the same jump to its own label on failure.
                 Try
 
-                    fs = New System.IO.FileStream(frmMain.strITGameDir & "\engine.dll", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                    fs = New System.IO.FileStream(frmMain.strITGameDir & "\Engine.dll", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                     br = New System.IO.BinaryReader(fs)
 
                 Catch ex As Exception
 
-                    ErrorEvent(ex, "Failed to open IT engine.dll file to determine mods' status.  Please make sure the file exists and is not in use." & vbCrLf & vbCrLf & "File: " & frmMain.strITGameDir & "\engine.dll", "(CheckITMods() Error)", Nothing)
+                    ErrorEvent(ex, "Failed to open IT engine.dll file to determine mods' status.  Please make sure the file exists and is not in use." & vbCrLf & vbCrLf & "File: " & frmMain.strITGameDir & "\Engine.dll", "(CheckITMods() Error)", Nothing)
                     GoTo CloseEngineDll
 
                 End Try
