@@ -1,9 +1,5 @@
 Partial Public Class frmMods
 
-    ' Placeholder: filled by the issue "frmMods: layout, mod status, game-file backups, profiles and restore".
-    Public Sub CheckTQMods()
-    End Sub
-
     ' Placeholders: filled by the issue "frmMods: the mod check boxes that have no handler".
     Public Sub chkITSSRemoveDeathPenalty_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
     End Sub
