@@ -322,7 +322,8 @@ Partial Public Class frmMods
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the profile combo from strModProfiles, skipping empty slots, and shows each entry
+    ''' Drops the empty slots from strModProfiles, so each profile has the same index in the array
+    ''' as in the combo, then rebuilds the combo and shows each entry
     ''' as "name (type)", so "TQ$MySet$..." is listed as "MySet (TQ)". The combo is disabled when no
     ''' profile remains.
     ''' </summary>
@@ -336,6 +337,8 @@ Partial Public Class frmMods
 
             'Clears the combo box items...
             mnuProfile.ComboBox.Items.Clear()
+            strModProfiles = Array.FindAll(strModProfiles, Function(p) p <> vbNullString)
+            If strModProfiles.Length = 0 Then ReDim strModProfiles(0)
 
             'Cycles through each stored profile...
             For intLoopCount = 0 To strModProfiles.Length - 1
@@ -375,8 +378,8 @@ Partial Public Class frmMods
 #Region "Profiles --> Remove...Profile"
 
     ''' <summary>
-    ''' Removing only empties the array slot at the combo's selected index. The array keeps its
-    ''' length, and RefreshProfiles leaves the empty slot out of the list.
+    ''' Removing empties the array slot at the combo's selected index, and RefreshProfiles then
+    ''' drops the empty slot from the array and the list.
     ''' </summary>
     Private Sub mnuMainProfilesRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMainProfilesRemove.Click
 

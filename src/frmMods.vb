@@ -195,7 +195,7 @@ Partial Public Class frmMods
     '
     ' Form level variable definitions
     '
-    Dim strModProfiles() As String
+    Dim strModProfiles(0) As String
     '
     ' Global variable definitions
     '
