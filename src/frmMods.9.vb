@@ -19,9 +19,7 @@ Partial Public Class frmMods
         Dim intV As Integer = Array.IndexOf(New String() {"1.30", "1.20", "1.15", "1.11", "1.08", "1.01"}, frmMain.TQChar.Version)
 
         Try
-            If BackupGameFiles(frmMain.strGameDir, New String() {"Game.dll", "Engine.dll", "Titan Quest.exe", "Titan QuestD.exe"}, False) > 0 Then
-                MsgBox("Backup files of your Titan Quest game files have been created for your convenience, if you encounter any problems, simply restore them (Main --> Restore Files).", MsgBoxStyle.OkOnly, "File Backup")
-            End If
+            BackupGameFiles(frmMain.strGameDir, New String() {"Game.dll", "Engine.dll", "Titan Quest.exe", "Titan QuestD.exe"}, False)
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while attempting to backup game files.", "(CheckTQMods() Error)", Nothing)
         End Try
