@@ -216,6 +216,241 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' LoadChar checks one of the two options while loading, which changes nothing because the
+    ''' choice then equals TQChar.Gender. Picking the other one rewrites the gender/class string and
+    ''' the texture's Male/Female folder and file name.
+    ''' </summary>
+    Private Sub optGender_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles optMale.CheckedChanged, optFemale.CheckedChanged
+
+        ' The option being unchecked raises this too; only the newly checked one acts.
+        If Not sender.Checked Or Not Exists(TQChar.File) Then Exit Sub
+
+        Dim intGender As Short = GenderEnum.Male
+        If optFemale.Checked Then intGender = GenderEnum.Female
+        If intGender = TQChar.Gender Then Exit Sub
+
+        CheckIsRunning()
+
+        Dim strTexture As String = Replace(TQChar.CharacterTexture, "Female", "Male")
+        If intGender = GenderEnum.Female Then strTexture = Replace(strTexture, "Male", "Female")
+        SaveGenderTexture(intGender, strTexture, "genderbak")
+
+    End Sub
+
+    ''' <summary>
+    ''' The texture ends "..._&lt;colour&gt;.tex"; a colour other than TQChar.TunicColor replaces the
+    ''' part LoadChar reads as the colour (after the first "_", before the last four characters).
+    ''' </summary>
+    Private Sub cboTunicColor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles cboTunicColor.SelectedIndexChanged
+
+        If Not Exists(TQChar.File) Or cboTunicColor.Text = TQChar.TunicColor Or cboTunicColor.Text = "" Then Exit Sub
+
+        CheckIsRunning()
+
+        SaveGenderTexture(TQChar.Gender, Strings.Left(TQChar.CharacterTexture, InStr(TQChar.CharacterTexture, "_")) & cboTunicColor.Text & Strings.Right(TQChar.CharacterTexture, 4), "tunicbak")
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the gender/class string (a length, then "Warrior" or "Sorceress") when the gender
+    ''' changes, and the texture string, through the temp file as the texture repair in
+    ''' lstCharList_SelectedIndexChanged does, after a backup. Both strings change length, so every
+    ''' later offset moves: the character is loaded again at once through tmrFixMe.Tag, before
+    ''' another choice could write with the old offsets.
+    ''' </summary>
+    Private Sub SaveGenderTexture(ByVal intGender As Short, ByVal strTexture As String, ByVal strBackupTag As String)
+        Dim fNum2, fNum3 As Integer
+        Dim lngLoop As Long
+        Dim lngFrom As Long = 1
+        Dim bytOne As Byte
+
+        Try
+            TQChar.BackupCharacter(strBackupTag)
+            TQChar.fMemoryStream.Close()
+
+            fNum2 = FreeFile()
+            fNum3 = FreeFile() + 1
+            FileOpen(fNum2, TQChar.File, OpenMode.Binary)
+            FileOpen(fNum3, TQChar.GetTempFile, OpenMode.Binary)
+
+            If intGender <> TQChar.Gender Then
+                For lngLoop = 1 To TQChar.locGender - 1
+                    FileGet(fNum2, bytOne, lngLoop)
+                    FilePut(fNum3, bytOne)
+                Next lngLoop
+                FilePut(fNum3, CInt(intGender))
+                If intGender = GenderEnum.Female Then FilePut(fNum3, "Sorceress", , False) Else FilePut(fNum3, "Warrior", , False)
+                lngFrom = TQChar.locGender + 4 + TQChar.Gender
+            End If
+
+            For lngLoop = lngFrom To TQChar.locCharacterTexture - 1
+                FileGet(fNum2, bytOne, lngLoop)
+                FilePut(fNum3, bytOne)
+            Next lngLoop
+            FilePut(fNum3, Len(strTexture))
+            FilePut(fNum3, strTexture, , False)
+            For lngLoop = TQChar.locCharacterTexture + 4 + Len(TQChar.CharacterTexture) To LOF(fNum2)
+                FileGet(fNum2, bytOne, lngLoop)
+                FilePut(fNum3, bytOne)
+            Next lngLoop
+            FileClose(fNum3)
+            FileClose(fNum2)
+
+            Kill(TQChar.File)
+            FileCopy(TQChar.GetTempFile, TQChar.File)
+            Kill(TQChar.GetTempFile)
+
+            tmrFixMe.Tag = TQChar.File
+            FixMe()
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to change gender/tunic color.", "(Gender/Tunic Color Error)", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shared by the three rebirth options as optWPs_CheckedChanged is by the waypoint ones: the
+    ''' Tag is the difficulty, kept in fraRebirths.Tag for cmdSetRF, and cboStartingLocation shows
+    ''' that difficulty's starting location (its blank first item when the id is unknown).
+    ''' </summary>
+    Private Sub optRF_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles optRFNormal.CheckedChanged, optRFEpic.CheckedChanged, optRFLegendary.CheckedChanged
+
+        If Not sender.Checked Then Exit Sub
+
+        fraRebirths.Tag = CInt(sender.Tag)
+        cboStartingLocation.SelectedIndex = cboStartingLocation.FindStringExact(TQChar.GetStartingLocationName(CShort(sender.Tag)))
+
+    End Sub
+
+    Private Sub cboRFShortcuts_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles cboRFShortcuts.SelectedIndexChanged
+
+        ' The expansion's towns are listed only for expansion characters.
+        Dim intIndex As Integer = cboStartingLocation.FindStringExact(cboRFShortcuts.Text)
+        If intIndex >= 0 Then cboStartingLocation.SelectedIndex = intIndex
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the chosen location's 16-byte id (GetRebirthID gives it as "b:b:...") over the
+    ''' starting point of the difficulty picked on the rebirth options, after a backup. The item
+    ''' index is the rebirth index, as InitializeRebirths adds them in order.
+    ''' </summary>
+    Private Sub cmdSetRF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetRF.Click
+
+        ' Item 0 is the blank entry, which has no id.
+        If Not Exists(TQChar.File) Or cboStartingLocation.SelectedIndex < 1 Then Exit Sub
+
+        CheckIsRunning()
+
+        Dim fNum As Integer
+        Dim lngAddress As Long = TQChar.GetLocStartingPoints(fraRebirths.Tag)
+
+        Try
+            TQChar.BackupCharacter("rebirthbak")
+
+            fNum = FreeFile()
+            FileOpen(fNum, TQChar.File, OpenMode.Binary)
+            For Each strByte As String In Split(TQChar.GetRebirthID(cboStartingLocation.SelectedIndex), ":")
+                FilePut(fNum, CByte(strByte), lngAddress)
+                lngAddress += 1
+            Next
+            FileClose(fNum)
+
+            ' The starting points are read only by LoadChar.
+            tmrFixMe.Tag = TQChar.File
+            FixMe()
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while setting the starting location.", "(Rebirth Location Error)", Nothing)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the waypoints of the difficulty shown (fraSelectDifficulty.Tag) in the layout LoadChar
+    ''' reads: a count at GetLocWaypoints, then 31-byte records (the length 11, "teleportUID", the
+    ''' 16-byte id). A box whose Tag holds an id ("b:b:...", as LoadWaypoints reads it) adds its
+    ''' record when checked and drops it when not; records no box maps to are kept as they are.
+    ''' The file is rebuilt through the temp file and the character loaded again.
+    ''' </summary>
+    Private Sub cmdSaveWPData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveWPData.Click
+
+        If Not Exists(TQChar.File) Or CStr(fraSelectDifficulty.Tag) = "" Then Exit Sub
+
+        CheckIsRunning()
+
+        Dim fNum2, fNum3 As Integer
+        Dim lngLoop As Long
+        Dim bytOne As Byte
+        Dim intCount, intCity As Integer
+        Dim strID As String
+        Dim lstIDs As New List(Of String)
+        Dim lngAddress As Long = TQChar.GetLocWaypoints(fraSelectDifficulty.Tag)
+
+        Try
+            TQChar.BackupCharacter("waypointsbak")
+            TQChar.fMemoryStream.Close()
+
+            fNum2 = FreeFile()
+            fNum3 = FreeFile() + 1
+            FileOpen(fNum2, TQChar.File, OpenMode.Binary)
+            FileOpen(fNum3, TQChar.GetTempFile, OpenMode.Binary)
+
+            'The ids of the records in the file
+            FileGet(fNum2, bytOne, lngAddress)
+            intCount = bytOne
+            For intLoop As Integer = 0 To intCount - 1
+                strID = ""
+                For lngLoop = lngAddress + 19 + intLoop * 31 To lngAddress + 34 + intLoop * 31
+                    FileGet(fNum2, bytOne, lngLoop)
+                    strID = strID & ":" & bytOne
+                Next lngLoop
+                lstIDs.Add(Mid(strID, 2))
+            Next
+
+            'The boxes that have an id
+            For intCity = 1 To colCity.Count
+                strID = CStr(colCity(intCity).Tag)
+                If InStr(strID, ":") <> 0 Then
+                    If colCity(intCity).Checked And Not lstIDs.Contains(strID) Then lstIDs.Add(strID)
+                    If Not colCity(intCity).Checked Then lstIDs.Remove(strID)
+                End If
+            Next
+
+            For lngLoop = 1 To lngAddress - 1
+                FileGet(fNum2, bytOne, lngLoop)
+                FilePut(fNum3, bytOne)
+            Next lngLoop
+            FilePut(fNum3, lstIDs.Count)
+            For Each strID In lstIDs
+                FilePut(fNum3, Len("teleportUID"))
+                FilePut(fNum3, "teleportUID", , False)
+                For Each strByte As String In Split(strID, ":")
+                    FilePut(fNum3, CByte(strByte))
+                Next
+            Next
+            For lngLoop = lngAddress + 4 + intCount * 31 To LOF(fNum2)
+                FileGet(fNum2, bytOne, lngLoop)
+                FilePut(fNum3, bytOne)
+            Next lngLoop
+            FileClose(fNum3)
+            FileClose(fNum2)
+
+            Kill(TQChar.File)
+            FileCopy(TQChar.GetTempFile, TQChar.File)
+            Kill(TQChar.GetTempFile)
+
+            tmrFixMe.Tag = TQChar.File
+            FixMe()
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while saving waypoints.", "(Save Waypoints Error)", Nothing)
+        End Try
+
+    End Sub
+
+    ''' <summary>
     ''' lstCharList shows names and lstCharFiles holds the matching paths at the same indexes. The
     ''' list and the form are disabled while the save loads, and label 2 is the shared cleanup for
     ''' every failure.

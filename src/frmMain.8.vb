@@ -252,6 +252,83 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' The twin of cmdResetMasteryOne_Click for the second mastery.
+    ''' </summary>
+    Private Sub cmdResetMasteryTwo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetMasteryTwo.Click
+        If Not Exists(TQChar.File) Then Exit Sub
+        Dim iMasteryTwoSkillPoints As Long
+
+        CheckIsRunning()
+
+        Try
+
+            Dim iFileNum As Integer
+
+            If cmdResetMasteryTwo.Text = "Remove" Then
+                If MsgBox("This will ""hide"" the current mastery from the game, your current skills will still be in the game and you CAN still use them, if you wish to cheat like this.  You can restore the removed mastery at any time within the Defiler until the character has been loaded into the game, at which point the game will remove the mastery marked for removal." & vbNewLine & vbNewLine & _
+                "After the mastery is marked by the Defiler for removal you will be given the option to remove all skills associated with this mastery, as well as the option to have the skill points refunded and available for use again.  After the removal your character will be reloaded.  Are you sure you want to do this?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Remove Mastery?") = MsgBoxResult.No Then Exit Sub
+
+                TQChar.BackupCharacter("mastery2removebak")
+
+                'Remove All Skills
+                If MsgBox("Do you wish to remove all skills associated with the " & TQChar.MasteryTwo & " mastery?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Remove All Skills?") = MsgBoxResult.Yes Then
+
+                    iFileNum = FreeFile()
+                    FileOpen(iFileNum, TQChar.File, OpenMode.Binary)
+
+                    For i As Integer = 1 To TQChar.Skills()
+                        'If instr is > 0, then skill name contains chr(92), therefore have split
+                        If InStr(1, TQChar.GetSkillName(i), Chr(92)) Then
+                            'Split into array
+                            Dim sSkillNameSplit As Object = Split(TQChar.GetSkillName(i), Chr(92))
+                            'Should be the second part, thus equal to mastery reference name
+                            If LCase(sSkillNameSplit(UBound(sSkillNameSplit) - 1)) = LCase(TQChar.MasteryTwoTree) Then
+                                FilePut(iFileNum, CStr(0), TQChar.GetSkillLocation(i) + TQChar.GetSkillLength(i), False)
+                                iMasteryTwoSkillPoints += TQChar.GetSkillValue(i)
+                            End If
+                        End If
+                    Next i
+                    iMasteryTwoSkillPoints -= TQChar.GetSkillValue(TQChar.MasteryTwoSkillNum)
+
+                    'Refund associated skill points?
+                    If MsgBox("Would you like the points (" & iMasteryTwoSkillPoints & ") from the skills associated with the " & TQChar.MasteryTwo & " mastery refunded to your character's total skill points pool?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Refund Associated Skill Points?") = MsgBoxResult.Yes Then TQChar.SkillPoints += iMasteryTwoSkillPoints
+
+                    'Refund mastery points?
+                    If MsgBox("Would you like the points (" & TQChar.GetSkillValue(TQChar.MasteryTwoSkillNum) & ") from the " & TQChar.MasteryTwo & " mastery refunded to your character's total skill points pool?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Refund Mastery Points?") = MsgBoxResult.Yes Then TQChar.SkillPoints += TQChar.GetSkillValue(TQChar.MasteryTwoSkillNum)
+                    FilePut(iFileNum, TQChar.SkillPoints, TQChar.locSkillPoints)
+
+                    FileClose(iFileNum)
+
+                Else
+                    iFileNum = FreeFile()
+                    FileOpen(iFileNum, TQChar.File, OpenMode.Binary)
+                    FilePut(iFileNum, "0", TQChar.GetSkillLocation(TQChar.MasteryTwoSkillNum) + Len(TQChar.GetSkillName(TQChar.MasteryTwoSkillNum)), False)
+                    If MsgBox("Would you like the points (" & TQChar.GetSkillValue(TQChar.MasteryTwoSkillNum) & ") spent in the " & TQChar.MasteryTwo & " mastery refunded?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Refund Mastery Points?") = MsgBoxResult.Yes Then FilePut(iFileNum, TQChar.GetSkillValue(TQChar.MasteryTwoSkillNum) + TQChar.SkillPoints, TQChar.locSkillPoints)
+                    FileClose(iFileNum)
+                End If
+
+            Else
+                If MsgBox("This will restore the current mastery to your character, you will also be given the option to restore all skills associated with this mastery.  After the restoration your character will be reloaded.  Are you sure you want to do this?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Restore Mastery?") = MsgBoxResult.No Then Exit Sub
+
+                TQChar.BackupCharacter("mastery2restorebak")
+
+                RestoreMastery(TQChar.MasteryTwoTree)
+            End If
+
+            'Reload character
+            Dim sFile As String
+            sFile = TQChar.File
+            TQChar.Clear()
+            TQChar.File = sFile
+            TQChar.LoadChar(False)
+
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to remove/restore mastery two." & vbNewLine & vbNewLine & "Mastery: " & TQChar.MasteryTwo, "(Mastery Two Remove/Restore Error)", Nothing)
+        End Try
+
+    End Sub
+
+    ''' <summary>
     ''' Restores every skill of the given tree that carries the "0dbr" removal mark by writing "."
     ''' back through SetValue, then offers to subtract the restored points. It does not reload the
     ''' character; the caller reloads it afterwards.

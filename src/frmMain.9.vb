@@ -172,4 +172,17 @@ Partial Public Class frmMain
             ErrorEvent(ex, "Error occurred while attempting to reset number of deaths.", "(Reset Deaths Error)", Nothing)
         End Try
     End Sub
+    Private Sub cmdResetDamageDealt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdResetDamageDealt.Click
+        If Not Exists(TQChar.File) Then Exit Sub
+        CheckIsRunning()
+        Try
+            ' The greatest damage is a Single, so SetValue writes four bytes of a float.
+            Dim sngNewGreatestDamage As Single = 0
+            TQChar.SetValue(TQChar.locGreatestDamageDealt, sngNewGreatestDamage, "damageresetbak")
+            TQChar.GreatestDamageDealt = 0
+            Me.txtGreatestDamage.Text = 0
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to reset greatest damage dealt.", "(Reset Damage Dealt Error)", Nothing)
+        End Try
+    End Sub
 End Class

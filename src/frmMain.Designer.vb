@@ -1444,6 +1444,7 @@ Partial Class frmMain
         Me.cboTunicColor.Size = New System.Drawing.Size(150, 21)
         Me.cboTunicColor.TabIndex = 18
         Me.cboTunicColor.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboTunicColor.Items.AddRange(New Object() {"White"})
         '
         'lblCurrentStats
         '
@@ -2453,6 +2454,7 @@ Partial Class frmMain
         Me.optRFNormal.Size = New System.Drawing.Size(90, 20)
         Me.optRFNormal.TabIndex = 1
         Me.optRFNormal.Text = "Normal"
+        Me.optRFNormal.Tag = "0"
         Me.optRFNormal.UseVisualStyleBackColor = True
         '
         'lblRFNormal
@@ -2470,6 +2472,7 @@ Partial Class frmMain
         Me.optRFEpic.Size = New System.Drawing.Size(90, 20)
         Me.optRFEpic.TabIndex = 3
         Me.optRFEpic.Text = "Epic"
+        Me.optRFEpic.Tag = "1"
         Me.optRFEpic.UseVisualStyleBackColor = True
         '
         'lblRFEpic
@@ -2487,6 +2490,7 @@ Partial Class frmMain
         Me.optRFLegendary.Size = New System.Drawing.Size(90, 20)
         Me.optRFLegendary.TabIndex = 5
         Me.optRFLegendary.Text = "Legendary"
+        Me.optRFLegendary.Tag = "2"
         Me.optRFLegendary.UseVisualStyleBackColor = True
         '
         'lblRFLegendary
@@ -2537,6 +2541,7 @@ Partial Class frmMain
         Me.cboRFShortcuts.Size = New System.Drawing.Size(180, 21)
         Me.cboRFShortcuts.TabIndex = 11
         Me.cboRFShortcuts.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboRFShortcuts.Items.AddRange(New Object() {"City of Megara", "City of Delphi", "City of Athens", "City of Rhakotis", "City of Memphis", "City of Chang'an", "City of Rhodes", "City of Paseron", "City of Lost Souls"})
         '
         'lblRebirthNote
         '
