@@ -78,7 +78,7 @@ Partial Public Class frmMain
             For i = 1 To (Len(strNewName) * 2)
                 If i Mod 2 = 0 Then _
                     FilePut(intTempFile, CByte(0), TQChar.locCharName + i) _
-                Else : FilePut(intTempFile, Asc(Mid(strNewName, intNameLoc, 1)), TQChar.locCharName + i) : intNameLoc += 1
+                Else FilePut(intTempFile, Asc(Mid(strNewName, intNameLoc, 1)), TQChar.locCharName + i) : intNameLoc += 1
             Next
 
             ' First byte after the old name in the source file; for an old name "Alice" this is
