@@ -1442,7 +1442,9 @@ Public Class clsCharacter
                         FileClose(intFile)
                         frmMain.tmrFixMe.Tag = File
 
-                        Exit Sub
+                        ' Ends as a failed load (File cleared), so the caller stops here and
+                        ' tmrFixMe loads the repaired file again.
+                        GoTo superExit
                     End If
                 End If
             Catch Ex As Exception
