@@ -1315,7 +1315,7 @@ Public Class clsCharacter
 
             If fMemoryStream.Length = 0 Then
                 MsgBox("Failed to load character into memory or character file is empty!")
-                Exit Sub
+                GoTo superExit
             End If
 
             FileSize = fMemoryStream.Length

@@ -483,6 +483,7 @@ Partial Public Class frmMain
         ' LoadChar leaves File empty when loading fails, which is what this test relies on.
         If TQChar.File = "" Then
             'File failed to load
+            lstCharList.Enabled = True
             Me.Enabled = True
             Exit Sub
         End If
