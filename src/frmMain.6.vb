@@ -42,7 +42,7 @@ Partial Public Class frmMain
             ' the end of the method, even after an error.
             tmrFixMe.Enabled = 0
 
-            ' Set to True here and not set back anywhere in this form.
+            ' Hides the list-reload message for the rename; FixMe sets it back after that reload.
             blnHideRefreshMSG = 1
 
             ' FreeFile returns the same number until a file is opened on it, so the second handle

@@ -18,8 +18,8 @@ Public Class CharacterTests
     ''' Writes the smallest player.chr clsCharacter.LoadChar accepts, field by field at the offsets
     ''' LoadChar computes, and returns where each field sits (1-based, as FilePut counts).
     ''' </summary>
-    Private Shared Function MakeChr(strFile As String, blnIT As Boolean, bteGender As Byte, strName As String,
-                                    strTexture As String, strNormalWPs As String()) As Dictionary(Of String, Integer)
+    Private Shared Function MakeChr(strFile As String, blnIT As Boolean, bteGender As Byte, strTexture As String,
+                                    strNormalWPs As String()) As Dictionary(Of String, Integer)
         Dim b As New List(Of Byte)
         Dim loc As New Dictionary(Of String, Integer)
         Dim put = Sub(q As Integer, data As Byte())
@@ -44,10 +44,9 @@ Public Class CharacterTests
         Else
             put(133 + bteGender, {5}) : p = 175 + bteGender
         End If
-        loc("name") = p
-        int(p - 3, strName.Length)
-        put(p + 1, Text.Encoding.Unicode.GetBytes(strName))
-        p += strName.Length * 2 + 18 : put(p, {1})
+        int(p - 3, 4)
+        put(p + 1, Text.Encoding.Unicode.GetBytes("Hero"))
+        p += 8 + 18 : put(p, {1})
         put(p + If(blnIT, 943, 838), {1})
         p += If(blnIT, 967, 862)
         loc("wpnormal") = p
@@ -59,14 +58,14 @@ Public Class CharacterTests
         put(p + 32, {1}) : p += 54 + 22 + 22
         put(p + 31, {1}) : p += 54 + 23 + 23
         put(p + 27, {1}) : p += 67
-        loc("spnormal") = p : put(p, id("17:199:172:201:149:106:16:188:149:65:110:251:86:184:239:81"))
+        put(p, id("17:199:172:201:149:106:16:188:149:65:110:251:86:184:239:81"))
         loc("spepic") = p + 52 : put(p + 52, id("237:185:115:59:54:117:228:186:150:70:248:133:3:130:107:65"))
         p += 104 + 25
-        loc("gold") = p : int(p, 4321)
+        int(p, 4321)
         p += 20 + 101
-        loc("texture") = p : str(p, strTexture)
+        str(p, strTexture)
         p += strTexture.Length + If(blnIT, 98, 12)
-        loc("difficulty") = p : put(p, {1})
+        put(p, {1})
         Dim strSkills As String() = {"Records\Skills\Earth\EarthMastery.dbr", "Records\Skills\Earth\Skill1.dbr", "Records\Skills\Storm\StormMastery0dbr"}
         put(p + 68, {CByte(strSkills.Length)})
         p += 104
@@ -75,7 +74,7 @@ Public Class CharacterTests
         Next
         put(p - 12, {2}) : p += 22
         put(p, {3}) : p += 537
-        loc("level") = p : int(p, 12) : p += 37
+        int(p, 12) : p += 37
         int(p, 5000) : p += 22
         int(p, 6) : p += 19
         int(p, 9) : p += 48
@@ -125,7 +124,7 @@ Public Class CharacterTests
                                      Optional strNormalWPs As String() = Nothing) As Dictionary(Of String, Integer)
         Dim strRoot As String = NewDir("tqd-chr-")
         Directory.CreateDirectory(Path.Combine(strRoot, "Main", "_Hero"))
-        Dim loc = MakeChr(Path.Combine(strRoot, "Main", "_Hero", "player.chr"), blnIT, bteGender, "Hero", strTexture, If(strNormalWPs, {}))
+        Dim loc = MakeChr(Path.Combine(strRoot, "Main", "_Hero", "player.chr"), blnIT, bteGender, strTexture, If(strNormalWPs, {}))
         ListRoot(frm, strRoot)
         frm.FixMe()
         frm.lstCharList.SelectedIndex = -1
@@ -182,18 +181,23 @@ Public Class CharacterTests
 
         frm.FixMe()
         Assert.False(frm.blnHideRefreshMSG)
-        Assert.Equal(1, frm.lstCharList.Items.Count)
+        Assert.Equal({"Hero"}, Names(frm))
         Assert.EndsWith("\Main\_Hero\player.chr", CStr(frm.lstCharFiles.Items(0)))
 
         MyProject.Forms.frmSettings.chkHideRefreshMsg.Checked = True
         File.WriteAllBytes(Path.Combine(strRoot, "User\_Mage", "player.chr"), {0})
         frm.FixMe()
-        Assert.Equal(2, frm.lstCharList.Items.Count)
+        Assert.Equal({"Hero", "Mage"}, Names(frm))
         Directory.Delete(Path.Combine(strRoot, "Main"), True)
         frm.FixMe()
         Assert.Equal(1, frm.lstCharFiles.Items.Count)
         Assert.EndsWith("\User\_Mage\player.chr", CStr(frm.lstCharFiles.Items(0)))
     End Sub
+
+    ''' <summary>The listed names without the tags the settings may add.</summary>
+    Private Shared Function Names(frm As TQDefilerNET.frmMain) As String()
+        Return frm.lstCharList.Items.Cast(Of String).Select(Function(s) Split(s, " ")(0)).ToArray()
+    End Function
 
     <Fact>
     Public Sub ResetButtonsZeroDeathsAndGreatestDamage()
