@@ -42,7 +42,7 @@ Partial Public Class frmMain
             ' the end of the method, even after an error.
             tmrFixMe.Enabled = 0
 
-            ' Set to True here and not set back anywhere in this form.
+            ' Hides the list-reload message for the rename; FixMe sets it back after that reload.
             blnHideRefreshMSG = 1
 
             ' FreeFile returns the same number until a file is opened on it, so the second handle
@@ -78,7 +78,7 @@ Partial Public Class frmMain
             For i = 1 To (Len(strNewName) * 2)
                 If i Mod 2 = 0 Then _
                     FilePut(intTempFile, CByte(0), TQChar.locCharName + i) _
-                Else : FilePut(intTempFile, Asc(Mid(strNewName, intNameLoc, 1)), TQChar.locCharName + i) : intNameLoc += 1
+                Else FilePut(intTempFile, Asc(Mid(strNewName, intNameLoc, 1)), TQChar.locCharName + i) : intNameLoc += 1
             Next
 
             ' First byte after the old name in the source file; for an old name "Alice" this is
