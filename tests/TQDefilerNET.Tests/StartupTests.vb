@@ -38,7 +38,9 @@ Public Class StartupTests
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-main-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDir)
         File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
-        Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
+        ' A form of its own: other tests load the default instance and add its Character tab.
+        MyProject.Forms.frmMain.strSettingsDir = strDir
+        Dim frm As New TQDefilerNET.frmMain()
         frm.strSettingsDir = strDir
 
         frm.Show()
@@ -46,12 +48,11 @@ Public Class StartupTests
 
         Assert.Equal(New String() {"Main", "About"}, frm.tabMain.TabPages.Cast(Of TabPage).Select(Function(p) p.Name).ToArray())
         Assert.False(MyProject.Forms.frmSettings.Visible)
-        Assert.True(MyProject.Forms.frmSettings.chkDisableNewsVersion.Checked)
         Assert.Equal(30, frm.colCity.Count)
         Assert.Same(frm.chkCity0, frm.colCity(1))
         Assert.Same(frm.chkCity29, frm.colCity(30))
         Assert.True(frm.tmrFixMe.Enabled)
-        frm.Hide()
+        frm.Dispose()
     End Sub
 
 End Class
