@@ -2933,16 +2933,16 @@ Partial Class frmMain
         'lblDisplayDeathPenalty
         '
         Me.lblDisplayDeathPenalty.AutoSize = True
-        Me.lblDisplayDeathPenalty.Location = New System.Drawing.Point(380, 10)
+        Me.lblDisplayDeathPenalty.Location = New System.Drawing.Point(420, 10)
         Me.lblDisplayDeathPenalty.Name = "lblDisplayDeathPenalty"
         Me.lblDisplayDeathPenalty.TabIndex = 17
         Me.lblDisplayDeathPenalty.Text = "Death Penalty (Experience Lost):"
         '
         'lblDeathPenalty
         '
-        Me.lblDeathPenalty.Location = New System.Drawing.Point(380, 30)
+        Me.lblDeathPenalty.Location = New System.Drawing.Point(420, 30)
         Me.lblDeathPenalty.Name = "lblDeathPenalty"
-        Me.lblDeathPenalty.Size = New System.Drawing.Size(230, 100)
+        Me.lblDeathPenalty.Size = New System.Drawing.Size(190, 100)
         Me.lblDeathPenalty.TabIndex = 18
         Me.lblDeathPenalty.Text = ""
         '
