@@ -4,9 +4,9 @@ Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Every quest tag, quest visibility and IT-only handler below sets this to True and nothing
-    ''' else, and no code in this file sets it back to False, so it only records that a change
-    ''' happened, not whether the settings really differ.
+    ''' Every quest tag, quest visibility and IT-only handler below sets this to True, and no code
+    ''' sets it back to False but the form's Load, so it only records that a change happened, not
+    ''' whether the settings really differ; Exit rebuilds the list when it is set.
     ''' </summary>
     Dim blnRefreshCharacters As Boolean 'Flag to refresh the data
 
@@ -32,11 +32,13 @@ Partial Public Class frmSettings
     End Sub
 
     'The following function are handlers to the settings events.  When a change is made, the program is
-    'told to refresh the list.
+    'told to refresh the list.  tmrFixMe rebuilds the main list from the four tag check boxes and the
+    'IT-only box at once, so those handlers also hide its "list was reloaded" message.
     Private Sub chkShowITOnly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowITOnly.CheckedChanged
         ' Because the flag is set by the event rather than by comparing values, ticking a box and
         ' unticking it again still leaves the list marked for refresh.
         blnRefreshCharacters = True
+        frmMain.blnHideRefreshMSG = True
     End Sub
 
     ''' <summary>
@@ -45,18 +47,22 @@ Partial Public Class frmSettings
     ''' </summary>
     Private Sub chkTQMain_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTQMain.CheckedChanged
         blnRefreshCharacters = True
+        frmMain.blnHideRefreshMSG = True
     End Sub
 
     Private Sub chkTQCustom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTQCustom.CheckedChanged
         blnRefreshCharacters = True
+        frmMain.blnHideRefreshMSG = True
     End Sub
 
     Private Sub chkITMain_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkITMain.CheckedChanged
         blnRefreshCharacters = True
+        frmMain.blnHideRefreshMSG = True
     End Sub
 
     Private Sub chkITCustom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkITCustom.CheckedChanged
         blnRefreshCharacters = True
+        frmMain.blnHideRefreshMSG = True
     End Sub
 
     ''' <summary>
