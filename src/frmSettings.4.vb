@@ -14,11 +14,16 @@ Partial Public Class frmSettings
         If cboABMinutes.Text = "" Then cboABMinutes.SelectedIndex = 0
         If cboNumberBackups.Text = "" Then cboNumberBackups.SelectedIndex = 0
         lstBackups.Items.Clear()
+        ' Restore needs a picked backup, and the list it was picked from is gone.
+        cmdRestore.Enabled = False
         Try
-            ' The difference between ArmyTime("") and tmrAB.Tag is compared with the chosen
-            ' minutes. tmrAB.Tag must already hold a value CInt can convert, or the exception goes
-            ' to the Catch block.
-            If CInt(ArmyTime("")) - CInt(tmrAB.Tag) >= CInt(cboABMinutes.Text) Then
+            ' The minutes since the HHmm stamp in tmrAB.Tag are compared with the chosen minutes:
+            ' both times are turned into minutes of the day, and a stamp later than now is from the
+            ' day before (10:55 to 11:00 is 5 minutes, 23:58 to 00:03 too). tmrAB.Tag must already
+            ' hold a value CInt can convert, or the exception goes to the Catch block.
+            Dim intNow As Integer = CInt(ArmyTime(""))
+            Dim intElapsed As Integer = ((intNow \ 100) * 60 + intNow Mod 100 - (CInt(tmrAB.Tag) \ 100) * 60 - CInt(tmrAB.Tag) Mod 100 + 1440) Mod 1440
+            If intElapsed >= CInt(cboABMinutes.Text) Then
                 ' The stamp is reset before any copying, so the countdown restarts and every
                 ' backup file made in this pass carries the same stamp in its name.
                 tmrAB.Tag = ArmyTime("")
@@ -111,7 +116,7 @@ Partial Public Class frmSettings
             Else
                 ' The label shows the minutes left. For example, with an interval of 15 and 10
                 ' minutes elapsed since the stamp, it reads "5 min".
-                lblCountDownAll.Text = (CInt(cboABMinutes.Text) - (CInt(ArmyTime("")) - CInt(tmrAB.Tag))) & " min"
+                lblCountDownAll.Text = (CInt(cboABMinutes.Text) - intElapsed) & " min"
             End If
             AutoBackup.Show()
             Me.Text = "BelsaRia's TQ Defiler.NET Settings"

@@ -24,6 +24,8 @@ Partial Public Class frmSettings
         If cboNumberBackups.Text = "" Then cboNumberBackups.SelectedIndex = 0
 
         lstBackups.Items.Clear()
+        ' Restore needs a picked backup, and the list it was picked from is gone.
+        cmdRestore.Enabled = False
         ' The timer stays off for the whole run and is switched back on only after every character
         ' succeeds.
         tmrAB.Enabled = False

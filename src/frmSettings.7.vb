@@ -27,7 +27,7 @@ Partial Public Class frmSettings
     Private Sub lstBackups_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstBackups.SelectedIndexChanged
         ' Restore is enabled only if the list holds items, so a selection change on an empty list
         ' leaves it off; this handler never disables it, which is left to the character handler
-        ' above.
+        ' above and to the backup timer and Create Backup(s), which empty the list.
         If lstBackups.Items.Count > 0 Then cmdRestore.Enabled = True
     End Sub
 
