@@ -15,6 +15,8 @@ Partial Public Class frmSettings
             Dim iSearch As Long = 0
             Dim i As Long
 
+            ' lstBackupFiles2 is Sorted, so its files come in name order, the order Windows lists a
+            ' folder in (Mono lists it unsorted); the callers delete from its front.
             lstBackupFiles2.Items.Clear()
 
             For i = 0 To (fileMap.Count - 1)
@@ -78,10 +80,11 @@ Partial Public Class frmSettings
 
             ' Only full paths containing "player" (case-sensitive) are taken. The shown name drops
             ' "player " and ".chr", leaving the text that cmdRestore later reads as a
-            ' dot-separated date plus a four-digit time.
+            ' dot-separated date plus a four-digit time. The name is cut at the last "\" (Mono lists
+            ' the files with "/").
             If fileMap.Count > 0 Then
                 For i = 0 To (fileMap.Count - 1)
-                    parts = Split(fileMap.Item(i).ToString, "\")
+                    parts = Split(Replace(fileMap.Item(i).ToString, "/", "\"), "\")
                     If InStr(fileMap.Item(i).ToString, "player") > 0 Then
                         lstBackups.Items.Add(Replace(Replace(parts(UBound(parts)), "player ", ""), ".chr", ""))
                         lstBackupFiles.Items.Add(fileMap.Item(i).ToString)
@@ -91,9 +94,10 @@ Partial Public Class frmSettings
                 Next
             End If
 
-            ' Trims from the front of the lists, i.e. the first files GetFiles returned. With 7
-            ' backups and a limit of 5, the loop runs twice, deleting the first two files and
-            ' their list rows. Both lists lose index 0 together so they stay paired.
+            ' Trims from the front of the lists, i.e. the first files by name (both lists are
+            ' Sorted, the order Windows lists a folder in; Mono lists it unsorted). With 7 backups
+            ' and a limit of 5, the loop runs twice, deleting the first two files and their list
+            ' rows. Both lists lose index 0 together so they stay paired.
             If iSearch > CDbl(cboNumberBackups.Text) Then
                 For i = 1 To iSearch - CShort(cboNumberBackups.Text)
                     If Exists(CStr(lstBackupFiles.Items.Item(0))) Then Kill(CStr(lstBackupFiles.Items.Item(0)))
@@ -147,6 +151,8 @@ Partial Public Class frmSettings
             cboExplicitMinutes.Enabled = False
             lblExplicitMinutes.Enabled = False
             cboExplicitCharacter.Items.Clear()
+            ' The folders go with the names, so the next switch-on lists both afresh, index for index.
+            lstExplicitDirs.Items.Clear()
         End If
 
         If tmrExplicit.Enabled = True Then

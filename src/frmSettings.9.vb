@@ -68,9 +68,9 @@ Partial Public Class frmSettings
                     ' Each subfolder here is one earlier backup of this character.
                     colSubDirs = GetDirectories(strPath & SplitTemp(UBound(SplitTemp, 1)))
                     lstExplicitTemp.Items.Clear()
-                    ' With exactly two backups present, the first folder GetDirectories returned
-                    ' is deleted, so after the new copy there are again two. With any other count,
-                    ' nothing is deleted.
+                    ' With exactly two backups present, the first folder by name (lstExplicitTemp is
+                    ' Sorted, as Windows lists a folder; Mono lists it unsorted) is deleted, so after
+                    ' the new copy there are again two. With any other count, nothing is deleted.
                     If colSubDirs.Count = 2 Then
                         'Intended for 1 save, only 1 backup per character for explicit mode
                         For i As Int16 = 0 To colSubDirs.Count - 1

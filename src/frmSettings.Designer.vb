@@ -607,6 +607,7 @@ Partial Class frmSettings
         Me.lstExplicitTemp.Location = New System.Drawing.Point(439, 122)
         Me.lstExplicitTemp.Name = "lstExplicitTemp"
         Me.lstExplicitTemp.Size = New System.Drawing.Size(99, 17)
+        Me.lstExplicitTemp.Sorted = True
         Me.lstExplicitTemp.TabIndex = 22
         Me.lstExplicitTemp.Visible = False
         '
@@ -676,6 +677,7 @@ Partial Class frmSettings
         Me.lstBackupFiles2.Location = New System.Drawing.Point(141, 122)
         Me.lstBackupFiles2.Name = "lstBackupFiles2"
         Me.lstBackupFiles2.Size = New System.Drawing.Size(99, 17)
+        Me.lstBackupFiles2.Sorted = True
         Me.lstBackupFiles2.TabIndex = 15
         Me.lstBackupFiles2.Visible = False
         '
@@ -685,6 +687,7 @@ Partial Class frmSettings
         Me.lstBackupFiles.Location = New System.Drawing.Point(141, 136)
         Me.lstBackupFiles.Name = "lstBackupFiles"
         Me.lstBackupFiles.Size = New System.Drawing.Size(99, 17)
+        Me.lstBackupFiles.Sorted = True
         Me.lstBackupFiles.TabIndex = 14
         Me.lstBackupFiles.Visible = False
         '
@@ -703,6 +706,7 @@ Partial Class frmSettings
         Me.lstBackups.Location = New System.Drawing.Point(141, 169)
         Me.lstBackups.Name = "lstBackups"
         Me.lstBackups.Size = New System.Drawing.Size(101, 108)
+        Me.lstBackups.Sorted = True
         Me.lstBackups.TabIndex = 12
         '
         'lblBackups
