@@ -254,6 +254,10 @@ Partial Public Class frmSettings
                                 End If
 
                             Case "[enableem]"
+                                ' Explicit mode picks from the main window's character list, which
+                                ' tmrFixMe has not filled yet at start-up, so it is scanned here
+                                ' first from the save paths read above.
+                                If strValues(1) = True Then ScanDirs(frmMain.TQChar.TQCharPath, frmMain.TQChar.ITCharPath, "Main", "User", frmMain.lstCharList, frmMain.lstCharFiles)
                                 chkExplicitMode.Checked = strValues(1)
 
                                 ' Assigning False to a box that is already unchecked raises no
