@@ -403,6 +403,61 @@ Partial Public Class frmMain
         MsgBox("This program's primary means of fixing characters after they have been corrupted or edited for Titan Quest, the 'Patch Game' feature works by patching the game's memory and blocking its ability to authenticate changes made to character files as well as the CD-Keys linked to them, allowing you to enter the game and resave the character with the newly made changes or new CD-Key linked.  To use it, simply run the game and stop at the main menu, after the game is running alt-tab back to this program and click 'Patch Game' and you're done!  Any changes you make to characters will not be recognized by the game.  (Make sure you are patching the correct version of Titan Quest.)  This is only a temporary patch to the memory, not to the files themselves, so if you close Titan Quest you will need to patch it again if you make changes after closing the game.  Also, to save changes to your characters, you must enter the game with them so the game resaves them." & vbNewLine & vbNewLine & "NOTE: This feature is not used for Immortal Throne!", MsgBoxStyle.Information, "Patch Game Information")
     End Sub
 
+    ''' <summary>
+    ''' Patch Game, as lblPatchGameInformation_Click describes it: a patch of the running base game's
+    ''' memory with the five bytes the file patch (frmMods.chkSSPermanentPatchGame_MouseUp) writes.
+    ''' </summary>
+    Private Sub cmdPatchGame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPatchGame.Click
+        MsgBox(PatchGameMemory(), MsgBoxStyle.Information, "Patch Game")
+    End Sub
+
+    ''' <summary>
+    ''' Finds the game's window and process, checks the bytes at the executable's patch positions
+    ''' in its memory as the file patch checks them in the file, writes the patched bytes, and
+    ''' returns what happened.
+    ''' </summary>
+    Public Function PatchGameMemory() As String
+        Dim intPositions() As Integer = {&H3CB1, &H85C6, &H85C7, &H85C8, &H85CB}
+        Dim bytPatch() As Byte = {&H0, &HE9, &H7D, &H0, &H90}
+        Dim hWnd, intPID, hProcess, intDone As Integer
+        Dim shtState As Short
+
+        If TQChar.IT Then Return "This feature is not used for Immortal Throne!"
+        Select Case TQChar.Version
+            Case "1.30", "1.20"
+            Case "1.15", "1.11", "1.08", "1.01"
+                Return "Version " & TQChar.Version & " of Titan Quest cannot be patched by this feature!"
+            Case Else
+                Return "Your game version is unknown, cannot continue!"
+        End Select
+
+        hWnd = FindWindow("Titan Quest", "Titan Quest")
+        If hWnd = 0 Then Return "Titan Quest is not running, please start the game, stop at its main menu and click 'Patch Game' again."
+
+        Dim strExe As String = strGameDir & "\Titan Quest.exe"
+        If Not Exists(strExe) Then strExe = strGameDir & "\Titan QuestD.exe"
+        If Not Exists(strExe) Then Return "The game's executable was not found in the game directory, cannot continue!"
+        Dim bytExe() As Byte = IO.File.ReadAllBytes(CleanStr(strExe))
+
+        GetWindowThreadProcessId(hWnd, intPID)
+        ' Read, write and operation access to the process's memory.
+        hProcess = OpenProcess(&H38, 0, intPID)
+        If hProcess = 0 Then Return "The game's process could not be opened, cannot continue!"
+        Try
+            ' The same two states as the file patch: the Int16 at the first position ends &HB304 in
+            ' the original game and &HB300 once patched.
+            ReadProcessMemory(hProcess, GameAddress(bytExe, intPositions(0)), shtState, 2, intDone)
+            If shtState = -19712 Then Return "Titan Quest is already patched."
+            If shtState <> -19708 Then Return "Memory check failed, bytes do not match the game version, cancelling operation!"
+            For i As Integer = 0 To 4
+                WriteProcessMemory(hProcess, GameAddress(bytExe, intPositions(i)), bytPatch(i), 1, intDone)
+            Next
+        Finally
+            CloseHandle(hProcess)
+        End Try
+        Return "Titan Quest has been patched!  Changes made to characters and CD-Keys will not be checked until the game is closed."
+    End Function
+
     Private Sub lblFixAllInformation_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles lblFixAllInformation.Click
         MsgBox("This program's primary means of fixing caravan files, the 'Fix All Caravan Files' will check every caravan file of every character to make sure the correct path is entered, fix it if it isn't, and recalculate the integrity check so the game does not wipe the file out.  It also checks the same criteria for the shared caravan storage.  This is extremely useful if you have reinstalled a new OS or even an old OS with a new username, or moved the character from another computer.  You do not have to use this feature after renaming or copying characters as the Defiler does this automatically.", MsgBoxStyle.Information, "Fix All Caravan Files Information")

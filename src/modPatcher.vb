@@ -233,4 +233,23 @@ Module modPatcher
             IsEnabled = -1
         End Try
     End Function
+
+    ''' <summary>
+    ''' The address at which the loaded game holds the byte at a 1-based file position of its
+    ''' executable (bytExe), through the image base and the section table of the file's PE headers;
+    ''' 0 when no section holds that position.
+    ''' </summary>
+    Public Function GameAddress(ByVal bytExe() As Byte, ByVal intPosition As Integer) As Integer
+        Dim intPE As Integer = BitConverter.ToInt32(bytExe, &H3C)
+        Dim intOptional As Integer = intPE + 24
+        Dim intSection As Integer = intOptional + BitConverter.ToUInt16(bytExe, intPE + 20)
+        For i As Integer = 1 To BitConverter.ToUInt16(bytExe, intPE + 6)
+            Dim intRaw As Integer = BitConverter.ToInt32(bytExe, intSection + 20)
+            If intPosition - 1 >= intRaw And intPosition - 1 < intRaw + BitConverter.ToInt32(bytExe, intSection + 16) Then
+                Return BitConverter.ToInt32(bytExe, intOptional + 28) + BitConverter.ToInt32(bytExe, intSection + 12) + intPosition - 1 - intRaw
+            End If
+            intSection += 40
+        Next
+        Return 0
+    End Function
 End Module
