@@ -41,11 +41,11 @@ Partial Public Class frmMods
     ''' CheckedChanged handlers act only when blnClearing is set and the box has just become
     ''' unchecked. That sends a programmatic uncheck through the same MouseUp code a click uses.
     ''' </summary>
-    Private Sub chkITDortadorRelicsInUniques_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsInUniques.CheckedChanged
+    Private Sub chkITDortadorRelicsInUniques_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsInUniques.CheckedChanged, chkITBmanRelicsInUniques.CheckedChanged
         If blnClearing And sender.Checked = False Then chkITDortadorRelicsInUniques_MouseUp(Nothing, Nothing)
     End Sub
 
-    Private Sub chkITDortadorRelicsInUniques_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInUniques.MouseUp
+    Private Sub chkITDortadorRelicsInUniques_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInUniques.MouseUp, chkITBmanRelicsInUniques.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -68,7 +68,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorShowDamage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorShowDamage.CheckedChanged
+    Private Sub chkITDortadorShowDamage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorShowDamage.CheckedChanged, chkITBmanShowDamage.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorShowDamage_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -76,7 +76,7 @@ Partial Public Class frmMods
     ''' There are three sites: six bytes at &amp;H38EAB and single bytes at &amp;H38EEA and
     ''' &amp;H38F3B. Patcher's result also drives the link with the pet damage mod below.
     ''' </summary>
-    Private Sub chkITDortadorShowDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowDamage.MouseUp
+    Private Sub chkITDortadorShowDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowDamage.MouseUp, chkITBmanShowDamage.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -116,21 +116,22 @@ Partial Public Class frmMods
                     ' When this mod is switched off while pet damage is checked, the pet damage
                     ' box is unchecked and its MouseUp runs, so its bytes go through Patcher too.
                     ' That handler calls back here only on a result of 1 with this box unchecked.
-                    If chkITDortadorShowPetDamage.Checked = True Then
+                    If chkITBmanShowPetDamage.Checked = True Then
                         MsgBox("Dortador's 'Show Pet Damage' mod was active, the mod you disabled must be active in order for it to work.  Disabling Dortador's 'Show Pet Damage' mod for you.", MsgBoxStyle.Information, "Mod Requirements")
                         ' Setting Checked raises the pet damage box's CheckedChanged, which
                         ' patches only while blnClearing is set. Outside clearing, the explicit
-                        ' MouseUp call on the next line does the patching.
-                        chkITDortadorShowPetDamage.Checked = False
+                        ' MouseUp call on the next line does the patching, so the pet damage bytes
+                        ' are switched once either way.
+                        chkITBmanShowPetDamage.Checked = False
                         ' e is passed straight through and is Nothing when this handler was itself
                         ' entered from CheckedChanged.
-                        chkITDortadorShowPetDamage_MouseUp(Me, e)
+                        If Not blnClearing Then chkITDortadorShowPetDamage_MouseUp(Me, e)
                     End If
             End Select
         End If
     End Sub
 
-    Private Sub chkITDortadorShowPetDamage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorShowPetDamage.CheckedChanged
+    Private Sub chkITDortadorShowPetDamage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorShowPetDamage.CheckedChanged, chkITBmanShowPetDamage.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorShowPetDamage_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -139,7 +140,7 @@ Partial Public Class frmMods
     ''' 'Show All Damage' mod, so a result of 1 with the damage box unchecked turns that box on and
     ''' runs its patch as well.
     ''' </summary>
-    Private Sub chkITDortadorShowPetDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowPetDamage.MouseUp
+    Private Sub chkITDortadorShowPetDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowPetDamage.MouseUp, chkITBmanShowPetDamage.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -159,9 +160,9 @@ Partial Public Class frmMods
         ' Only a result of 1 triggers the dependency; any other result leaves the damage box
         ' untouched.
         If blnMod = 1 Then
-            If chkITDortadorShowDamage.Checked = False Then
+            If chkITBmanShowDamage.Checked = False Then
                 MsgBox("In order for this mod to work, you must have the 'Show Criticals' option in-game enabled, and have Dortador's 'Show All Damage' mod enabled.  Dortador's 'Show All Damage' mod will now be activated for you.", MsgBoxStyle.Information, "Mod Requirements")
-                chkITDortadorShowDamage.Checked = True
+                chkITBmanShowDamage.Checked = True
                 ' The damage handler then gets its own result and shows its in-game option
                 ' reminder on 1. So enabling pet damage here can show two messages in a row.
                 chkITDortadorShowDamage_MouseUp(Me, e)
@@ -169,7 +170,7 @@ Partial Public Class frmMods
         End If
     End Sub
 
-    Private Sub chkITDortadorRelicsInAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsInAll.CheckedChanged
+    Private Sub chkITDortadorRelicsInAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsInAll.CheckedChanged, chkITBmanRelicsInAll.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRelicsInAll_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -178,7 +179,7 @@ Partial Public Class frmMods
     ''' second starts at &amp;HAA723, so they do not overlap. The check and patch stay equal in
     ''' length at each index: three bytes at the first site, two at the second.
     ''' </summary>
-    Private Sub chkITDortadorRelicsInAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInAll.MouseUp
+    Private Sub chkITDortadorRelicsInAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInAll.MouseUp, chkITBmanRelicsInAll.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -199,14 +200,14 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorRelicsAreRelative_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsAreRelative.CheckedChanged
+    Private Sub chkITDortadorRelicsAreRelative_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRelicsAreRelative.CheckedChanged, chkITBmanRelicsAreRelative.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRelicsAreRelative_MouseUp(Nothing, Nothing)
     End Sub
 
     ''' <summary>
     ''' One two-byte site at &amp;HAA52E, with a check and patch of equal length.
     ''' </summary>
-    Private Sub chkITDortadorRelicsAreRelative_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsAreRelative.MouseUp
+    Private Sub chkITDortadorRelicsAreRelative_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsAreRelative.MouseUp, chkITBmanRelicsAreRelative.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -224,7 +225,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorFlyingBodies_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorFlyingBodies.CheckedChanged
+    Private Sub chkITDortadorFlyingBodies_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorFlyingBodies.CheckedChanged, chkITBmanFlyingBodies.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorFlyingBodies_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -232,7 +233,7 @@ Partial Public Class frmMods
     ''' One three-byte site at &amp;H38C44. Two different expected sequences are tried before the
     ''' same patch is written.
     ''' </summary>
-    Private Sub chkITDortadorFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorFlyingBodies.MouseUp
+    Private Sub chkITDortadorFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorFlyingBodies.MouseUp, chkITBmanFlyingBodies.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -256,7 +257,7 @@ Partial Public Class frmMods
         End If
     End Sub
 
-    Private Sub chkITDortadorRockinCriticals_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRockinCriticals.CheckedChanged
+    Private Sub chkITDortadorRockinCriticals_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRockinCriticals.CheckedChanged, chkITBmanRockinCriticals.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRockinCriticals_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -264,7 +265,7 @@ Partial Public Class frmMods
     ''' There are three sites: a long block at &amp;H4F419, six bytes at &amp;H38F2F, and 14 bytes
     ''' at &amp;H2E5A20.
     ''' </summary>
-    Private Sub chkITDortadorRockinCriticals_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRockinCriticals.MouseUp
+    Private Sub chkITDortadorRockinCriticals_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRockinCriticals.MouseUp, chkITBmanRockinCriticals.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -293,7 +294,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorNoArtifactIngredients_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorNoArtifactIngredients.CheckedChanged
+    Private Sub chkITDortadorNoArtifactIngredients_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorNoArtifactIngredients.CheckedChanged, chkITBmanNoArtifactIngredients.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorNoArtifactIngredients_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -301,7 +302,7 @@ Partial Public Class frmMods
     ''' One long site at &amp;H187E40. The patch has exactly the check's length and differs from it
     ''' only where single bytes 33, 32 or 31 become 39.
     ''' </summary>
-    Private Sub chkITDortadorNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorNoArtifactIngredients.MouseUp
+    Private Sub chkITDortadorNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorNoArtifactIngredients.MouseUp, chkITBmanNoArtifactIngredients.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -319,7 +320,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorRemoveCommonItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRemoveCommonItems.CheckedChanged
+    Private Sub chkITDortadorRemoveCommonItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRemoveCommonItems.CheckedChanged, chkITBmanRemoveCommonItems.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRemoveCommonItems_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -327,7 +328,7 @@ Partial Public Class frmMods
     ''' There are three sites: six bytes at &amp;HAF422, 26 bytes at &amp;H4F48E, and two bytes at
     ''' &amp;H2E5A30.
     ''' </summary>
-    Private Sub chkITDortadorRemoveCommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveCommonItems.MouseUp
+    Private Sub chkITDortadorRemoveCommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveCommonItems.MouseUp, chkITBmanRemoveCommonItems.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -354,14 +355,14 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorRemoveBrokenItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRemoveBrokenItems.CheckedChanged
+    Private Sub chkITDortadorRemoveBrokenItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRemoveBrokenItems.CheckedChanged, chkITBmanRemoveBrokenItems.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRemoveBrokenItems_MouseUp(Nothing, Nothing)
     End Sub
 
     ''' <summary>
     ''' One two-byte site at &amp;HE18D, where "7408" is checked and "9090" written.
     ''' </summary>
-    Private Sub chkITDortadorRemoveBrokenItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveBrokenItems.MouseUp
+    Private Sub chkITDortadorRemoveBrokenItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveBrokenItems.MouseUp, chkITBmanRemoveBrokenItems.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -379,7 +380,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorRemoveUncommonItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITDortadorRemoveUncommonItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorRemoveUncommonItems.CheckedChanged, chkITBmanRemoveUncommonItems.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorRemoveUncommonItems_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -387,7 +388,7 @@ Partial Public Class frmMods
     ''' There are three sites: five bytes at &amp;HAFF0C, a long block at &amp;H2C6E, and eight
     ''' bytes at &amp;H2E1144.
     ''' </summary>
-    Private Sub chkITDortadorRemoveUncommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub chkITDortadorRemoveUncommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveUncommonItems.MouseUp, chkITBmanRemoveUncommonItems.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -414,7 +415,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
     End Sub
 
-    Private Sub chkITDortadorUniqueChanceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITDortadorUniqueChanceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorUniqueChanceMultiplier.CheckedChanged, chkITBmanUniqueChanceMultiplier.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorUniqueChanceMultiplier_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -423,7 +424,7 @@ Partial Public Class frmMods
     ''' box is checked, or 1 when it is unchecked. It then builds a three-entry fill array next to
     ''' the usual offset, check and patch arrays and hands all four to Patcher.
     ''' </summary>
-    Private Sub chkITDortadorUniqueChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub chkITDortadorUniqueChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorUniqueChanceMultiplier.MouseUp, chkITBmanUniqueChanceMultiplier.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -442,7 +443,7 @@ Partial Public Class frmMods
 
         ' Prompt for a multiplier value.
         Dim sInput As String
-        If chkITDortadorUniqueChanceMultiplier.Checked Then
+        If chkITBmanUniqueChanceMultiplier.Checked Then
             ' IsNumeric accepts decimals, which CInt rounds half to even before the range checks.
             ' For example, "1.5" becomes 2 and is accepted, "2.5" becomes 2, and "30000.5" becomes
             ' 30000.
@@ -452,25 +453,25 @@ Partial Public Class frmMods
                 ' Unchecking raises CheckedChanged, which patches only while blnClearing is set.
                 ' So a cancelled prompt normally returns without writing anything, and each
                 ' rejection below behaves the same way.
-                chkITDortadorUniqueChanceMultiplier.Checked = False
+                chkITBmanUniqueChanceMultiplier.Checked = False
                 Exit Sub
             End If
             ' If the value entered is not numerical, reject the input.
             If IsNumeric(sInput) = False Then
                 MsgBox("Input must be a valid number!")
-                chkITDortadorUniqueChanceMultiplier.Checked = False
+                chkITBmanUniqueChanceMultiplier.Checked = False
                 Exit Sub
             End If
             ' If the value is too low, reject the input.
             If CInt(sInput) < 2 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be less than 2!", MsgBoxStyle.Exclamation, "Error!")
-                chkITDortadorUniqueChanceMultiplier.Checked = False
+                chkITBmanUniqueChanceMultiplier.Checked = False
                 Exit Sub
             End If
             ' If the value is too high, reject the input.
             If CInt(sInput) > 30000 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be greater than 30,000!", MsgBoxStyle.Exclamation, "Error!")
-                chkITDortadorUniqueChanceMultiplier.Checked = False
+                chkITBmanUniqueChanceMultiplier.Checked = False
                 Exit Sub
             End If
         Else
@@ -500,7 +501,7 @@ Partial Public Class frmMods
         Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch, strFill)
     End Sub
 
-    Private Sub chkITDortadorShowItemsToggle_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITDortadorShowItemsToggle_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITDortadorShowItemsToggle.CheckedChanged, chkITBmanShowItemsToggle.CheckedChanged
         If blnClearing And sender.checked = False Then chkITDortadorShowItemsToggle_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -508,7 +509,7 @@ Partial Public Class frmMods
     ''' One site at &amp;HB8D10 in Tqit.exe rather than Game.dll. The check and patch are both 41
     ''' bytes and share their first six bytes.
     ''' </summary>
-    Private Sub chkITDortadorShowItemsToggle_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub chkITDortadorShowItemsToggle_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowItemsToggle.MouseUp, chkITBmanShowItemsToggle.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -530,14 +531,14 @@ Partial Public Class frmMods
 
     #Region "Initial Tab - Super Secret Cheats"
 
-    Private Sub chkITSSDisableZeusSpeech_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITSSDisableZeusSpeech_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSDisableZeusSpeech.CheckedChanged
         If blnClearing And sender.checked = False Then chkITSSDisableZeusSpeech_MouseUp(Nothing, Nothing)
     End Sub
 
     ''' <summary>
     ''' One single-byte site at &amp;H7C3F6, checking "74" and writing "EB".
     ''' </summary>
-    Private Sub chkITSSDisableZeusSpeech_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub chkITSSDisableZeusSpeech_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSDisableZeusSpeech.MouseUp
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -559,8 +560,16 @@ Partial Public Class frmMods
     ''' Same clearing rule as the other boxes: an uncheck while blnClearing is set runs
     ''' chkITSSRemoveDeathPenalty_MouseUp with Nothing arguments.
     ''' </summary>
-    Private Sub chkITSSRemoveDeathPenalty_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITSSRemoveDeathPenalty_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSRemoveDeathPenalty.CheckedChanged
         If blnClearing And sender.checked = False Then chkITSSRemoveDeathPenalty_MouseUp(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The three bytes at &amp;H8E81C that CheckITMods reads (D91C24 without the mod, 909090 with
+    ''' it), through ITPatch.
+    ''' </summary>
+    Private Sub chkITSSRemoveDeathPenalty_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveDeathPenalty.MouseUp
+        ITPatch("Game.dll", "&H8E81C", "D91C24", "909090")
     End Sub
 
     #End Region

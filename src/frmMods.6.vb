@@ -171,11 +171,11 @@ Partial Public Class frmMods
                     ' The pet damage tweak relies on this one. When this tweak is removed while
                     ' that box is still checked, the box is cleared first so its state reads
                     ' unchecked, and then its own routine is run with Me as sender to undo that
-                    ' patch as well.
+                    ' patch as well; while clearing, unchecking the box has already run it.
                     If chkBmanShowPetDamage.Checked = True Then
                         MsgBox("Zed's 'Show Pet Damage' mod was active, the mod you disabled must be active in order for it to work.  Disabling Zed's 'Show Pet Damage' mod for you.", MsgBoxStyle.Information, "Mod Requirements")
                         chkBmanShowPetDamage.Checked = False
-                        chkBmanShowPetDamage_MouseUp(Me, e)
+                        If Not blnClearing Then chkBmanShowPetDamage_MouseUp(Me, e)
                     End If
             End Select
         End If

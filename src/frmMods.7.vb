@@ -5,7 +5,7 @@ Partial Public Class frmMods
     ''' Runs on a mouse click rather than on CheckedChanged, so only a user click or an explicit
     ''' call applies this patch; it also pulls in the required show-damage mod when needed.
     ''' </summary>
-    Private Sub chkDortadorShowPetDamage_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkDortadorShowPetDamage.MouseUp
+    Private Sub chkBmanShowPetDamage_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanShowPetDamage.MouseUp, chkDortadorShowPetDamage.MouseUp
         ' Offset, expected bytes and replacement bytes are parallel arrays matched by index; here
         ' every array holds a single entry at index 0.
         Dim strOffset(0) As String
@@ -43,12 +43,12 @@ Partial Public Class frmMods
         ' Only a Patcher result of 1 leads to the dependency check; any other result leaves the
         ' show-damage box alone.
         If strTmpLog2 = 1 Then
-            If chkDortadorShowDamage.Checked = False Then
+            If chkBmanShowDamage.Checked = False Then
                 MsgBox("In order for this mod to work, you must have the 'Show Criticals' option in-game enabled, and have Dortador's 'Show All Damage' mod enabled.  Dortador's 'Show All Damage' mod will now be activated for you.", MsgBoxStyle.Information, "Mod Requirements")
                 ' Checking the box does not apply that mod by itself, so its MouseUp handler is
                 ' called next with the same mouse arguments to patch it in.
-                chkDortadorShowDamage.Checked = True
-                chkDortadorShowDamage_MouseUp(Me, e)
+                chkBmanShowDamage.Checked = True
+                chkBmanShowDamage_MouseUp(Me, e)
             End If
         End If
     End Sub
@@ -140,12 +140,21 @@ Partial Public Class frmMods
         Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
     End Sub
 
-    Private Sub chkDortadorFlyingBodies_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDortadorFlyingBodies.CheckedChanged
+    ''' <summary>
+    ''' The flying-bodies pair serves every base-game mod for which the code holds no bytes in any
+    ''' version (flying bodies, rockin criticals, the BelsaRia mods without bytes, freeze time and
+    ''' the Raven experience, stat and skill mods); CheckTQMods keeps their boxes disabled.
+    ''' </summary>
+    Private Sub chkDortadorFlyingBodies_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDortadorFlyingBodies.CheckedChanged, chkBmanFlyingBodies.CheckedChanged, chkBmanRockinCriticals.CheckedChanged, chkSSIgnoreItemRequirements.CheckedChanged, chkSSMoneyNeverGoesDown.CheckedChanged, chkSSRemoveDeathPenalty.CheckedChanged, chkSSRemoveSkillCooldown.CheckedChanged, chkSSUndoMasteryAnytime.CheckedChanged, chkSSUnlimitedEnergyPlayerMonsters.CheckedChanged, chkSSUnlimitedHealthPlayerMonsters.CheckedChanged, chkMaxSoundFreezeTime.CheckedChanged, chkRavenExperienceMultiplier.CheckedChanged, chkRavenStatsPerLevel.CheckedChanged, chkRavenSkillsPerLevel.CheckedChanged
         ' Same clearing rule as the other mods: the flying-bodies MouseUp routine runs only when
         ' clearing and the box has become unchecked.
         If blnClearing = True And sender.checked = False Then
             chkDortadorFlyingBodies_MouseUp(Nothing, Nothing)
         End If
+    End Sub
+
+    Private Sub chkDortadorFlyingBodies_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkDortadorFlyingBodies.MouseUp, chkBmanFlyingBodies.MouseUp, chkBmanRockinCriticals.MouseUp, chkSSIgnoreItemRequirements.MouseUp, chkSSMoneyNeverGoesDown.MouseUp, chkSSRemoveDeathPenalty.MouseUp, chkSSRemoveSkillCooldown.MouseUp, chkSSUndoMasteryAnytime.MouseUp, chkSSUnlimitedEnergyPlayerMonsters.MouseUp, chkSSUnlimitedHealthPlayerMonsters.MouseUp, chkMaxSoundFreezeTime.MouseUp, chkRavenExperienceMultiplier.MouseUp, chkRavenStatsPerLevel.MouseUp, chkRavenSkillsPerLevel.MouseUp
+        MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation, "Error!")
     End Sub
 
 End Class

@@ -123,12 +123,17 @@ Partial Public Class frmMods
         End If
     End Sub
 
+    Private Sub chkRavenChanceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRavenChanceMultiplier.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkRavenChanceMultiplier_MouseUp(Nothing, Nothing)
+    End Sub
+
     ''' <summary>
-    ''' sender.checked is late-bound. Passing Nothing as sender tells the MouseUp handler to skip
-    ''' its prompt and reuse the stored Tag.
+    ''' sender.checked is late-bound. The box is passed on as sender, so the unchecked box takes the
+    ''' click path of the MouseUp handler (no prompt, the files restored once both Raven boxes are
+    ''' clear); Nothing would take its old-mod update path, which always writes the code.
     ''' </summary>
     Private Sub chkRavenChestItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRavenChestItems.CheckedChanged
-        If blnClearing = True And sender.checked = False Then Call chkRavenChestItems_MouseUp(Nothing, Nothing)
+        If blnClearing = True And sender.checked = False Then Call chkRavenChestItems_MouseUp(sender, Nothing)
     End Sub
 
     ''' <summary>
@@ -244,6 +249,119 @@ Partial Public Class frmMods
             MsgBox("Old version of [Corvin's Unique Chance Multiplier/Increase Chest Items] mod was detected, update with new code complete.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Old Mod Detected")
         End If
     End Sub
+
+    Private Sub chkITRavenChanceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITRavenChanceMultiplier.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITRavenChanceMultiplier_MouseUp(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The expansion's chance multiplier, as chkRavenChanceMultiplier_MouseUp: a checked box asks
+    ''' the multiplier (2 to 50) and keeps it in Tag, an unchecked one writes 1; ITRavenPatch writes
+    ''' it with the chest items' count, and removes the code once both boxes are clear.
+    ''' </summary>
+    Private Sub chkITRavenChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenChanceMultiplier.MouseUp
+        Dim modifier As String = "1"
+        If frmMain.TQChar.ITVersion <> "1.10" Then
+            MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
+            Exit Sub
+        End If
+        tmrRefresh.Enabled = False
+        If chkITRavenChanceMultiplier.Checked = True Then
+            modifier = InputBox("Please enter the unique chance multiplier below (2 to 50 are the only allowed values, a range of 2 to 5 is recommended):", "IT Unique Chance Multiplier (Chests)")
+            If Not ITRavenValue(chkITRavenChanceMultiplier, modifier, 2, 50) Then Exit Sub
+            chkITRavenChanceMultiplier.Tag = modifier
+        End If
+        ITRavenPatch(CInt(chkITRavenChestItems.Tag), CInt(modifier), chkITRavenChanceMultiplier.Checked Or chkITRavenChestItems.Checked)
+    End Sub
+
+    ''' <summary>
+    ''' As for the base game, the box is passed on so that clearing takes the click path.
+    ''' </summary>
+    Private Sub chkITRavenChestItems_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITRavenChestItems.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITRavenChestItems_MouseUp(sender, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The expansion's chest items, as chkRavenChestItems_MouseUp: a click on a checked box asks
+    ''' the count (1 to 50), an unchecked box writes 0. With Nothing as sender (CheckITMods, on
+    ''' finding an old version of the code) the count in Tag is written with the new code and the
+    ''' update is reported.
+    ''' </summary>
+    Public Sub chkITRavenChestItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenChestItems.MouseUp
+        Dim modifier As String = "0"
+        If frmMain.TQChar.ITVersion <> "1.10" Then
+            MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
+            Exit Sub
+        End If
+        tmrRefresh.Enabled = False
+        If chkITRavenChestItems.Checked = True Then
+            If Not sender Is Nothing Then
+                modifier = InputBox("Please enter the increase in chest items below (1 to 50 are the only allowed values, a range of 1 to 5 is recommended):", "IT Increase Chest Items")
+                If Not ITRavenValue(chkITRavenChestItems, modifier, 1, 50) Then Exit Sub
+                If CInt(modifier) > 10 Then
+                    MsgBox("You have chosen to increase the number of items generated from a chest.  Please make sure that your computer can handle this increase in item generation, if you set this too high and kill Typhon for example, you may cause slowdown from the massive amount of calculation the game uses to generate all of the items that will drop from his essence.  Keep this in mind.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Fair Warning!")
+                End If
+            Else
+                modifier = chkITRavenChestItems.Tag
+            End If
+            chkITRavenChestItems.Tag = modifier
+        End If
+        If Not sender Is Nothing Then
+            ITRavenPatch(CInt(modifier), CInt(chkITRavenChanceMultiplier.Tag), chkITRavenChestItems.Checked Or chkITRavenChanceMultiplier.Checked)
+        Else
+            ITRavenPatch(CInt(modifier), CInt(chkITRavenChanceMultiplier.Tag), True)
+            MsgBox("Old version of [Corvin's Unique Chance Multiplier/Increase Chest Items] mod was detected, update with new code complete.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Old Mod Detected")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes (blnOn) or removes the Raven code of the base-game handlers above in the expansion's
+    ''' Game.dll, as the block at &amp;H14D36C whose item count (+2), multiplier (+16) and divisor 77
+    ''' (+37) CheckITMods reads. The count also goes to +11, the multiplier as (x - 1) * 77. The code
+    ''' holds no call sites for the expansion, so the block alone is written.
+    ''' </summary>
+    Private Sub ITRavenPatch(ByVal intItems As Integer, ByVal intMultiplier As Integer, ByVal blnOn As Boolean)
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {"&H14D36C"}, New String() {New String("0"c, 190)}, _
+                     New String() {"83C0008945688B457083C000518BC8B800000000F7E103C159894570" & "C38B45F850535152B94D0000008B55703BD17C24294D7083C00C408A10B32E38D3740AB35C38D375F18BC8EBED418A11B05583457001EB04B0018AD038D05A595B58C3"}, _
+                     New String() {"&H14D36E", CByte(intItems), "1", "&H14D377", CByte(intItems), "1", "&H14D37C", CLng((intMultiplier - 1) * 77), "2"}, If(blnOn, 0, 1), False)
+    End Sub
+
+    Private Sub chkITRavenExperienceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITRavenExperienceMultiplier.CheckedChanged, chkITRavenStatsPerLevel.CheckedChanged, chkITRavenSkillsPerLevel.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITRavenExperienceMultiplier_MouseUp(sender, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The expansion's experience multiplier, stat points and skill points per level: one value
+    ''' byte each, at the offset CheckITMods reads (0 without the mod, 1 to 250 with it). A checked
+    ''' box asks the value and writes it, an unchecked one writes 0.
+    ''' </summary>
+    Private Sub chkITRavenExperienceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenExperienceMultiplier.MouseUp, chkITRavenStatsPerLevel.MouseUp, chkITRavenSkillsPerLevel.MouseUp
+        Dim chk As CheckBox = sender, modifier As String = "1"
+        Dim intMod As Integer = Array.IndexOf(New CheckBox() {chkITRavenExperienceMultiplier, chkITRavenStatsPerLevel, chkITRavenSkillsPerLevel}, chk)
+        If frmMain.TQChar.ITVersion <> "1.10" Then
+            MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
+            Exit Sub
+        End If
+        tmrRefresh.Enabled = False
+        If chk.Checked = True Then
+            modifier = InputBox("Please enter the " & Choose(intMod + 1, "experience multiplier", "stat points gained per level", "skill points gained per level") & " below (1 to 250 are the only allowed values):", "IT " & chk.Text)
+            If Not ITRavenValue(chk, modifier, 1, 250) Then Exit Sub
+        End If
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {Choose(intMod + 1, "&H14D2FF", "&H14D331", "&H14D361")}, New String() {"00"}, New String() {Hex(CInt(modifier)).PadLeft(2, "0"c)}, Nothing, If(chk.Checked, 0, 1), False)
+    End Sub
+
+    ''' <summary>
+    ''' True when strValue, entered for the IT Raven box chk, is a number from intMin to intMax. Else
+    ''' (with a message unless the prompt was cancelled) the box is unchecked and the refresh timer
+    ''' restarted, and the handler stops.
+    ''' </summary>
+    Private Function ITRavenValue(ByVal chk As CheckBox, ByVal strValue As String, ByVal intMin As Integer, ByVal intMax As Integer) As Boolean
+        If IsNumeric(strValue) AndAlso CDbl(strValue) >= intMin AndAlso CDbl(strValue) <= intMax Then Return True
+        If strValue <> "" Then MsgBox("Input must be a number from " & intMin & " to " & intMax & "!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
+        chk.Checked = False
+        tmrRefresh.Enabled = True
+        Return False
+    End Function
 
 #End Region
 
@@ -379,7 +497,7 @@ Partial Public Class frmMods
         MsgBox("Mod Type: DLL" & vbCrLf & "Description: Displays the anger (or ""agro"") graphs of monsters that are aware of you.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Mod Information")
     End Sub
 
-    Private Sub chkITSSIgnoreItemRequirements_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkITSSIgnoreItemRequirements_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSIgnoreItemRequirements.CheckedChanged
         If blnClearing = True And sender.checked = False Then Call chkITSSIgnoreItemRequirements_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -388,7 +506,7 @@ Partial Public Class frmMods
     ''' length as its bytes entry. Patcher receives offset, patchData and bytes in its first three
     ''' slots, followed by Nothing, mode -1 and False.
     ''' </summary>
-    Private Sub chkITSSIgnoreItemRequirements_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub chkITSSIgnoreItemRequirements_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkITSSIgnoreItemRequirements.MouseUp
         Dim offset(1) As String, patchData(1) As String, bytes(1) As String
 
         ' Only ITVersion 1.10 has addresses; every other value stops with the version message.
@@ -514,6 +632,140 @@ Partial Public Class frmMods
     ''' </summary>
     Private Sub chkITEJFuddRNGFix_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITEJFuddRNGFix.CheckedChanged
         If blnClearing = True And sender.checked = False Then chkITEJFuddRNGFix_MouseUp(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The pattern of the expansion handlers above for the mods of one site whose bytes are those
+    ''' CheckITMods reads (its absent and installed values): version 1.10 only, else the
+    ''' unsupported-version message; Patcher switches the bytes at strOffset of the game file.
+    ''' </summary>
+    Private Sub ITPatch(ByVal strFile As String, ByVal strOffset As String, ByVal strOld As String, ByVal strNew As String)
+        If frmMain.TQChar.ITVersion = "1.10" Then
+            Call Patcher(frmMain.strITGameDir & "\" & strFile, New String() {strOffset}, New String() {strOld}, New String() {strNew}, Nothing, -1, False)
+        Else
+            MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
+        End If
+    End Sub
+
+    Private Sub chkITSSRemoveSkillCooldown_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSRemoveSkillCooldown.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSRemoveSkillCooldown_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSRemoveSkillCooldown_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveSkillCooldown.MouseUp
+        ITPatch("Game.dll", "&HF9003", "E8BFF0FF", "90909090")
+    End Sub
+
+    Private Sub chkITSSMoneyNeverGoesDown_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSMoneyNeverGoesDown.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSMoneyNeverGoesDown_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSMoneyNeverGoesDown_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSMoneyNeverGoesDown.MouseUp
+        ITPatch("Game.dll", "&HC19C", "2B442404", "90909090")
+    End Sub
+
+    Private Sub chkITSSUnlimitedHealthPlayerMonsters_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSUnlimitedHealthPlayerMonsters.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSUnlimitedHealthPlayerMonsters_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSUnlimitedHealthPlayerMonsters_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUnlimitedHealthPlayerMonsters.MouseUp
+        ITPatch("Game.dll", "&H1A996", "D8642404", "90909090")
+    End Sub
+
+    Private Sub chkITSSUnlimitedEnergyPlayerMonsters_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSUnlimitedEnergyPlayerMonsters.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSUnlimitedEnergyPlayerMonsters_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSUnlimitedEnergyPlayerMonsters_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUnlimitedEnergyPlayerMonsters.MouseUp
+        ITPatch("Game.dll", "&H1A96E", "D9442404", "90909090")
+    End Sub
+
+    Private Sub chkITSSUndoMasteryAnytime_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSUndoMasteryAnytime.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSUndoMasteryAnytime_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSUndoMasteryAnytime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUndoMasteryAnytime.MouseUp
+        ITPatch("Tqit.exe", "&H93C2B", "74", "EB")
+    End Sub
+
+    Private Sub chkITSSNoArtifactIngredients_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSNoArtifactIngredients.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSNoArtifactIngredients_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSNoArtifactIngredients.MouseUp
+        ITPatch("Tqit.exe", "&H684D9", "74", "90")
+    End Sub
+
+    Private Sub chkITSSRemoveReclaimCost_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSRemoveReclaimCost.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITSSRemoveReclaimCost_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITSSRemoveReclaimCost_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveReclaimCost.MouseUp
+        ITPatch("Game.dll", "&H1151B3", "7E", "EB")
+    End Sub
+
+    Private Sub chkITNoGoldDrops_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITNoGoldDrops.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITNoGoldDrops_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITNoGoldDrops_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITNoGoldDrops.MouseUp
+        ITPatch("Game.dll", "&H8245D", "0F84", "90E9")
+    End Sub
+
+    Private Sub chkITLoSSlowCastFix_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITLoSSlowCastFix.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITLoSSlowCastFix_MouseUp(Nothing, Nothing)
+    End Sub
+
+    Private Sub chkITLoSSlowCastFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITLoSSlowCastFix.MouseUp
+        ITPatch("Game.dll", "&H188", "B04A1A", "26B031")
+    End Sub
+
+    Private Sub chkITEJFuddRNGFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITEJFuddRNGFix.MouseUp
+        ITPatch("Engine.dll", "&H17751B", "00", "CC")
+    End Sub
+
+    Private Sub chkITMaxSoundFreezeTime_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITMaxSoundFreezeTime.CheckedChanged
+        If blnClearing = True And sender.checked = False Then Call chkITMaxSoundFreezeTime_MouseUp(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Freeze time of day in the expansion's Engine.dll: the marker byte CheckITMods reads at
+    ''' &amp;HE9E2 (8B without the mod, B9 with it) and, as the mod goes in, the entered time as the
+    ''' Single it reads at &amp;HE9E3. The code holds no original bytes for the time, so removing the
+    ''' mod writes the marker back alone.
+    ''' </summary>
+    Private Sub chkITMaxSoundFreezeTime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITMaxSoundFreezeTime.MouseUp
+        Dim strTime As String = "0"
+        If frmMain.TQChar.ITVersion <> "1.10" Then
+            MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
+            Exit Sub
+        End If
+        tmrRefresh.Enabled = False
+        If chkITMaxSoundFreezeTime.Checked = True Then
+            strTime = InputBox("Please enter the time of day to freeze below:", "IT Freeze Time Of Day")
+            If IsNumeric(strTime) = False Then
+                If strTime <> "" Then MsgBox("Input must be a valid number!")
+                chkITMaxSoundFreezeTime.Checked = False
+                tmrRefresh.Enabled = True
+                Exit Sub
+            End If
+        End If
+        Call Patcher(frmMain.strITGameDir & "\Engine.dll", New String() {"&HE9E2"}, New String() {"8B"}, New String() {"B9"}, New String() {"&HE9E3", strTime, "4"}, If(chkITMaxSoundFreezeTime.Checked, 0, 1), False)
+    End Sub
+
+    Private Sub lblITSSRemoveReclaimCost_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITSSRemoveReclaimCost.Click
+        MsgBox("Mod Type: DLL" & vbCrLf & "Description: Removes the gold cost of reclaiming.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Mod Information")
+    End Sub
+
+    Private Sub lblITEJFuddRNGFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITEJFuddRNGFix.Click
+        MsgBox("Mod Type: DLL (Engine.dll)" & vbCrLf & "Description: Fixes the game's random number generator (RNG).", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Mod Information")
+    End Sub
+
+    Private Sub lblITRickSocketFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITRickSocketFix.Click
+        MsgBox("Mod Type: DLL (Engine.dll)" & vbCrLf & "Description: A socket fix that fixes magic efficiency.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Mod Information")
+    End Sub
+
+    Private Sub lblITLoSSlowCastFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITLoSSlowCastFix.Click
+        MsgBox("Mod Type: DLL" & vbCrLf & "Description: Fixes slow casting.  Needs Patch.dll in the game folder.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Mod Information")
     End Sub
 
 #End Region

@@ -31,7 +31,7 @@ Partial Public Class frmMods
             ShowModState(chkBmanRelicsAreRelative, strDll, intV, New String() {"&H9707C", "&H97018", "&H9693A", "&H97C35", "&H97F07", "&H98221"}, "32DB", "B301")
             ShowModState(chkBmanRelicsInAll, strDll, intV, New String() {"&H9726C &H97271", "&H97208 &H9720D", "&H96B2A &H96B2F", "&H97E25 &H97E2A", "&H980F7 &H980FC", "&H98411 &H98416"}, "0F95C0 32C0", "B00190 EBF9")
             ShowModState(chkBmanRemoveBrokenItems, strDll, intV, New String() {"&H1A55E", "&H1A55E", "&H1A20A", "&H1A4DD", "&H1A27C", "&H1A2AA"}, "7408", "9090")
-            ' The pet damage bytes are those of chkDortadorShowPetDamage_MouseUp, the same mod.
+            ' The pet damage bytes are those of chkBmanShowPetDamage_MouseUp.
             ShowModState(chkBmanShowPetDamage, strDll, intV, New String() {"&H38B46", "&H38B38", "&H38AA1", "&H3869E", "&H38751", "&H388BE"}, "0F8592000000", "909090909090")
             ShowModState(chkSSDisableZeusSpeech, strDll, intV, New String() {"&H752C9", "&H75275", "&H7494C", "&H74216", "&H745E4", "&H749B3"}, "74", "EB")
             ShowModState(chkNoGoldDrops, strDll, intV, New String() {"&H7AA64 &H3C966", "&H7AA10 &H3C947", "&H7A137 &H3C88D", "&H79A1D &H3BEC2", "&H79D8D &H3C0A3", "&H7A0EF &H3C5A2"}, If(intV = 1, "0F84 0F84", "0F84 0F85"), "90E9 90E9")
