@@ -47,8 +47,9 @@ Partial Public Class frmMods
             chkRavenChanceMultiplier.Text = "Unique Chance Multiplier (Chests)"
             chkRavenChestItems.Tag = 0
             chkRavenChestItems.Text = "Increase Chest Items By #"
-            SetModBox(chkRavenChanceMultiplier, intTmp)
-            SetModBox(chkRavenChestItems, intTmp)
+            ' Each box is set once, from its final state: a box switched on and off again would
+            ' raise its CheckedChanged, which patches while the mods are being cleared.
+            Dim intChance As Integer = intTmp, intChest As Integer = intTmp
             If intTmp = 1 Then
                 Dim fs As New System.IO.FileStream(CleanStr(strDll), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 Dim br As New System.IO.BinaryReader(fs)
@@ -58,16 +59,18 @@ Partial Public Class frmMods
                     chkRavenChanceMultiplier.Tag = 1 + (intTmp / 77)
                     chkRavenChanceMultiplier.Text = "Unique Chance Multiplier X" & chkRavenChanceMultiplier.Tag & " (Chests)"
                 End If
-                SetModBox(chkRavenChanceMultiplier, If(intTmp <> 0, 1, 0))
+                intChance = If(intTmp <> 0, 1, 0)
                 fs.Position = CLng(Choose(intV + 1, "&H120F11", "&H120E11")) + 2
                 intTmp = br.ReadByte
                 If intTmp <> 0 Then
                     chkRavenChestItems.Tag = intTmp
                     chkRavenChestItems.Text = "Increase Chest Items +" & intTmp
                 End If
-                SetModBox(chkRavenChestItems, If(intTmp <> 0, 1, 0))
+                intChest = If(intTmp <> 0, 1, 0)
                 fs.Close()
             End If
+            SetModBox(chkRavenChanceMultiplier, intChance)
+            SetModBox(chkRavenChestItems, intChest)
 
             ' PERMANENT PATCH GAME: the four bytes chkSSPermanentPatchGame_MouseUp reads at
             ' position &H3CB1 of the executable (1.30 and 1.20 only).
