@@ -91,16 +91,10 @@ Public Class CharacterTests
         Return loc
     End Function
 
-    ''' <summary>The main form, loaded once, with settings that keep it off the network and quiet.</summary>
+    ''' <summary>The main form, loaded once and quiet, with the list's message hidden and the
+    ''' inventory on.</summary>
     Private Shared Function MainForm() As TQDefilerNET.frmMain
-        Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
-        If frm.colCity Is Nothing Then
-            Dim strDir As String = NewDir("tqd-set-")
-            File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
-            frm.strSettingsDir = strDir
-        End If
-        frm.Show()
-        frm.tmrFixMe.Enabled = False
+        Dim frm As TQDefilerNET.frmMain = QuietMainForm()
         MyProject.Forms.frmSettings.chkHideRefreshMsg.Checked = True
         MyProject.Forms.frmSettings.chkDisableInventory.Checked = False
         Return frm
@@ -112,12 +106,6 @@ Public Class CharacterTests
         frm.tabStats.SelectedTab = pagPage
         cmdButton.PerformClick()
     End Sub
-
-    Private Shared Function NewDir(strPrefix As String) As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), strPrefix & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
-        Return strDir
-    End Function
 
     ''' <summary>Makes root\Main\_Name\player.chr, lists the root and loads it as the list does.</summary>
     Private Shared Function LoadMade(frm As TQDefilerNET.frmMain, blnIT As Boolean, bteGender As Byte, strTexture As String,

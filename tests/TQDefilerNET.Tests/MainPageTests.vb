@@ -13,12 +13,6 @@ Public Class MainPageTests
 
     Private Shared ReadOnly strStubs As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs"))
 
-    Private Shared Function NewDir(strPrefix As String) As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), strPrefix & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
-        Return strDir
-    End Function
-
     ''' <summary>A shell script at strFile that appends a line (made by strEcho) to strLog.</summary>
     Private Shared Sub Script(strFile As String, strEcho As String, strLog As String)
         File.WriteAllText(strFile, "#!/bin/sh" & vbLf & "echo """ & strEcho & """ >> '" & strLog & "'" & vbLf)
@@ -79,16 +73,9 @@ Public Class MainPageTests
         Return strRoot
     End Function
 
-    ''' <summary>The main form, shown on its Main page, with settings that keep it quiet.</summary>
+    ''' <summary>The main form, loaded once and quiet, shown on its Main page.</summary>
     Private Shared Function MainForm() As TQDefilerNET.frmMain
-        Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
-        If frm.colCity Is Nothing Then
-            Dim strDir As String = NewDir("tqd-set-")
-            File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
-            frm.strSettingsDir = strDir
-        End If
-        frm.Show()
-        frm.tmrFixMe.Enabled = False
+        Dim frm As TQDefilerNET.frmMain = QuietMainForm()
         frm.tabMain.SelectedTab = frm.Main
         Return frm
     End Function

@@ -44,14 +44,6 @@ Public Class ModHandlerTests
         Return BitConverter.ToString(b).Replace("-", "")
     End Function
 
-    Private Shared Sub SetGames(ByVal strTQ As String, ByVal strVersion As String, ByVal strIT As String, ByVal strITVersion As String)
-        Dim frmMain As TQDefilerNET.frmMain = MyProject.Forms.frmMain
-        frmMain.strGameDir = strTQ
-        frmMain.TQChar.Version = strVersion
-        frmMain.strITGameDir = strIT
-        frmMain.TQChar.ITVersion = strITVersion
-    End Sub
-
     ''' <summary>A click on the box as the program receives it: the new Checked state, then MouseUp.</summary>
     Private Shared Sub Click(ByVal chk As CheckBox, ByVal blnChecked As Boolean)
         chk.Checked = blnChecked

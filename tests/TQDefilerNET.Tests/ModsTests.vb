@@ -38,14 +38,6 @@ Public Class ModsTests
         Return strDir
     End Function
 
-    Private Shared Sub SetGames(ByVal strTQ As String, ByVal strVersion As String, ByVal strIT As String, ByVal strITVersion As String)
-        Dim frmMain As TQDefilerNET.frmMain = MyProject.Forms.frmMain
-        frmMain.strGameDir = strTQ
-        frmMain.TQChar.Version = strVersion
-        frmMain.strITGameDir = strIT
-        frmMain.TQChar.ITVersion = strITVersion
-    End Sub
-
     Private Shared Sub RaiseTick(ByVal tmr As Timer)
         GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tmr, {EventArgs.Empty})
     End Sub

@@ -1,0 +1,34 @@
+Imports TQDefilerNET.My
+
+''' <summary>What several test classes share: temp folders and the program's default forms.</summary>
+Friend Module TestHelpers
+
+    Function NewDir(strPrefix As String) As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), strPrefix & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        Return strDir
+    End Function
+
+    ''' <summary>The main form, loaded once with settings that keep it off the network, shown, its
+    ''' tmrFixMe stopped.</summary>
+    Function QuietMainForm() As TQDefilerNET.frmMain
+        Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
+        If frm.colCity Is Nothing Then
+            Dim strDir As String = NewDir("tqd-set-")
+            File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
+            frm.strSettingsDir = strDir
+        End If
+        frm.Show()
+        frm.tmrFixMe.Enabled = False
+        Return frm
+    End Function
+
+    Sub SetGames(ByVal strTQ As String, ByVal strVersion As String, ByVal strIT As String, ByVal strITVersion As String)
+        Dim frmMain As TQDefilerNET.frmMain = MyProject.Forms.frmMain
+        frmMain.strGameDir = strTQ
+        frmMain.TQChar.Version = strVersion
+        frmMain.strITGameDir = strIT
+        frmMain.TQChar.ITVersion = strITVersion
+    End Sub
+
+End Module
