@@ -44,7 +44,6 @@ Public Class frmMailer
 
     Public Sub SendMail()
         Using mail As New MailMessage(strAuthorMail, strAuthorMail)
-            If Trim(txtEmail.Text) <> "" Then mail.ReplyToList.Add(Trim(txtEmail.Text))
             If blnError Then
                 mail.Subject = strAppTitle & " Error Report"
                 mail.Body = txtMessage.Text & vbCrLf & vbCrLf & strAdditionalInfo
@@ -60,6 +59,9 @@ Public Class frmMailer
 
     Public Sub ResetMailer()
         Me.Visible = False
+        ' The next Show makes a new window: under Mono a window once owned by the main form is not
+        ' shown again when ErrorEvent shows it with no owner.
+        Me.DestroyHandle()
         blnError = False
         strOriginalMessage = ""
         strAdditionalInfo = ""

@@ -652,7 +652,11 @@ Partial Public Class frmMain
     ''' memory with the five bytes the file patch (frmMods.chkSSPermanentPatchGame_MouseUp) writes.
     ''' </summary>
     Private Sub cmdPatchGame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPatchGame.Click
-        MsgBox(PatchGameMemory(), MsgBoxStyle.Information, "Patch Game")
+        Try
+            MsgBox(PatchGameMemory(), MsgBoxStyle.Information, "Patch Game")
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to patch the game.", "(Patch Game Error)")
+        End Try
     End Sub
 
     ''' <summary>
@@ -857,6 +861,33 @@ Partial Public Class frmMain
             End If
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while attempting to disable TQ videos.", "(Disable TQ Intro Videos Error)", Nothing)
+        End Try
+
+    End Sub
+
+    Private Sub mnuMainDisableITIntroVideo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainDisableITIntroVideo.Click
+
+        If Exists(strITGameDir) = False Then
+            MsgBox("The given game directory does not exist!  Please change your game directory via the 'Settings...' menu!", vbExclamation, "Error!")
+            Exit Sub
+        End If
+
+        'Delete duplicates
+        If Exists(strITGameDir & "\Videos") = True And Exists(strITGameDir & "\VideosDis") = True Then
+            MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
+            FileIO.FileSystem.DeleteDirectory(strITGameDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
+        End If
+
+        Try
+            If Exists(strITGameDir & "\Videos") = True Then
+                FileIO.FileSystem.RenameDirectory(strITGameDir & "\Videos", "VideosDis")
+            ElseIf Exists(strITGameDir & "\VideosDis") = True Then
+                FileIO.FileSystem.RenameDirectory(strITGameDir & "\VideosDis", "Videos")
+            Else
+                MsgBox("Videos directory does not exist or was already renamed/deleted by something else!", MsgBoxStyle.Information, "Error!")
+            End If
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to disable IT videos.", "(Disable IT Intro Videos Error)", Nothing)
         End Try
 
     End Sub

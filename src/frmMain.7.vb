@@ -277,6 +277,24 @@ Partial Public Class frmMain
     Private Sub picTwitter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picTwitter.Click
         OpenWeb("http://twitter.com/KestrelVane")
     End Sub
+    Private Sub mnuLinksMyTQWebsite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksMyTQWebsite.Click
+        OpenWeb("http://www.kestrelvane.example/")
+    End Sub
+    Private Sub mnuLinksMyWebsiteForums_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksMyWebsiteForums.Click
+        OpenWeb("http://www.kestrelvane.example/forums/")
+    End Sub
+    Private Sub mnuLinksWordsFromTheSoul_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksWordsFromTheSoul.Click
+        OpenWeb("http://www.kestrelvane.example/wordsfromthesoul/")
+    End Sub
+    Private Sub mnuLinksTitanQuestNet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksTitanQuestNet.Click
+        OpenWeb("http://www.titanquest.net/")
+    End Sub
+    Private Sub mnuLinksTQITWiki_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksTQITWiki.Click
+        OpenWeb("http://titanquest.wikia.com/")
+    End Sub
+    Private Sub mnuLinksRavensModsDownloads_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinksRavensModsDownloads.Click
+        OpenWeb("http://www.titanquest.net/forums/ravens-mods/")
+    End Sub
 #End Region
 
 #Region "TEMP"
@@ -417,6 +435,21 @@ Partial Public Class frmMain
     End Sub
     Private Sub mnuDownloadRavensTQMercury_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadRavensTQMercury.Click
         OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQMercury.zip")
+    End Sub
+    Private Sub mnuDownloadLite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadLite.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNETLite.zip")
+    End Sub
+    Private Sub mnuDownloadFull_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadFull.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNET.zip")
+    End Sub
+    Private Sub mnuDownloadOriginalGameFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadOriginalGameFiles.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/OriginalGameFiles.zip")
+    End Sub
+    Private Sub mnuDownloadTQLoot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadTQLoot.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQLootTables.zip")
+    End Sub
+    Private Sub mnuDownloadITLoot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadITLoot.Click
+        OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/ITLootTables.zip")
     End Sub
 
 #Region "QOTD"

@@ -1,4 +1,6 @@
 Imports System.Net.Sockets
+Imports System.Runtime.InteropServices
+Imports System.Windows.Forms
 Imports TQDefilerNET.My
 
 ''' <summary>
@@ -29,7 +31,7 @@ Public Class MailerTests
 
     ''' <summary>Sets the mailer up as modOther.ErrorEvent does after its message box.</summary>
     Private Shared Sub ShowReport(ByVal frm As TQDefilerNET.frmMailer, ByVal strProgramMessage As String)
-        frm.Show()
+        frm.Show(Nothing)
         frm.blnError = True
         frm.Text = "TQ Defiler Error Reporting Tool"
         frm.strOriginalMessage &= vbCrLf & vbCrLf & "Please enter a description of what you were doing when the error occurred here and any other information you think may apply (optional)."
@@ -38,6 +40,18 @@ Public Class MailerTests
         frm.lblStackTrace.Visible = True
         frm.strAdditionalInfo = "Program Message: " & strProgramMessage & vbCrLf & "Exception Message: boom"
     End Sub
+
+    <DllImport("libX11")> Private Shared Function XOpenDisplay(ByVal strName As String) As IntPtr
+    End Function
+    <DllImport("libX11")> Private Shared Function XGetWindowAttributes(ByVal d As IntPtr, ByVal w As IntPtr, ByVal bytAttributes As Byte()) As Integer
+    End Function
+
+    ''' <summary>Whether the form's X11 window is on screen (map_state IsViewable in XWindowAttributes).</summary>
+    Private Shared Function Viewable(ByVal frm As Form) As Boolean
+        Dim bytAttributes(255) As Byte
+        XGetWindowAttributes(XOpenDisplay(Nothing), frm.Handle, bytAttributes)
+        Return BitConverter.ToInt32(bytAttributes, 92) = 2
+    End Function
 
     Private Shared Function MailDir() As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-mail-" & Guid.NewGuid().ToString("N"))
@@ -52,14 +66,12 @@ Public Class MailerTests
         Try
             Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
             ShowReport(frm, "Failed to check for corruption.")
-            frm.txtEmail.Text = "player@home.example"
             frm.txtMessage.Text = "I opened a save." & frm.txtMessage.Text
 
             frm.cmdSend.PerformClick()
 
             Dim strMail As String = File.ReadAllText(Directory.GetFiles(strDir).Single())
             Assert.Contains("To: webmaster@kestrelvane.example", strMail)
-            Assert.Contains("Reply-To: player@home.example", strMail)
             Assert.Contains("Subject: BelsaRia's TQ Defiler.NET Error Report", strMail)
             Assert.Contains("I opened a save." & vbCrLf & vbCrLf & "Please enter a description", strMail)
             Assert.Contains("Program Message: Failed to check for corruption." & vbCrLf & "Exception Message: boom", strMail)
@@ -100,6 +112,33 @@ Public Class MailerTests
             Assert.EndsWith(vbCrLf & vbCrLf & "Nice tool." & vbCrLf, strMail)
             Assert.DoesNotContain("Program Message", strMail)
             Assert.False(frm.Visible)
+        Finally
+            sink.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>Download -> Mailer Tool shows the mailer owned by the main form; an error report after
+    ''' it, shown with no owner, is on screen and mails too.</summary>
+    <Fact>
+    Public Sub ErrorReportAfterTheMailerToolIsOnScreen()
+        Dim strDir As String = MailDir()
+        Dim sink As Process = StartSink(strDir)
+        Try
+            Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
+            Dim tmrSend As New Timer With {.Interval = 200}
+            AddHandler tmrSend.Tick, Sub()
+                                         tmrSend.Stop()
+                                         frm.txtMessage.Text = "Nice tool."
+                                         frm.cmdSend.PerformClick()
+                                     End Sub
+            tmrSend.Start()
+            QuietMainForm().mnuMailerTool.PerformClick()
+
+            ShowReport(frm, "after the mailer")
+            Application.DoEvents()
+            Assert.True(Viewable(frm))
+            frm.cmdSend.PerformClick()
+            Assert.Equal(2, Directory.GetFiles(strDir).Length)
         Finally
             sink.Kill()
         End Try

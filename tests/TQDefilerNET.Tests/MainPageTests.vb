@@ -164,6 +164,30 @@ Public Class MainPageTests
         Assert.Equal({"http://www.tqtools.example/apps/tqdefiler/downloads/CBFP.zip"}, WaitLines(strLog, 1))
     End Sub
 
+    ''' <summary>Main -> Disable Immortal Throne Intro Video renames the expansion's Videos folder back and
+    ''' forth; the item's check follows when the menu opens.</summary>
+    <Fact>
+    Public Sub DisableITIntroVideoSwitchesTheExpansionVideosFolder()
+        Dim strDir As String = NewDir("tqd-vid-")
+        Directory.CreateDirectory(Path.Combine(strDir, "Videos"))
+        Dim frm = MainForm()
+        frm.strGameDir = strDir & "-none"
+        frm.strITGameDir = strDir
+        frm.mnuMain.ShowDropDown()
+        frm.mnuMainDisableITIntroVideo.PerformClick()
+        frm.mnuMain.HideDropDown()
+        frm.mnuMain.ShowDropDown()
+        Assert.Equal({Path.Combine(strDir, "VideosDis")}, Directory.GetDirectories(strDir))
+        Assert.True(frm.mnuMainDisableITIntroVideo.Checked)
+
+        frm.mnuMainDisableITIntroVideo.PerformClick()
+        frm.mnuMain.HideDropDown()
+        frm.mnuMain.ShowDropDown()
+        Assert.Equal({Path.Combine(strDir, "Videos")}, Directory.GetDirectories(strDir))
+        Assert.False(frm.mnuMainDisableITIntroVideo.Checked)
+        frm.mnuMain.HideDropDown()
+    End Sub
+
     ''' <summary>
     ''' The configured executable starts in its start folder; without one the game folder's exe
     ''' starts there. The custom command line follows the PvP switch.
