@@ -5,8 +5,6 @@ Partial Class frmMailer
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblEmail = New System.Windows.Forms.Label()
-        Me.txtEmail = New System.Windows.Forms.TextBox()
         Me.lblMessage = New System.Windows.Forms.Label()
         Me.txtMessage = New System.Windows.Forms.TextBox()
         Me.lblStackTrace = New System.Windows.Forms.Label()
@@ -14,62 +12,47 @@ Partial Class frmMailer
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
-        'lblEmail
-        '
-        Me.lblEmail.AutoSize = True
-        Me.lblEmail.Location = New System.Drawing.Point(12, 12)
-        Me.lblEmail.Name = "lblEmail"
-        Me.lblEmail.TabIndex = 0
-        Me.lblEmail.Text = "Your E-mail Address (Optional, for a reply):"
-        '
-        'txtEmail
-        '
-        Me.txtEmail.Location = New System.Drawing.Point(12, 28)
-        Me.txtEmail.Name = "txtEmail"
-        Me.txtEmail.Size = New System.Drawing.Size(410, 20)
-        Me.txtEmail.TabIndex = 1
-        '
         'lblMessage
         '
         Me.lblMessage.AutoSize = True
-        Me.lblMessage.Location = New System.Drawing.Point(12, 58)
+        Me.lblMessage.Location = New System.Drawing.Point(12, 12)
         Me.lblMessage.Name = "lblMessage"
-        Me.lblMessage.TabIndex = 2
+        Me.lblMessage.TabIndex = 0
         Me.lblMessage.Text = "Message:"
         '
         'txtMessage
         '
-        Me.txtMessage.Location = New System.Drawing.Point(12, 74)
+        Me.txtMessage.Location = New System.Drawing.Point(12, 28)
         Me.txtMessage.Multiline = True
         Me.txtMessage.Name = "txtMessage"
         Me.txtMessage.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtMessage.Size = New System.Drawing.Size(410, 170)
-        Me.txtMessage.TabIndex = 3
+        Me.txtMessage.TabIndex = 1
         '
         'lblStackTrace
         '
-        Me.lblStackTrace.Location = New System.Drawing.Point(12, 250)
+        Me.lblStackTrace.Location = New System.Drawing.Point(12, 204)
         Me.lblStackTrace.Name = "lblStackTrace"
         Me.lblStackTrace.Size = New System.Drawing.Size(410, 30)
-        Me.lblStackTrace.TabIndex = 4
+        Me.lblStackTrace.TabIndex = 2
         Me.lblStackTrace.Text = "The error's details (program message, exception messages and stack trace) are sent with your message."
         Me.lblStackTrace.Visible = False
         '
         'cmdSend
         '
-        Me.cmdSend.Location = New System.Drawing.Point(266, 288)
+        Me.cmdSend.Location = New System.Drawing.Point(266, 242)
         Me.cmdSend.Name = "cmdSend"
         Me.cmdSend.Size = New System.Drawing.Size(75, 26)
-        Me.cmdSend.TabIndex = 5
+        Me.cmdSend.TabIndex = 3
         Me.cmdSend.Text = "&Send"
         Me.cmdSend.UseVisualStyleBackColor = True
         '
         'cmdCancel
         '
-        Me.cmdCancel.Location = New System.Drawing.Point(347, 288)
+        Me.cmdCancel.Location = New System.Drawing.Point(347, 242)
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.Size = New System.Drawing.Size(75, 26)
-        Me.cmdCancel.TabIndex = 6
+        Me.cmdCancel.TabIndex = 4
         Me.cmdCancel.Text = "&Cancel"
         Me.cmdCancel.UseVisualStyleBackColor = True
         '
@@ -78,9 +61,7 @@ Partial Class frmMailer
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.cmdCancel
-        Me.ClientSize = New System.Drawing.Size(434, 326)
-        Me.Controls.Add(Me.lblEmail)
-        Me.Controls.Add(Me.txtEmail)
+        Me.ClientSize = New System.Drawing.Size(434, 280)
         Me.Controls.Add(Me.lblMessage)
         Me.Controls.Add(Me.txtMessage)
         Me.Controls.Add(Me.lblStackTrace)
@@ -97,8 +78,6 @@ Partial Class frmMailer
         Me.PerformLayout()
     End Sub
 
-    Friend WithEvents lblEmail As System.Windows.Forms.Label
-    Friend WithEvents txtEmail As System.Windows.Forms.TextBox
     Friend WithEvents lblMessage As System.Windows.Forms.Label
     Friend WithEvents txtMessage As System.Windows.Forms.TextBox
     Friend WithEvents lblStackTrace As System.Windows.Forms.Label
