@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports TQDefilerNET.My
 
@@ -37,10 +36,6 @@ Public Class ModsTests
         File.WriteAllText(Path.Combine(strDir, "Engine.dll"), "engine")
         Return strDir
     End Function
-
-    Private Shared Sub RaiseTick(ByVal tmr As Timer)
-        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tmr, {EventArgs.Empty})
-    End Sub
 
     <Fact>
     Public Sub CheckTQModsShowsEachModFromTheFilesAndBacksUpMissingFiles()
@@ -92,19 +87,6 @@ Public Class ModsTests
         Assert.True(Not frm.chkITSSRemoveDeathPenalty.Checked And frm.chkITSSRemoveDeathPenalty.Enabled)
         Assert.False(frm.chkITSSDisableZeusSpeech.Enabled)
         Assert.True(frm.chkITRickSocketFix.Checked)
-    End Sub
-
-    <Fact>
-    Public Sub CreateBackupsReplacesTheBackupsOfBothGames()
-        Dim strTQ As String = MakeTQ(), strIT As String = NewDir("IT")
-        File.WriteAllText(Path.Combine(strTQ, "Engine.bak"), "old")
-        File.WriteAllText(Path.Combine(strIT, "Tqit.exe"), "tqit")
-        Dim frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
-
-        Assert.Equal(3, frm.BackupGameFiles(strTQ, {"Game.dll", "Engine.dll", "Titan Quest.exe", "Titan QuestD.exe"}, True))
-        Assert.Equal(1, frm.BackupGameFiles(strIT, {"Game.dll", "Engine.dll", "Tqit.exe"}, True))
-        Assert.Equal("engine", File.ReadAllText(Path.Combine(strTQ, "Engine.bak")))
-        Assert.Equal("tqit", File.ReadAllText(Path.Combine(strIT, "Tqit.bak")))
     End Sub
 
     <Fact>

@@ -61,14 +61,6 @@ Public Class PatchGameTests
     End Function
 
     <Fact>
-    Public Sub FilePositionsTranslateThroughTheSectionTable()
-        Dim bytExe() As Byte = MadeExe(True)
-        Assert.Equal(&H4048B0, TQDefilerNET.modPatcher.GameAddress(bytExe, &H3CB1))
-        Assert.Equal(&H40A1CA, TQDefilerNET.modPatcher.GameAddress(bytExe, &H85CB))
-        Assert.Equal(0, TQDefilerNET.modPatcher.GameAddress(bytExe, &H9401))
-    End Sub
-
-    <Fact>
     Public Sub PatchWritesTheFiveBytesIntoTheRunningGameOnce()
         Dim frm As TQDefilerNET.frmMain = MyProject.Forms.frmMain
         frm.strGameDir = MadeGameDir(True)

@@ -1,5 +1,4 @@
 Imports System.Linq
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports TQDefilerNET.My
@@ -74,11 +73,6 @@ Public Class SettingsTests
     Private Function Names(lst As Object) As String()
         Return CType(lst.Items, IEnumerable).Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
     End Function
-
-    ''' <summary>Runs a timer's private Tick handler once.</summary>
-    Private Sub Tick(strHandler As String)
-        GetType(TQDefilerNET.frmSettings).GetMethod(strHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
-    End Sub
 
     ''' <summary>
     ''' Answers the next file or folder dialog as a user would: its result is set, then it is
@@ -252,7 +246,7 @@ Public Class SettingsTests
         ' A stamp later in the day than now was taken yesterday: far more than 15 minutes ago.
         frm.tmrAB.Tag = Now.AddMinutes(30).ToString("HHmm")
 
-        Tick("tmrAB_Tick")
+        RaiseTick(frm.tmrAB)
 
         Dim strToday As String = "player " & Now.ToString("MM.dd.yyyy") & "." & frm.tmrAB.Tag & ".chr"
         Assert.Equal({"player 00.02.2020.0000.chr", "player 00.03.2020.0000.chr", "player 00.04.2020.0000.chr", "player 00.05.2020.0000.chr", strToday},
@@ -275,7 +269,7 @@ Public Class SettingsTests
 
         frm.tmrAB.Tag = Now.ToString("HHmm")
         frm.cboABMinutes.SelectedIndex = 3
-        Tick("tmrAB_Tick")
+        RaiseTick(frm.tmrAB)
         Assert.Empty(frm.lstBackups.Items)
         Assert.False(frm.cmdRestore.Enabled)
     End Sub
@@ -298,7 +292,7 @@ Public Class SettingsTests
         Directory.CreateDirectory(Path.Combine(strBackups, "00.01.2020.0000"))
         frm.tmrExplicit.Tag = "1"
 
-        Tick("tmrExplicit_Tick")
+        RaiseTick(frm.tmrExplicit)
 
         Dim strDirs = Directory.GetDirectories(strBackups).Select(Function(d) Path.GetFileName(d)).OrderBy(Function(d) d).ToArray()
         Assert.Equal("00.02.2020.0000", strDirs(0))
@@ -316,7 +310,7 @@ Public Class SettingsTests
         frmMain.strTQVaultDir = strGame
         Dim chks = {"chkTQUseCustom", "chkITUseCustom", "chkTQMain", "chkTQCustom", "chkITMain", "chkITCustom", "chkShowITOnly",
                     "chkDisableNewsVersion", "chkDisableOutdated", "chkDisableTQWarnings", "chkDisableQuote", "chkAutoBackup",
-                    "chkExplicitMode", "chkDisableInventory", "chkIgnoreInventoryErrors", "chkHideRefreshMsg"}
+                    "chkExplicitMode", "chkDisableInventory", "chkIgnoreInventoryErrors", "chkHideRefreshMsg", "chkTQCL"}
         Dim texts = {"txtTQCLA", "txtITCLA", "txtTQCustomMap", "txtITCustomMap", "txtMainTag", "txtCustomTag", "txtMainITTag", "txtCustomITTag",
                      "cboTQ", "cboIT", "cboABMinutes", "cboNumberBackups", "cboExplicitMinutes"}
         frm.chkAutoBackup.Tag = "1"
@@ -343,7 +337,8 @@ Public Class SettingsTests
             Next
             Assert.Equal({strGame, "tq.exe", strIT, "it.exe", strGame, Path.Combine(strRoot, "TQ"), Path.Combine(strRoot, "Immortal Throne")},
                          {frmNext.lblGame.Text, frmNext.lblTQExe.Text, frmNext.lblITGame.Text, frmNext.lblITExe.Text, frmNext.lblTQVaultPath.Text, frmNext.lblSaveData.Text, frmNext.lblITSaveData.Text})
-            Assert.Equal({strGame, strIT}, {frmMain.strTQExeSD, frmMain.strITExeSD})
+            Assert.Equal({strGame, strIT, strGame, "=txtTQCLA"}, {frmMain.strTQExeSD, frmMain.strITExeSD, frmMain.strGameDir, frmMain.strTQCL})
+            Assert.True(Directory.Exists(Path.Combine(strRoot, "TQ", "Defiler Backups", "Main")))
             frmNext.chkAutoBackup.Checked = False
             frmNext.chkExplicitMode.Checked = False
         End Using

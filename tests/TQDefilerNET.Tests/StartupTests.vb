@@ -3,35 +3,10 @@ Imports System.Windows.Forms
 Imports TQDefilerNET.My
 
 ''' <summary>
-''' The start-up pieces: the settings form loads Settings.dat into its controls and frmMain's fields.
+''' The start-up: the main form loads with the settings form hidden and its city boxes in order.
 ''' </summary>
 <Collection("Forms")>
 Public Class StartupTests
-
-    <Fact>
-    Public Sub SettingsLoadReadsSettingsDatIntoControlsAndMainFields()
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-start-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(strDir, "Game"))
-        File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {
-            """[gamepath]=" & Path.Combine(strDir, "Game") & """",
-            """[maintag]=(Main)""",
-            """[tqcl]=-a=b""",
-            """[usetqcl]=True""",
-            """[characterpath]=" & strDir & """"})
-        MyProject.Forms.frmMain.strSettingsDir = strDir
-
-        Dim frm As New TQDefilerNET.frmSettings()
-        frm.Show()
-
-        Assert.Equal(Path.Combine(strDir, "Game"), MyProject.Forms.frmMain.strGameDir)
-        Assert.Equal(Path.Combine(strDir, "Game"), frm.lblGame.Text)
-        Assert.False(MyProject.Forms.frmMain.mnuMainRunTQ.Enabled)
-        Assert.Equal("(Main)", frm.txtMainTag.Text)
-        Assert.Equal("-a=b", MyProject.Forms.frmMain.strTQCL)
-        Assert.True(frm.chkTQCL.Checked)
-        Assert.True(Directory.Exists(Path.Combine(strDir, "Defiler Backups", "Main")))
-        frm.Dispose()
-    End Sub
 
     <Fact>
     Public Sub MainFormLoadsWithSettingsHiddenAndCityBoxesInOrder()

@@ -23,6 +23,11 @@ Friend Module TestHelpers
         Return frm
     End Function
 
+    ''' <summary>Raises a timer's Tick event once, as the timer does.</summary>
+    Sub RaiseTick(ByVal tmr As System.Windows.Forms.Timer)
+        GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tmr, {EventArgs.Empty})
+    End Sub
+
     Sub SetGames(ByVal strTQ As String, ByVal strVersion As String, ByVal strIT As String, ByVal strITVersion As String)
         Dim frmMain As TQDefilerNET.frmMain = MyProject.Forms.frmMain
         frmMain.strGameDir = strTQ
