@@ -337,7 +337,16 @@ Partial Public Class frmMods
 
             'Clears the combo box items...
             mnuProfile.ComboBox.Items.Clear()
-            strModProfiles = Array.FindAll(strModProfiles, Function(p) p <> vbNullString)
+            ' Each profile moves down over the empty slots before it, and the array is cut after
+            ' the last one.
+            Dim intKept As Short = 0
+            For intLoopCount = 0 To strModProfiles.Length - 1
+                If strModProfiles(intLoopCount) <> vbNullString Then
+                    strModProfiles(intKept) = strModProfiles(intLoopCount)
+                    intKept += 1
+                End If
+            Next
+            ReDim Preserve strModProfiles(intKept - 1)
             If strModProfiles.Length = 0 Then ReDim strModProfiles(0)
 
             'Cycles through each stored profile...
