@@ -321,9 +321,12 @@ Partial Public Class frmMods
     ''' holds no call sites for the expansion, so the block alone is written.
     ''' </summary>
     Private Sub ITRavenPatch(ByVal intItems As Integer, ByVal intMultiplier As Integer, ByVal blnOn As Boolean)
-        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {"&H14D36C"}, New String() {New String("0"c, 190)}, _
+        ' Mode 0 writes the code, mode 1 the zeros.
+        Dim intMode As Integer = 1
+        If blnOn = True Then intMode = 0
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {"&H14D36C"}, New String() {"0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"}, _
                      New String() {"83C0008945688B457083C000518BC8B800000000F7E103C159894570" & "C38B45F850535152B94D0000008B55703BD17C24294D7083C00C408A10B32E38D3740AB35C38D375F18BC8EBED418A11B05583457001EB04B0018AD038D05A595B58C3"}, _
-                     New String() {"&H14D36E", CByte(intItems), "1", "&H14D377", CByte(intItems), "1", "&H14D37C", CLng((intMultiplier - 1) * 77), "2"}, If(blnOn, 0, 1), False)
+                     New String() {"&H14D36E", CByte(intItems), "1", "&H14D377", CByte(intItems), "1", "&H14D37C", CLng((intMultiplier - 1) * 77), "2"}, intMode, False)
     End Sub
 
     Private Sub chkITRavenExperienceMultiplier_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITRavenExperienceMultiplier.CheckedChanged, chkITRavenStatsPerLevel.CheckedChanged, chkITRavenSkillsPerLevel.CheckedChanged
@@ -336,18 +339,29 @@ Partial Public Class frmMods
     ''' box asks the value and writes it, an unchecked one writes 0.
     ''' </summary>
     Private Sub chkITRavenExperienceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenExperienceMultiplier.MouseUp, chkITRavenStatsPerLevel.MouseUp, chkITRavenSkillsPerLevel.MouseUp
-        Dim chk As CheckBox = sender, modifier As String = "1"
-        Dim intMod As Integer = Array.IndexOf(New CheckBox() {chkITRavenExperienceMultiplier, chkITRavenStatsPerLevel, chkITRavenSkillsPerLevel}, chk)
+        Dim chk As CheckBox = sender, modifier As String = "1", strValue As String = "", strOffset As String = "", intMode As Integer = 1
+        Select Case chk.Name
+            Case "chkITRavenExperienceMultiplier"
+                strValue = "experience multiplier"
+                strOffset = "&H14D2FF"
+            Case "chkITRavenStatsPerLevel"
+                strValue = "stat points gained per level"
+                strOffset = "&H14D331"
+            Case "chkITRavenSkillsPerLevel"
+                strValue = "skill points gained per level"
+                strOffset = "&H14D361"
+        End Select
         If frmMain.TQChar.ITVersion <> "1.10" Then
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
             Exit Sub
         End If
         tmrRefresh.Enabled = False
         If chk.Checked = True Then
-            modifier = InputBox("Please enter the " & Choose(intMod + 1, "experience multiplier", "stat points gained per level", "skill points gained per level") & " below (1 to 250 are the only allowed values):", "IT " & chk.Text)
+            modifier = InputBox("Please enter the " & strValue & " below (1 to 250 are the only allowed values):", "IT " & chk.Text)
             If Not ITRavenValue(chk, modifier, 1, 250) Then Exit Sub
+            intMode = 0
         End If
-        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {Choose(intMod + 1, "&H14D2FF", "&H14D331", "&H14D361")}, New String() {"00"}, New String() {Hex(CInt(modifier)).PadLeft(2, "0"c)}, Nothing, If(chk.Checked, 0, 1), False)
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", New String() {strOffset}, New String() {"00"}, New String() {Strings.Right("0" & Hex(CInt(modifier)), 2)}, Nothing, intMode, False)
     End Sub
 
     ''' <summary>
@@ -734,7 +748,7 @@ Partial Public Class frmMods
     ''' mod writes the marker back alone.
     ''' </summary>
     Private Sub chkITMaxSoundFreezeTime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITMaxSoundFreezeTime.MouseUp
-        Dim strTime As String = "0"
+        Dim strTime As String = "0", intMode As Integer = 1
         If frmMain.TQChar.ITVersion <> "1.10" Then
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
             Exit Sub
@@ -748,8 +762,9 @@ Partial Public Class frmMods
                 tmrRefresh.Enabled = True
                 Exit Sub
             End If
+            intMode = 0
         End If
-        Call Patcher(frmMain.strITGameDir & "\Engine.dll", New String() {"&HE9E2"}, New String() {"8B"}, New String() {"B9"}, New String() {"&HE9E3", strTime, "4"}, If(chkITMaxSoundFreezeTime.Checked, 0, 1), False)
+        Call Patcher(frmMain.strITGameDir & "\Engine.dll", New String() {"&HE9E2"}, New String() {"8B"}, New String() {"B9"}, New String() {"&HE9E3", strTime, "4"}, intMode, False)
     End Sub
 
     Private Sub lblITSSRemoveReclaimCost_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITSSRemoveReclaimCost.Click
