@@ -14,9 +14,24 @@ Partial Public Class frmMods
     Public Sub CheckTQMods()
 
         Dim strDll As String = frmMain.strGameDir & "\Game.dll", strExe As String, intTmp As Integer
+        Dim strOld As String, strBase As String = ""
         ' Index of the version in the handlers' If chains: 1.30, 1.20, 1.15, 1.11, 1.08, 1.01; -1
         ' for any other.
-        Dim intV As Integer = Array.IndexOf(New String() {"1.30", "1.20", "1.15", "1.11", "1.08", "1.01"}, frmMain.TQChar.Version)
+        Dim intV As Integer = -1
+        Select Case frmMain.TQChar.Version
+            Case "1.30"
+                intV = 0
+            Case "1.20"
+                intV = 1
+            Case "1.15"
+                intV = 2
+            Case "1.11"
+                intV = 3
+            Case "1.08"
+                intV = 4
+            Case "1.01"
+                intV = 5
+        End Select
 
         Try
             BackupGameFiles(frmMain.strGameDir, New String() {"Game.dll", "Engine.dll", "Titan Quest.exe", "Titan QuestD.exe"}, False)
@@ -34,14 +49,24 @@ Partial Public Class frmMods
             ' The pet damage bytes are those of chkBmanShowPetDamage_MouseUp.
             ShowModState(chkBmanShowPetDamage, strDll, intV, New String() {"&H38B46", "&H38B38", "&H38AA1", "&H3869E", "&H38751", "&H388BE"}, "0F8592000000", "909090909090")
             ShowModState(chkSSDisableZeusSpeech, strDll, intV, New String() {"&H752C9", "&H75275", "&H7494C", "&H74216", "&H745E4", "&H749B3"}, "74", "EB")
-            ShowModState(chkNoGoldDrops, strDll, intV, New String() {"&H7AA64 &H3C966", "&H7AA10 &H3C947", "&H7A137 &H3C88D", "&H79A1D &H3BEC2", "&H79D8D &H3C0A3", "&H7A0EF &H3C5A2"}, If(intV = 1, "0F84 0F84", "0F84 0F85"), "90E9 90E9")
+            ' The original bytes at the second offset are 0F84 in 1.20, 0F85 in the other versions.
+            If intV = 1 Then
+                strOld = "0F84 0F84"
+            Else
+                strOld = "0F84 0F85"
+            End If
+            ShowModState(chkNoGoldDrops, strDll, intV, New String() {"&H7AA64 &H3C966", "&H7AA10 &H3C947", "&H7A137 &H3C88D", "&H79A1D &H3BEC2", "&H79D8D &H3C0A3", "&H7A0EF &H3C5A2"}, strOld, "90E9 90E9")
 
             ' RAVEN CHANCE MULTIPLIER AND CHEST ITEMS: both mods share the code their handlers
             ' write (1.30 and 1.20 only). With the code in, the count at base+2 and the Int32 at
             ' base+16 tell which of the two is on, and give the Tags the other handler reads.
             intTmp = -1
-            If intV = 0 Or intV = 1 Then
-                intTmp = ModState(strDll, New String() {Choose(intV + 1, "&H7AF6D", "&H7AF19"), Choose(intV + 1, "&H7AF9A", "&H7AF46")}, New String() {"8945688B4570894570", "8B45F83B45FC74"}, New String() {Choose(intV + 1, "E89F5F0A0090909090", "E8F35E0A0090909090"), Choose(intV + 1, "E88F5F0A009075", "E8D75E0A009075")})
+            If intV = 0 Then
+                strBase = "&H120F11"
+                intTmp = ModState(strDll, New String() {"&H7AF6D", "&H7AF9A"}, New String() {"8945688B4570894570", "8B45F83B45FC74"}, New String() {"E89F5F0A0090909090", "E88F5F0A009075"})
+            ElseIf intV = 1 Then
+                strBase = "&H120E11"
+                intTmp = ModState(strDll, New String() {"&H7AF19", "&H7AF46"}, New String() {"8945688B4570894570", "8B45F83B45FC74"}, New String() {"E8F35E0A0090909090", "E8D75E0A009075"})
             End If
             chkRavenChanceMultiplier.Tag = 1
             chkRavenChanceMultiplier.Text = "Unique Chance Multiplier (Chests)"
@@ -53,20 +78,24 @@ Partial Public Class frmMods
             If intTmp = 1 Then
                 Dim fs As New System.IO.FileStream(CleanStr(strDll), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 Dim br As New System.IO.BinaryReader(fs)
-                fs.Position = CLng(Choose(intV + 1, "&H120F11", "&H120E11")) + 16
+                fs.Position = CLng(strBase) + 16
                 intTmp = br.ReadInt32
                 If intTmp <> 0 Then
                     chkRavenChanceMultiplier.Tag = 1 + (intTmp / 77)
                     chkRavenChanceMultiplier.Text = "Unique Chance Multiplier X" & chkRavenChanceMultiplier.Tag & " (Chests)"
+                    intChance = 1
+                Else
+                    intChance = 0
                 End If
-                intChance = If(intTmp <> 0, 1, 0)
-                fs.Position = CLng(Choose(intV + 1, "&H120F11", "&H120E11")) + 2
+                fs.Position = CLng(strBase) + 2
                 intTmp = br.ReadByte
                 If intTmp <> 0 Then
                     chkRavenChestItems.Tag = intTmp
                     chkRavenChestItems.Text = "Increase Chest Items +" & intTmp
+                    intChest = 1
+                Else
+                    intChest = 0
                 End If
-                intChest = If(intTmp <> 0, 1, 0)
                 fs.Close()
             End If
             SetModBox(chkRavenChanceMultiplier, intChance)
@@ -75,7 +104,11 @@ Partial Public Class frmMods
             ' PERMANENT PATCH GAME: the four bytes chkSSPermanentPatchGame_MouseUp reads at
             ' position &H3CB1 of the executable (1.30 and 1.20 only).
             intTmp = -1
-            strExe = frmMain.strGameDir & If(Exists(frmMain.strGameDir & "\Titan Quest.exe"), "\Titan Quest.exe", "\Titan QuestD.exe")
+            If Exists(frmMain.strGameDir & "\Titan Quest.exe") Then
+                strExe = frmMain.strGameDir & "\Titan Quest.exe"
+            Else
+                strExe = frmMain.strGameDir & "\Titan QuestD.exe"
+            End If
             If (intV = 0 Or intV = 1) And Exists(strExe) Then
                 Dim fs As New System.IO.FileStream(CleanStr(strExe), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 fs.Position = &H3CB0
@@ -90,8 +123,9 @@ Partial Public Class frmMods
             SetModBox(chkSSPermanentPatchGame, intTmp)
 
             ' The mods whose handlers hold no bytes for the base game.
-            For Each chk As CheckBox In New CheckBox() {chkSSAllowDecreaseMastery, chkSSIgnoreItemRequirements, chkSSRemoveDeathPenalty, chkSSRemoveSkillCooldown, chkSSUnlimitedEnergyPlayerMonsters, chkSSUnlimitedHealthPlayerMonsters, chkSSMoneyNeverGoesDown, chkSSUndoMasteryAnytime, chkMaxSoundFreezeTime, chkRavenExperienceMultiplier, chkRavenStatsPerLevel, chkRavenSkillsPerLevel, chkBmanFlyingBodies, chkBmanRockinCriticals}
-                SetModBox(chk, -1)
+            Dim chkNone() As CheckBox = New CheckBox() {chkSSAllowDecreaseMastery, chkSSIgnoreItemRequirements, chkSSRemoveDeathPenalty, chkSSRemoveSkillCooldown, chkSSUnlimitedEnergyPlayerMonsters, chkSSUnlimitedHealthPlayerMonsters, chkSSMoneyNeverGoesDown, chkSSUndoMasteryAnytime, chkMaxSoundFreezeTime, chkRavenExperienceMultiplier, chkRavenStatsPerLevel, chkRavenSkillsPerLevel, chkBmanFlyingBodies, chkBmanRockinCriticals}
+            For i As Integer = 0 To UBound(chkNone)
+                SetModBox(chkNone(i), -1)
             Next
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while checking TQ mods.", "(CheckTQMods() Error)", Nothing)
@@ -129,7 +163,13 @@ Partial Public Class frmMods
         Finally
             fs.Close()
         End Try
-        Return If(blnNew, 1, If(blnOld, 0, -1))
+        If blnNew Then
+            Return 1
+        ElseIf blnOld Then
+            Return 0
+        Else
+            Return -1
+        End If
     End Function
 
     ''' <summary>
@@ -139,7 +179,11 @@ Partial Public Class frmMods
     Private Sub SetModBox(ByVal chk As CheckBox, ByVal intState As Integer)
         chk.Checked = (intState = 1)
         chk.Enabled = (intState = 0 Or intState = 1)
-        chk.ForeColor = If(intState = 1, Color.Blue, Color.Black)
+        If intState = 1 Then
+            chk.ForeColor = Color.Blue
+        Else
+            chk.ForeColor = Color.Black
+        End If
     End Sub
 
     ''' <summary>
