@@ -380,9 +380,12 @@ Partial Public Class frmMods
     ''' CreateGameChecksum, and reads four bytes at &amp;H3CB1 to choose between patch and unpatch.
     ''' After confirmation it writes one byte at each of five fixed positions. Any exception is
     ''' passed to ErrorEvent.
+    ''' The refresh stops while it asks and writes, as in the other handlers, so the status check
+    ''' neither opens the file held here nor sets the box again meanwhile.
     ''' </summary>
     Private Sub chkSSPermanentPatchGame_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkSSPermanentPatchGame.MouseUp
         Try
+            tmrRefresh.Enabled = False
             Dim tqhWindow As Long, getByte As Integer, patchname As String, tQVersion As String, pBytes(4) As Byte
             ' FindWindow matches both the window class and the title. A nonzero handle means the
             ' game is running, so the file is left alone.
@@ -486,6 +489,8 @@ Partial Public Class frmMods
             Call MsgBox("Game was successfully " & patchname & "ed!", MsgBoxStyle.OkOnly, "Success!")
         Catch ex As Exception
             Call ErrorEvent(ex, "Failed to patch game.", "(Permanently Patch Game Error)", Nothing)
+        Finally
+            tmrRefresh.Enabled = True
         End Try
     End Sub
 
