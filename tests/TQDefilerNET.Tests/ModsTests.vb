@@ -165,6 +165,38 @@ Public Class ModsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A box the user has just ticked, its handler asking for the value with the refresh stopped:
+    ''' the closed form's refresh must not set it back from the file meanwhile.
+    ''' </summary>
+    <Fact>
+    Public Sub AClosedFormsTimersLeaveTheReopenedFormAlone()
+        Dim strIT As String = NewDir("IT")
+        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000)
+        MakeFile(Path.Combine(strIT, "Engine.dll"), &H180000)
+        File.WriteAllText(Path.Combine(strIT, "Game.bak"), "")
+        File.WriteAllText(Path.Combine(strIT, "Engine.bak"), "")
+        SetGames(MakeTQ(), "1.30", strIT, "1.10")
+        QuietMainForm()
+        MyProject.Forms.frmMods.Show()
+        MyProject.Forms.frmMods.cmdClose.PerformClick()
+        Dim frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
+        Try
+            frm.Show()
+            frm.chkITRavenExperienceMultiplier.Checked = True
+            frm.tmrRefresh.Enabled = False
+            Dim t As Date = Now.AddSeconds(1.5)
+            While Now < t
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Assert.True(frm.chkITRavenExperienceMultiplier.Checked)
+        Finally
+            MyProject.Forms.frmMain.Hide()
+            frm.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ProfilesAreLoadedChosenRemovedAndSavedOnClose()
         Dim strDir As String = NewDir("Profiles"), strOldDir As String = Environment.CurrentDirectory
