@@ -92,14 +92,14 @@ Partial Public Class frmSettings
                             FileIO.FileSystem.DeleteFile(frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxg")
                         End If
                         FileCopy(frmMain.lstCharFiles.Items(x), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\player " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".chr")
-                        ' The companion file's path comes from lowercasing the character path and
-                        ' swapping "player.chr" for the winsys name. It is copied only if that
+                        ' The companion file's path comes from swapping "player.chr", in any letter
+                        ' case, for the winsys name in the character path. It is copied only if that
                         ' file exists, so a character without one still gets its .chr backup.
-                        If Exists(Replace(LCase(frmMain.lstCharFiles.Items(x)), "player.chr", "winsys.dxb")) Then
-                            FileCopy(Replace(LCase(frmMain.lstCharFiles.Items(x)), "player.chr", "winsys.dxb"), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxb")
+                        If Exists(Replace(frmMain.lstCharFiles.Items(x), "player.chr", "winsys.dxb", , , CompareMethod.Text)) Then
+                            FileCopy(Replace(frmMain.lstCharFiles.Items(x), "player.chr", "winsys.dxb", , , CompareMethod.Text), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxb")
                         End If
-                        If Exists(Replace(LCase(frmMain.lstCharFiles.Items(x)), "player.chr", "winsys.dxg")) Then
-                            FileCopy(Replace(LCase(frmMain.lstCharFiles.Items(x)), "player.chr", "winsys.dxg"), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxg")
+                        If Exists(Replace(frmMain.lstCharFiles.Items(x), "player.chr", "winsys.dxg", , , CompareMethod.Text)) Then
+                            FileCopy(Replace(frmMain.lstCharFiles.Items(x), "player.chr", "winsys.dxg", , , CompareMethod.Text), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(fSplit(UBound(fSplit) - 2), "User", "Custom") & "\" & Replace(fSplit(UBound(fSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxg")
                         End If
                         ' Pruning works the same way as for the base game, but counts backups in
                         ' the expansion folder.

@@ -87,11 +87,11 @@ Partial Public Class frmSettings
                     ' The date part here comes from formatting Now.Date and turning any slashes
                     ' into dots, so it always has two-digit month and day separated by dots.
                     FileCopy(frmMain.lstCharFiles.Items(i), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "") & "\player " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".chr")
-                    ' The companion path is built by lowercasing the whole source path and
-                    ' swapping "player.chr" for "winsys.dxb". A missing companion is skipped
+                    ' The companion path is built by swapping "player.chr", in any letter case,
+                    ' for "winsys.dxb" in the source path. A missing companion is skipped
                     ' without error.
-                    If Exists(Replace(LCase(frmMain.lstCharFiles.Items(i)), "player.chr", "winsys.dxb")) Then FileCopy(Replace(LCase(frmMain.lstCharFiles.Items(i)), "player.chr", "winsys.dxb"), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxb")
-                    If Exists(Replace(LCase(frmMain.lstCharFiles.Items(i)), "player.chr", "winsys.dxg")) Then FileCopy(Replace(LCase(frmMain.lstCharFiles.Items(i)), "player.chr", "winsys.dxg"), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxg")
+                    If Exists(Replace(frmMain.lstCharFiles.Items(i), "player.chr", "winsys.dxb", , , CompareMethod.Text)) Then FileCopy(Replace(frmMain.lstCharFiles.Items(i), "player.chr", "winsys.dxb", , , CompareMethod.Text), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxb")
+                    If Exists(Replace(frmMain.lstCharFiles.Items(i), "player.chr", "winsys.dxg", , , CompareMethod.Text)) Then FileCopy(Replace(frmMain.lstCharFiles.Items(i), "player.chr", "winsys.dxg", , , CompareMethod.Text), frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "") & "\winsys " & Replace(Format(Now.Date, "MM.dd.yyyy"), "/", ".") & "." & tmrAB.Tag & ".dxg")
 
                     'Limit number of backups to cboNumberBackups
                     If GetNumberBackups(frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "")) > cboNumberBackups.Text Then

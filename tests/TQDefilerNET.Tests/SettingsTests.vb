@@ -262,6 +262,21 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub TimedBackupCopiesTheCaravanFilesOfAnExpansionCharacter()
+        Dim strAres As String = Path.Combine(strRoot, "Immortal Throne", "Main", "_Ares")
+        File.WriteAllText(Path.Combine(strAres, "winsys.dxb"), "dxb")
+        File.WriteAllText(Path.Combine(strAres, "winsys.dxg"), "dxg")
+        frm.cboABMinutes.SelectedIndex = 3
+        frm.tmrAB.Tag = Now.AddMinutes(30).ToString("HHmm")
+
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.tmrAB, {EventArgs.Empty})
+
+        Dim strBackup As String = Path.Combine(strRoot, "Immortal Throne", "Defiler Backups", "Main", "Ares", "winsys " & Now.ToString("MM.dd.yyyy") & "." & frm.tmrAB.Tag)
+        Assert.Equal("dxb", File.ReadAllText(strBackup & ".dxb"))
+        Assert.Equal("dxg", File.ReadAllText(strBackup & ".dxg"))
+    End Sub
+
+    <Fact>
     Public Sub BackupListOfACharacterAndNoRestoreOnceTheTimerClearedIt()
         Dim strHero As String = Path.Combine(strRoot, "TQ", "Defiler Backups", "Main", "Hero")
         Directory.CreateDirectory(strHero)
