@@ -242,6 +242,9 @@ Public Class SettingsTests
         For i = 1 To 5
             File.WriteAllText(Path.Combine(strHero, "player 00.0" & i & ".2020.0000.chr"), "")
         Next
+        Dim strAres As String = Path.Combine(strRoot, "Immortal Throne", "Main", "_Ares")
+        File.WriteAllText(Path.Combine(strAres, "winsys.dxb"), "dxb")
+        File.WriteAllText(Path.Combine(strAres, "winsys.dxg"), "dxg")
         frm.cboABMinutes.SelectedIndex = 3
         ' A stamp later in the day than now was taken yesterday: far more than 15 minutes ago.
         frm.tmrAB.Tag = Now.AddMinutes(30).ToString("HHmm")
@@ -253,6 +256,9 @@ Public Class SettingsTests
                      Directory.GetFiles(strHero).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
         Assert.True(File.Exists(Path.Combine(strRoot, "TQ", "Defiler Backups", "Custom", "Mage", strToday)))
         Assert.True(File.Exists(Path.Combine(strRoot, "Immortal Throne", "Defiler Backups", "Main", "Ares", strToday)))
+        ' The expansion character's caravan files are found beside its player.chr and copied too.
+        Dim strCaravan As String = Path.Combine(strRoot, "Immortal Throne", "Defiler Backups", "Main", "Ares", "winsys " & Now.ToString("MM.dd.yyyy") & "." & frm.tmrAB.Tag)
+        Assert.Equal({"dxb", "dxg"}, {File.ReadAllText(strCaravan & ".dxb"), File.ReadAllText(strCaravan & ".dxg")})
     End Sub
 
     <Fact>
