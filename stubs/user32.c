@@ -24,6 +24,7 @@ static Window find(Display *d, Window w, const char *title, int depth)
 {
     char *name = NULL;
     Window root, parent, *kids = NULL, found = 0;
+    XWindowAttributes attrs;
     unsigned int n = 0, i;
 
     if (XFetchName(d, w, &name) && name) {
@@ -32,7 +33,10 @@ static Window find(Display *d, Window w, const char *title, int depth)
         if (same)
             return w;
     }
-    if (depth == 0 || !XQueryTree(d, w, &root, &parent, &kids, &n))
+    /* Only a shown window's children are searched: a toolkit keeps the controls it hides under an
+       unmapped top-level window of its own. */
+    if (depth == 0 || (w != DefaultRootWindow(d) && (!XGetWindowAttributes(d, w, &attrs) || attrs.map_state == IsUnmapped))
+        || !XQueryTree(d, w, &root, &parent, &kids, &n))
         return 0;
     for (i = 0; i < n && !found; i++)
         found = find(d, kids[i], title, depth - 1);
