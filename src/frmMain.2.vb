@@ -834,60 +834,42 @@ Partial Public Class frmMain
 
     End Sub
 
-    ''' <summary>
-    ''' Toggles the intro videos by renaming the Videos folder to VideosDis and back.
-    ''' </summary>
     Private Sub mnuMainDisableTQIntroVideos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainDisableTQIntroVideos.Click
-
-        If Exists(strGameDir) = False Then
-            MsgBox("The given game directory does not exist!  Please change your game directory via the 'Settings...' menu!", vbExclamation, "Error!")
-            Exit Sub
-        End If
-
-        'Delete duplicates
-        If Exists(strGameDir & "\Videos") = True And Exists(strGameDir & "\VideosDis") = True Then
-            MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
-            FileIO.FileSystem.DeleteDirectory(strGameDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
-        End If
-
-        Try
-            If Exists(strGameDir & "\Videos") = True Then
-                ' RenameDirectory takes only the new name, so the folder stays in strGameDir.
-                FileIO.FileSystem.RenameDirectory(strGameDir & "\Videos", "VideosDis")
-            ElseIf Exists(strGameDir & "\VideosDis") = True Then
-                FileIO.FileSystem.RenameDirectory(strGameDir & "\VideosDis", "Videos")
-            Else
-                MsgBox("Videos directory does not exist or was already renamed/deleted by something else!", MsgBoxStyle.Information, "Error!")
-            End If
-        Catch ex As Exception
-            ErrorEvent(ex, "Error occurred while attempting to disable TQ videos.", "(Disable TQ Intro Videos Error)", Nothing)
-        End Try
-
+        ToggleIntroVideos(strGameDir, "TQ")
     End Sub
 
     Private Sub mnuMainDisableITIntroVideo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainDisableITIntroVideo.Click
+        ToggleIntroVideos(strITGameDir, "IT")
+    End Sub
 
-        If Exists(strITGameDir) = False Then
+    ''' <summary>
+    ''' Toggles the intro videos of the game in strDir (strGame names it in the error report) by
+    ''' renaming the Videos folder to VideosDis and back.
+    ''' </summary>
+    Private Sub ToggleIntroVideos(ByVal strDir As String, ByVal strGame As String)
+
+        If Exists(strDir) = False Then
             MsgBox("The given game directory does not exist!  Please change your game directory via the 'Settings...' menu!", vbExclamation, "Error!")
             Exit Sub
         End If
 
         'Delete duplicates
-        If Exists(strITGameDir & "\Videos") = True And Exists(strITGameDir & "\VideosDis") = True Then
+        If Exists(strDir & "\Videos") = True And Exists(strDir & "\VideosDis") = True Then
             MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
-            FileIO.FileSystem.DeleteDirectory(strITGameDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
+            FileIO.FileSystem.DeleteDirectory(strDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
         End If
 
         Try
-            If Exists(strITGameDir & "\Videos") = True Then
-                FileIO.FileSystem.RenameDirectory(strITGameDir & "\Videos", "VideosDis")
-            ElseIf Exists(strITGameDir & "\VideosDis") = True Then
-                FileIO.FileSystem.RenameDirectory(strITGameDir & "\VideosDis", "Videos")
+            If Exists(strDir & "\Videos") = True Then
+                ' RenameDirectory takes only the new name, so the folder stays in strDir.
+                FileIO.FileSystem.RenameDirectory(strDir & "\Videos", "VideosDis")
+            ElseIf Exists(strDir & "\VideosDis") = True Then
+                FileIO.FileSystem.RenameDirectory(strDir & "\VideosDis", "Videos")
             Else
                 MsgBox("Videos directory does not exist or was already renamed/deleted by something else!", MsgBoxStyle.Information, "Error!")
             End If
         Catch ex As Exception
-            ErrorEvent(ex, "Error occurred while attempting to disable IT videos.", "(Disable IT Intro Videos Error)", Nothing)
+            ErrorEvent(ex, "Error occurred while attempting to disable " & strGame & " videos.", "(Disable " & strGame & " Intro Videos Error)", Nothing)
         End Try
 
     End Sub
