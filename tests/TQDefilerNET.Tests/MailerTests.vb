@@ -53,15 +53,9 @@ Public Class MailerTests
         Return BitConverter.ToInt32(bytAttributes, 92) = 2
     End Function
 
-    Private Shared Function MailDir() As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-mail-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
-        Return strDir
-    End Function
-
     <Fact>
     Public Sub SendMailsErrorReportWithDetailsToAuthorAndClearsIt()
-        Dim strDir As String = MailDir()
+        Dim strDir As String = NewDir("tqd-mail-")
         Dim sink As Process = StartSink(strDir)
         Try
             Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
@@ -89,7 +83,7 @@ Public Class MailerTests
 
     <Fact>
     Public Sub CancelAndCloseSendNothingAndNextFeedbackCarriesNoReport()
-        Dim strDir As String = MailDir()
+        Dim strDir As String = NewDir("tqd-mail-")
         Dim sink As Process = StartSink(strDir)
         Try
             Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer
@@ -121,7 +115,7 @@ Public Class MailerTests
     ''' it, shown with no owner, is on screen and mails too.</summary>
     <Fact>
     Public Sub ErrorReportAfterTheMailerToolIsOnScreen()
-        Dim strDir As String = MailDir()
+        Dim strDir As String = NewDir("tqd-mail-")
         Dim sink As Process = StartSink(strDir)
         Try
             Dim frm As TQDefilerNET.frmMailer = MyProject.Forms.frmMailer

@@ -13,8 +13,7 @@ Public Class ModHandlerTests
 
     ''' <summary>A new game folder holding zero-filled files, given as (name, size) pairs.</summary>
     Private Shared Function NewGame(ParamArray files() As Object) As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-handlers-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
+        Dim strDir As String = NewDir("tqd-handlers-")
         For i As Integer = 0 To files.Length - 1 Step 2
             File.WriteAllBytes(Path.Combine(strDir, files(i)), New Byte(CInt(files(i + 1)) - 1) {})
         Next

@@ -34,8 +34,7 @@ Public Class PatchGameTests
     End Function
 
     Private Shared Function MadeGameDir(ByVal blnOriginal As Boolean) As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-patch-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
+        Dim strDir As String = NewDir("tqd-patch-")
         File.WriteAllBytes(Path.Combine(strDir, "Titan Quest.exe"), MadeExe(blnOriginal))
         Return strDir
     End Function

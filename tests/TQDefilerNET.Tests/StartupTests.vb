@@ -10,8 +10,7 @@ Public Class StartupTests
 
     <Fact>
     Public Sub MainFormLoadsWithSettingsHiddenAndCityBoxesInOrder()
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "tqd-main-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
+        Dim strDir As String = NewDir("tqd-main-")
         File.WriteAllLines(Path.Combine(strDir, "Settings.dat"), {"""[disableinternet]=True""", """[disablequote]=True"""})
         ' A form of its own: other tests load the default instance and add its Character tab.
         MyProject.Forms.frmMain.strSettingsDir = strDir
