@@ -37,6 +37,7 @@ Partial Public Class frmMods
             ' page that fails is removed outright rather than disabled, and the user is told why.
             If frmMain.TQChar.Version = "N/A" Or frmMain.strGameDir = "" Or Not Exists(frmMain.strGameDir) Then
                 tabMain.TabPages.Remove(TQ)
+                tabMain.SelectedIndex = -1
                 MsgBox("You must have a game version and game path for Titan Quest set before you can use mods for it, they will be disabled until you do.", MsgBoxStyle.Information, "Game Version")
             Else
                 ' The page may already be gone from an earlier pass, so it is put back at the

@@ -179,6 +179,36 @@ Public Class ModsTests
         End Try
     End Sub
 
+    ''' <summary>No base-game path: after the Game Version notice the expansion page alone is shown.</summary>
+    <Fact>
+    Public Sub WithTheExpansionAloneItsPageIsShown()
+        Dim strIT As String = NewDir("IT")
+        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000)
+        MakeFile(Path.Combine(strIT, "Engine.dll"), &H180000)
+        File.WriteAllText(Path.Combine(strIT, "Game.bak"), "")
+        File.WriteAllText(Path.Combine(strIT, "Engine.bak"), "")
+        SetGames("", "N/A", strIT, "1.10")
+        Dim frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
+        Dim tmrNotice As New Timer With {.Interval = 100}
+        AddHandler tmrNotice.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If f.Text = "Game Version" Then f.Close()
+                                       Next
+                                   End Sub
+        Try
+            tmrNotice.Start()
+            frm.Show()
+            tmrNotice.Stop()
+            frm.tmrRefresh.Enabled = False
+            Application.DoEvents()
+            Assert.Same(frm.IT, frm.tabMain.SelectedTab)
+            Assert.True(frm.IT.Visible)
+        Finally
+            tmrNotice.Dispose()
+            frm.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ProfilesAreLoadedChosenRemovedAndSavedOnClose()
         Dim strDir As String = NewDir("Profiles"), strOldDir As String = Environment.CurrentDirectory
