@@ -454,24 +454,28 @@ Partial Public Class frmMods
                 ' So a cancelled prompt normally returns without writing anything, and each
                 ' rejection below behaves the same way.
                 chkITBmanUniqueChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
             ' If the value entered is not numerical, reject the input.
             If IsNumeric(sInput) = False Then
                 MsgBox("Input must be a valid number!")
                 chkITBmanUniqueChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
             ' If the value is too low, reject the input.
             If CInt(sInput) < 2 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be less than 2!", MsgBoxStyle.Exclamation, "Error!")
                 chkITBmanUniqueChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
             ' If the value is too high, reject the input.
             If CInt(sInput) > 30000 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be greater than 30,000!", MsgBoxStyle.Exclamation, "Error!")
                 chkITBmanUniqueChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
         Else

@@ -43,6 +43,7 @@ Partial Public Class frmMods
             modifier = InputBox("Please enter the unique chance multiplier below (2 to 50 are the only allowed values, a range of 2 to 5 is recommended):", "Unique Chance Multiplier (Chests)")
             If modifier = "" Then
                 chkRavenChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
 
@@ -51,18 +52,21 @@ Partial Public Class frmMods
             If IsNumeric(modifier) = False Then
                 MsgBox("Input must be a valid number!")
                 chkRavenChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
 
             If CInt(modifier) < 2 Then
                 MsgBox("Multiplier must be 2 to 50 and cannot be less than 2!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                 chkRavenChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
 
             If CInt(modifier) > 50 Then
                 MsgBox("Multiplier must be 2 to 50 and cannot be greater than 50!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                 chkRavenChanceMultiplier.Checked = False
+                tmrRefresh.Enabled = True
                 Exit Sub
             End If
 
@@ -165,12 +169,14 @@ Partial Public Class frmMods
                 modifier = InputBox("Please enter the increase in chest items below (1 to 50 are the only allowed values, a range of 1 to 5 is recommended):", "Increase Chest Items")
                 If modifier = "" Then
                     chkRavenChestItems.Checked = False
+                    tmrRefresh.Enabled = True
                     Exit Sub
                 End If
 
                 If IsNumeric(modifier) = False Then
                     MsgBox("Input must be a valid number!")
                     chkRavenChestItems.Checked = False
+                    tmrRefresh.Enabled = True
                     Exit Sub
                 End If
 
@@ -179,12 +185,14 @@ Partial Public Class frmMods
                 If CInt(modifier) < 1 Then
                     MsgBox("Increase must be 1 to 50 and cannot be less than 1!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                     chkRavenChestItems.Checked = False
+                    tmrRefresh.Enabled = True
                     Exit Sub
                 End If
 
                 If CInt(modifier) > 50 Then
                     MsgBox("Increase must be 1 to 50 and cannot be greater than 50!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                     chkRavenChestItems.Checked = False
+                    tmrRefresh.Enabled = True
                     Exit Sub
                 End If
 
