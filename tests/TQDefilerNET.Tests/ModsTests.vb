@@ -37,6 +37,16 @@ Public Class ModsTests
         Return strDir
     End Function
 
+    ''' <summary>A 1.10 expansion folder with no mod in its files, already backed up.</summary>
+    Private Shared Function MakeIT() As String
+        Dim strIT As String = NewDir("IT")
+        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000)
+        MakeFile(Path.Combine(strIT, "Engine.dll"), &H180000)
+        File.WriteAllText(Path.Combine(strIT, "Game.bak"), "")
+        File.WriteAllText(Path.Combine(strIT, "Engine.bak"), "")
+        Return strIT
+    End Function
+
     <Fact>
     Public Sub CheckTQModsShowsEachModFromTheFilesAndBacksUpMissingFiles()
         Dim strTQ As String = MakeTQ()
@@ -153,12 +163,7 @@ Public Class ModsTests
     ''' </summary>
     <Fact>
     Public Sub AClosedFormsTimersLeaveTheReopenedFormAlone()
-        Dim strIT As String = NewDir("IT")
-        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000)
-        MakeFile(Path.Combine(strIT, "Engine.dll"), &H180000)
-        File.WriteAllText(Path.Combine(strIT, "Game.bak"), "")
-        File.WriteAllText(Path.Combine(strIT, "Engine.bak"), "")
-        SetGames(MakeTQ(), "1.30", strIT, "1.10")
+        SetGames(MakeTQ(), "1.30", MakeIT(), "1.10")
         QuietMainForm()
         MyProject.Forms.frmMods.Show()
         MyProject.Forms.frmMods.cmdClose.PerformClick()
@@ -182,12 +187,7 @@ Public Class ModsTests
     ''' <summary>No base-game path: after the Game Version notice the expansion page alone is shown.</summary>
     <Fact>
     Public Sub WithTheExpansionAloneItsPageIsShown()
-        Dim strIT As String = NewDir("IT")
-        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000)
-        MakeFile(Path.Combine(strIT, "Engine.dll"), &H180000)
-        File.WriteAllText(Path.Combine(strIT, "Game.bak"), "")
-        File.WriteAllText(Path.Combine(strIT, "Engine.bak"), "")
-        SetGames("", "N/A", strIT, "1.10")
+        SetGames("", "N/A", MakeIT(), "1.10")
         Dim frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
         Dim tmrNotice As New Timer With {.Interval = 100}
         AddHandler tmrNotice.Tick, Sub()
