@@ -181,7 +181,6 @@ Partial Public Class frmMods
             ' still restarted.
             ErrorEvent(ex, "Error occurred while trying to refresh mods.", "(Refresh Timer Error)", Nothing)
         End Try
-        CheckTQMods()
         ' Reached after a normal pass or a caught exception, which keeps the polling alive; it is
         ' not reached from the game-running return above.
         tmrRefresh.Enabled = True

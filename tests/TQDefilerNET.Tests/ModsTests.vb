@@ -99,6 +99,20 @@ Public Class ModsTests
         Assert.True(frm.chkITRickSocketFix.Checked)
     End Sub
 
+    ''' <summary>No base-game version: a refresh leaves its folder alone.</summary>
+    <Fact>
+    Public Sub ARefreshChecksNoBaseGameWithoutItsVersion()
+        Dim strTQ As String = MakeTQ()
+        SetGames(strTQ, "N/A", MakeIT(), "1.10")
+        Dim frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
+        Try
+            frm.RefreshTimer()
+            Assert.False(File.Exists(Path.Combine(strTQ, "Game.bak")))
+        Finally
+            frm.tmrRefresh.Enabled = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RestoreListsTheBackupsAndCopiesTheChosenOnesOverTheGameFiles()
         Dim strTQ As String = NewDir("TQ"), strIT As String = NewDir("IT")
