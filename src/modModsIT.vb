@@ -121,15 +121,15 @@ Module modModsIT
                         ' In OpenMode.Binary, FilePut addresses bytes by 1-based position.
                         ' Position 514688 in the writes below is therefore zero-based byte 514687,
                         ' the one just read and matched, and 514689 is the byte after it.
-                        FileOpen(intFpointer, frmMain.strITGameDir & "\Game.dll", OpenMode.Binary)
+                        FileOpen(intFpointer, frmMain.strITGameDir & "\Game.dll", OpenMode.Binary, OpenAccess.Default, OpenShare.Shared)
 
                         ' The notice is shown before the writes, while the legacy handle is
                         ' already open.
                         MsgBox("An outdated version of the 'Ignore Item Requirements' mod was found, removing!", MsgBoxStyle.Exclamation, "Outdated Mod!")
 
                         ' RESTORE GOBLIN HOOLIGAN PATROLS OPCODES
-                        FilePut(intFpointer, 116, 514688)
-                        FilePut(intFpointer, 4, 514689)
+                        FilePut(intFpointer, CByte(116), 514688)
+                        FilePut(intFpointer, CByte(4), 514689)
 
                         ' The single file number is wrapped in an array for FileClose's
                         ' ParamArray. Closing the handle completes the writes before the status

@@ -99,6 +99,27 @@ Public Class ModsTests
         Assert.True(frm.chkITRickSocketFix.Checked)
     End Sub
 
+    ''' <summary>The outdated Ignore Item Requirements byte is put back, its neighbours kept.</summary>
+    <Fact>
+    Public Sub CheckITModsRemovesTheOutdatedModInTwoBytes()
+        Dim strIT As String = MakeIT()
+        MakeFile(Path.Combine(strIT, "Game.dll"), &H190000, 514687, "EB00556677")
+        SetGames("", "N/A", strIT, "1.10")
+        Dim tmrNotice As New Timer With {.Interval = 100}
+        AddHandler tmrNotice.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If f.Text = "Outdated Mod!" Or f.Text.EndsWith("(CheckITMods() Error)") Then f.Close()
+                                       Next
+                                   End Sub
+        Try
+            tmrNotice.Start()
+            TQDefilerNET.modModsIT.CheckITMods()
+            Assert.Equal("74-04-55-66-77", BitConverter.ToString(File.ReadAllBytes(Path.Combine(strIT, "Game.dll")), 514687, 5))
+        Finally
+            tmrNotice.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>No base-game version: a refresh leaves its folder alone.</summary>
     <Fact>
     Public Sub ARefreshChecksNoBaseGameWithoutItsVersion()
