@@ -177,13 +177,15 @@ Module modPatcher
             For i = 0 To UBound(strAddress)
                 Dim j As Integer, addressEdit As Long
                 j = 1
-                ' Every entry is written back with its original bytes, whatever state the file was
-                ' left in.
-                For addressEdit = CLng(strAddress(i)) To CLng(CLng(strAddress(i)) + Len(strOriginal(i)) / 2 - 1)
-                    Fstream.Position() = addressEdit
-                    Fstream.WriteByte(CByte("&H" & Mid(strOriginal(i), j, 2)))
-                    j = j + 2
-                Next addressEdit
+                ' Every entry but an empty one is written back with its original bytes, whatever
+                ' state the file was left in.
+                If Not strAddress(i) = "" Then
+                    For addressEdit = CLng(strAddress(i)) To CLng(CLng(strAddress(i)) + Len(strOriginal(i)) / 2 - 1)
+                        Fstream.Position() = addressEdit
+                        Fstream.WriteByte(CByte("&H" & Mid(strOriginal(i), j, 2)))
+                        j = j + 2
+                    Next addressEdit
+                End If
             Next i
             Fstream.Close()
         Catch ex As Exception

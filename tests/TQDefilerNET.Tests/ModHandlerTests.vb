@@ -109,6 +109,27 @@ Public Class ModHandlerTests
         End Try
     End Sub
 
+    ''' <summary>A file holding neither state of the first entry gets the original bytes of every entry, past an empty one.</summary>
+    <Fact>
+    Public Sub PatcherRestoresEachEntryPastAnEmptyAddress()
+        Dim strDir As String = NewGame("Game.dll", &H30), frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
+        Dim tmrError As New Timer With {.Interval = 100}
+        AddHandler tmrError.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                          If f.Text.EndsWith("(Patcher() Error)") Then f.Close()
+                                      Next
+                                  End Sub
+        SetGames("", "N/A", "", "N/A")
+        Try
+            tmrError.Start()
+            Assert.Equal(0L, TQDefilerNET.modPatcher.Patcher(Path.Combine(strDir, "Game.dll"), {"&H10", "", "&H20"}, {"AA", "", "BB"}, {"CC", "", "DD"}))
+            Assert.Equal("BB", Read(Path.Combine(strDir, "Game.dll"), &H20, 1))
+        Finally
+            tmrError.Dispose()
+            frm.tmrRefresh.Enabled = False
+        End Try
+    End Sub
+
     ''' <summary>
     ''' The value mods ask their value with an input box when checked, so they go in here through
     ''' the made files; clearing takes them out without one (Raven chest items through the click
