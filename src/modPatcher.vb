@@ -64,6 +64,7 @@ Module modPatcher
             mod_status = 0
             If Fstream IsNot Nothing Then Fstream.Close()
             If Bwriter IsNot Nothing Then Bwriter.Close()
+            frmMods.tmrRefresh.Enabled = True
             Exit Function
         End Try
 
@@ -189,6 +190,7 @@ Module modPatcher
             Next i
             Fstream.Close()
         Catch ex As Exception
+            If Fstream IsNot Nothing Then Fstream.Close()
             ErrorEvent(ex, "Failed to restore original code!", "(Patcher() Error)")
         End Try
 
