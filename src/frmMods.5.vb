@@ -444,9 +444,9 @@ Partial Public Class frmMods
         ' Prompt for a multiplier value.
         Dim sInput As String
         If chkITBmanUniqueChanceMultiplier.Checked Then
-            ' IsNumeric accepts decimals, which CInt rounds half to even before the range checks.
-            ' For example, "1.5" becomes 2 and is accepted, "2.5" becomes 2, and "30000.5" becomes
-            ' 30000.
+            ' IsNumeric accepts decimals and the range checks compare them as they are, so "1.5"
+            ' and "30000.5" are refused; CInt then rounds an accepted one half to even, "2.5"
+            ' giving 2.
             sInput = InputBox("Please enter the unique chance multiplier below (2 to 30,000 are the only allowed values):", "IT Unique Chance Multiplier (Monsters)")
             ' If the return is blank the user probably hit cancel.
             If sInput = "" Then
@@ -465,14 +465,14 @@ Partial Public Class frmMods
                 Exit Sub
             End If
             ' If the value is too low, reject the input.
-            If CInt(sInput) < 2 Then
+            If CDbl(sInput) < 2 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be less than 2!", MsgBoxStyle.Exclamation, "Error!")
                 chkITBmanUniqueChanceMultiplier.Checked = False
                 tmrRefresh.Enabled = True
                 Exit Sub
             End If
             ' If the value is too high, reject the input.
-            If CInt(sInput) > 30000 Then
+            If CDbl(sInput) > 30000 Then
                 MsgBox("Multiplier must be 2 to 30,000 and cannot be greater than 30,000!", MsgBoxStyle.Exclamation, "Error!")
                 chkITBmanUniqueChanceMultiplier.Checked = False
                 tmrRefresh.Enabled = True

@@ -56,14 +56,14 @@ Partial Public Class frmMods
                 Exit Sub
             End If
 
-            If CInt(modifier) < 2 Then
+            If CDbl(modifier) < 2 Then
                 MsgBox("Multiplier must be 2 to 50 and cannot be less than 2!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                 chkRavenChanceMultiplier.Checked = False
                 tmrRefresh.Enabled = True
                 Exit Sub
             End If
 
-            If CInt(modifier) > 50 Then
+            If CDbl(modifier) > 50 Then
                 MsgBox("Multiplier must be 2 to 50 and cannot be greater than 50!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                 chkRavenChanceMultiplier.Checked = False
                 tmrRefresh.Enabled = True
@@ -182,14 +182,14 @@ Partial Public Class frmMods
 
                 ' As in the multiplier handler, each failed check unchecks the box and exits
                 ' without patching.
-                If CInt(modifier) < 1 Then
+                If CDbl(modifier) < 1 Then
                     MsgBox("Increase must be 1 to 50 and cannot be less than 1!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                     chkRavenChestItems.Checked = False
                     tmrRefresh.Enabled = True
                     Exit Sub
                 End If
 
-                If CInt(modifier) > 50 Then
+                If CDbl(modifier) > 50 Then
                     MsgBox("Increase must be 1 to 50 and cannot be greater than 50!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Error!")
                     chkRavenChestItems.Checked = False
                     tmrRefresh.Enabled = True

@@ -1216,8 +1216,8 @@ Module modModsIT
 CloseGameDll:
                 ' Closing br after fs closes the same stream a second time, which FileStream
                 ' accepts without error.
-                fs.Close()
-                br.Close()
+                If fs IsNot Nothing Then fs.Close()
+                If br IsNot Nothing Then br.Close()
 
             End If
 
@@ -1358,8 +1358,8 @@ CloseGameDll:
 ' The handles are closed in the same order as in the game.dll section, and fs is then reused for
 ' Tqit.exe.
 CloseEngineDll:
-                fs.Close()
-                br.Close()
+                If fs IsNot Nothing Then fs.Close()
+                If br IsNot Nothing Then br.Close()
 
             End If
 
