@@ -309,16 +309,17 @@ Partial Public Class frmMain
         Dim strError As Exception
         intFile = FreeFile()
 
-        ' Each existing game.dll is opened for output and closed straight away as an access test.
+        ' Each existing game.dll is opened for appending, which writes nothing and keeps its bytes,
+        ' and closed straight away as an access test.
         ' Any exception from either file ends the handler before frmMods is shown.
         Try
             If Exists(TQChar.TQCharPath & "\game.dll") Then
-                FileOpen(intFile, TQChar.TQCharPath & "\game.dll", OpenMode.Output)
+                FileOpen(intFile, TQChar.TQCharPath & "\game.dll", OpenMode.Append)
                 FileClose(intFile)
             End If
 
             If Exists(TQChar.ITCharPath & "\game.dll") Then
-                FileOpen(intFile, TQChar.ITCharPath & "\game.dll", OpenMode.Output)
+                FileOpen(intFile, TQChar.ITCharPath & "\game.dll", OpenMode.Append)
                 FileClose(intFile)
             End If
         Catch strError

@@ -146,6 +146,28 @@ Public Class MainPageTests
         End Try
     End Sub
 
+    ''' <summary>Opening the mod manager tests its access to a game.dll and leaves its bytes.</summary>
+    <Fact>
+    Public Sub ModManagerKeepsTheGameDllItTests()
+        Dim strDir As String = NewDir("tqd-modsby-"), strSaves As String = NewDir("tqd-modsby-")
+        File.WriteAllBytes(Path.Combine(strDir, "Game.dll"), New Byte(&H13FFFF) {})
+        File.WriteAllBytes(Path.Combine(strDir, "Titan Quest.exe"), New Byte(&H3FFF) {})
+        File.WriteAllText(Path.Combine(strDir, "Engine.dll"), "engine")
+        File.WriteAllText(Path.Combine(strSaves, "game.dll"), "game")
+        Dim frm = MainForm()
+        SetGames(strDir, "1.30", "", "N/A")
+        frm.TQChar.TQCharPath = strSaves
+        frm.TQChar.ITCharPath = ""
+        Try
+            frm.mnuModsBy.PerformClick()
+            Assert.Equal("game", File.ReadAllText(Path.Combine(strSaves, "game.dll")))
+        Finally
+            MyProject.Forms.frmMods.tmrRefresh.Enabled = False
+            MyProject.Forms.frmMods.Dispose()
+            frm.Show()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TrayQuitClosesTheMainForm()
         Dim frm = MainForm()
