@@ -578,6 +578,7 @@ Partial Public Class frmMain
                 ' cancels the repair.
                 If intDifficulty < 0 Or intDifficulty > 2 Then
                     MsgBox("Invalid value, cancelling.", MsgBoxStyle.Exclamation, "Invalid Value")
+                    lstCharList.Enabled = True
                     Exit Sub
                 End If
                 'Try to fix difficulty
@@ -590,7 +591,7 @@ Partial Public Class frmMain
                     fNum = FreeFile() + 3
                     FileOpen(fNum, TQChar.File, OpenMode.Binary)
                     'Save file!
-                    FilePut(fNum, intDifficulty, TQChar.locDifficulty)
+                    FilePut(fNum, CInt(intDifficulty), TQChar.locDifficulty)
                     FileClose(fNum)
                     TQChar.Difficulty = intDifficulty
 
@@ -603,6 +604,7 @@ Partial Public Class frmMain
                     tmrFixMe.Tag = TQChar.File
 
                 Catch ex As Exception
+                    FileClose(fNum)
                     ErrorEvent(ex, "Error occurred while attempting to fix difficulty.", "(Open Error)", Nothing)
                     GoTo 2
                 End Try

@@ -65,7 +65,7 @@ Public Class CharacterTests
         p += 20 + 101
         str(p, strTexture)
         p += strTexture.Length + If(blnIT, 98, 12)
-        put(p, {1})
+        loc("difficulty") = p : put(p, {1})
         Dim strSkills As String() = {"Records\Skills\Earth\EarthMastery.dbr", "Records\Skills\Earth\Skill1.dbr", "Records\Skills\Storm\StormMastery0dbr"}
         put(p + 68, {CByte(strSkills.Length)})
         p += 104
@@ -293,6 +293,28 @@ Public Class CharacterTests
             frm.chkCity0.Tag = Nothing
             frm.chkCity1.Tag = Nothing
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' An out-of-range difficulty (4-byte field 5, 0, 0, 9): a refused value leaves the list
+    ''' usable, and the repair writes the whole field.
+    ''' </summary>
+    <Fact>
+    Public Sub DifficultyRepairWritesTheWholeFieldAndARefusedValueFreesTheList()
+        Dim frm = MainForm()
+        Dim loc = LoadMade(frm, False, 7, "Creatures\PC\Male\MalePC01_White.tex")
+        Dim strFile As String = frm.TQChar.File
+        For Each strAnswer As String In {"3", "2"}
+            Dim b As Byte() = File.ReadAllBytes(strFile)
+            Call New Byte() {5, 0, 0, 9}.CopyTo(b, loc("difficulty") - 1)
+            File.WriteAllBytes(strFile, b)
+            Using tmr = AnswerDialogs(strAnswer)
+                frm.lstCharList.SelectedIndex = -1
+                frm.lstCharList.SelectedIndex = 0
+            End Using
+            Assert.True(frm.lstCharList.Enabled)
+        Next
+        Assert.Equal(New Byte() {2, 0, 0, 0}, File.ReadAllBytes(strFile).Skip(loc("difficulty") - 1).Take(4).ToArray())
     End Sub
 
     ''' <summary>The ids of the normal-difficulty waypoint records in the file.</summary>
