@@ -58,7 +58,7 @@ Partial Public Class frmMain
                 If modOther.Exists(CharDir & "\Main\_" & TQChar.Name & "\winsys.dxg.existingcharacterbackup") = True Then
                     Kill(CharDir & "\Main\_" & TQChar.Name & "\winsys.dxg.existingcharacterbackup")
                 End If
-                ' The renamed map folder is deleted first so that the later CopyDirectory into
+                ' The renamed map folder is deleted first so that the later MoveDirectory into
                 ' that name starts from an empty target.
                 If modOther.Exists(CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map-Renamed by Defiler") = True Then
                     FileIO.FileSystem.DeleteDirectory(CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map-Renamed by Defiler", FileIO.DeleteDirectoryOption.DeleteAllContents)
@@ -80,10 +80,10 @@ Partial Public Class frmMain
                 If modOther.Exists(CharDir & "\Main\_" & TQChar.Name & "\winsys.dxg") = True Then
                     Kill(CharDir & "\Main\_" & TQChar.Name & "\winsys.dxg")
                 End If
-                ' The map folder is copied, not moved, so the original Levels_World_World01.map
-                ' stays in place next to the new player.chr.
+                ' The map folder is renamed with the replaced character's files, so the new
+                ' player.chr does not start with the old character's map data.
                 If modOther.Exists(CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map") = True Then
-                    FileIO.FileSystem.CopyDirectory(CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map", CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map-Renamed by Defiler")
+                    FileIO.FileSystem.MoveDirectory(CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map", CharDir & "\Main\_" & TQChar.Name & "\Levels_World_World01.map-Renamed by Defiler")
                 End If
             End If
         Catch ex As Exception

@@ -46,7 +46,7 @@ Public Class CharacterTests
         End If
         int(p - 3, 4)
         put(p + 1, Text.Encoding.Unicode.GetBytes("Hero"))
-        p += 8 + 18 : put(p, {1})
+        p += 8 + 18 : loc("mainquest") = p : put(p, {1})
         put(p + If(blnIT, 943, 838), {1})
         p += If(blnIT, 967, 862)
         loc("wpnormal") = p
@@ -315,6 +315,33 @@ Public Class CharacterTests
             Assert.True(frm.lstCharList.Enabled)
         Next
         Assert.Equal(New Byte() {2, 0, 0, 0}, File.ReadAllBytes(strFile).Skip(loc("difficulty") - 1).Take(4).ToArray())
+    End Sub
+
+    ''' <summary>Copying over a Main character of the same name renames its map folder away.</summary>
+    <Fact>
+    Public Sub CopyToMainQuestRenamesTheReplacedCharactersMap()
+        Dim frm = MainForm()
+        Dim strRoot As String = NewDir("tqd-copy-")
+        Dim strMap As String = Path.Combine(strRoot, "Main", "_Hero", "Levels_World_World01.map")
+        Directory.CreateDirectory(strMap)
+        Directory.CreateDirectory(Path.Combine(strRoot, "User", "_Hero"))
+        File.WriteAllText(Path.Combine(strMap, "map.dat"), "old")
+        MakeChr(Path.Combine(strRoot, "Main", "_Hero", "player.chr"), False, 7, "Creatures\PC\Male\MalePC01_White.tex", {})
+        Dim strUser As String = Path.Combine(strRoot, "User", "_Hero", "player.chr")
+        Dim loc = MakeChr(strUser, False, 7, "Creatures\PC\Male\MalePC01_White.tex", {})
+        Dim b As Byte() = File.ReadAllBytes(strUser)
+        b(loc("mainquest") - 1) = 0
+        File.WriteAllBytes(strUser, b)
+        ListRoot(frm, strRoot)
+        frm.FixMe()
+        frm.lstCharList.SelectedIndex = -1
+        frm.lstCharList.SelectedIndex = frm.lstCharFiles.Items.Cast(Of String).ToList().FindIndex(Function(s) s.EndsWith("\User\_Hero\player.chr"))
+
+        Using tmr = AnswerDialogs()
+            frm.mnuCharacterCopyToMainQuest.PerformClick()
+        End Using
+        Assert.False(Directory.Exists(strMap))
+        Assert.Equal("old", File.ReadAllText(Path.Combine(strMap & "-Renamed by Defiler", "map.dat")))
     End Sub
 
     ''' <summary>The ids of the normal-difficulty waypoint records in the file.</summary>
