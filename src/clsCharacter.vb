@@ -1255,6 +1255,7 @@ Public Class clsCharacter
 
             For intLoop = 0 To 1
                 If intLoop = 0 Then strCurrentFileArray = "\winsys.dxb" Else strCurrentFileArray = "\winsys.dxg"
+                If Not Exists(strPath & strCurrentFileArray) Then Continue For
                 FileOpen(intFile, strPath & strCurrentFileArray, OpenMode.Binary)
 
                 If bteHeight = 0 And bteWidth = 0 Then

@@ -99,6 +99,8 @@ Partial Public Class frmMain
                 Else
                     strTempFile = TQChar.GetCaravanFile2()
                 End If
+                ' A caravan file that does not exist yet is left as it is.
+                If Not Exists(strTempFile) Then Continue For
 
                 ' Edits go to a tmp copy, and the original is replaced only after the checksum is
                 ' rewritten. An exception part-way through therefore leaves the original file

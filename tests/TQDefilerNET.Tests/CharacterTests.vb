@@ -344,6 +344,24 @@ Public Class CharacterTests
         Assert.Equal("old", File.ReadAllText(Path.Combine(strMap & "-Renamed by Defiler", "map.dat")))
     End Sub
 
+    ''' <summary>With only the second caravan file, Expand Caravan gives that one its first expansion.</summary>
+    <Fact>
+    Public Sub ExpandCaravanResizesTheOnlyCaravanFile()
+        Dim frm = MainForm()
+        LoadMade(frm, False, 7, "Creatures\PC\Male\MalePC01_White.tex")
+        Dim strDxg As String = Replace(frm.TQChar.File, "player.chr", "winsys.dxg")
+        Dim b(99) As Byte
+        b(52) = 4                                               ' the sizes then sit at bytes 74 and 92
+        File.WriteAllBytes(strDxg, b)
+
+        Using tmr = AnswerDialogs()
+            frm.mnuCharacterExpandCaravan.PerformClick()
+        End Using
+        b = File.ReadAllBytes(strDxg)
+        Assert.Equal(New Byte() {8, 10}, {b(73), b(91)})
+        Assert.False(File.Exists(Replace(strDxg, ".dxg", ".dxb")))
+    End Sub
+
     ''' <summary>The ids of the normal-difficulty waypoint records in the file.</summary>
     Private Shared Function SavedWPs(frm As TQDefilerNET.frmMain, loc As Dictionary(Of String, Integer)) As String()
         Dim b As Byte() = File.ReadAllBytes(frm.TQChar.File)
