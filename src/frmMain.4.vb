@@ -170,7 +170,7 @@ Partial Public Class frmMain
                 rtfLatestNews.WordWrap = False
 
                 For x As Integer = 2 To rtfLatestNews.Lines.Length - 1
-                    If rtfLatestNews.Lines.GetValue(x).ToString = Nothing Then
+                    If rtfLatestNews.Lines.GetValue(x).ToString = Nothing And x < rtfLatestNews.Lines.Length - 1 Then
 
                         x = x + 1
 
@@ -194,7 +194,7 @@ Partial Public Class frmMain
 
                 strLatestVersion = Trim(strLatestVersion)
 
-                If Replace(strLatestVersion, ".", "") > Replace(Application.ProductVersion.ToString, ".", "") Then
+                If New Version(strLatestVersion) > My.Application.Info.Version Then
                     btnUpdateNow.Visible = True
 
                     If frmSettings.chkDisableOutdated.Checked = False Then

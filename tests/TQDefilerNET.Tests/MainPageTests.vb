@@ -146,6 +146,30 @@ Public Class MainPageTests
         End Try
     End Sub
 
+    ''' <summary>News that ends with a line break, then a newer version with more digits in a part:
+    ''' the update is still found.</summary>
+    <Fact>
+    Public Sub NewsEndingWithALineBreakStillFindsALongerNewerVersion()
+        Dim strDir As String = NewDir("tqd-upd-")
+        Dim strLog As String = Path.Combine(strDir, "browser.log")
+        Script(Path.Combine(strDir, "browser"), "$1", strLog)
+        Environment.SetEnvironmentVariable("BROWSER", Path.Combine(strDir, "browser"))
+        Dim frm = MainForm()
+        MyProject.Forms.frmSettings.chkDisableOutdated.Checked = True
+        Dim strRoot As String = ServerFiles("10.0.0")
+        File.WriteAllText(Path.Combine(strRoot, "www.defiler-downloads.example", "apps", "tqdefiler", "netlatestnews.txt"), "Head @ one$Body$" & vbLf)
+        Dim p As Process = Serve(strRoot)
+        Try
+            Using tmr = AnswerDialogs()
+                frm.cmdGetNews.PerformClick()
+            End Using
+            Assert.Equal({"http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNET.zip"}, WaitLines(strLog, 1))
+        Finally
+            p.Kill()
+            MyProject.Forms.frmSettings.chkDisableOutdated.Checked = False
+        End Try
+    End Sub
+
     ''' <summary>Opening the mod manager tests its access to a game.dll and leaves its bytes.</summary>
     <Fact>
     Public Sub ModManagerKeepsTheGameDllItTests()
