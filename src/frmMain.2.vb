@@ -855,13 +855,13 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        'Delete duplicates
-        If Exists(strDir & "\Videos") = True And Exists(strDir & "\VideosDis") = True Then
-            MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
-            FileIO.FileSystem.DeleteDirectory(strDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
-        End If
-
         Try
+            'Delete duplicates
+            If Exists(strDir & "\Videos") = True And Exists(strDir & "\VideosDis") = True Then
+                MsgBox("Duplicate video folders found, deleting duplicate.  This is commonly caused by uninstalling and then reinstalling the game when you previously had videos disabled.", MsgBoxStyle.Information, "Duplicate Videos")
+                FileIO.FileSystem.DeleteDirectory(strDir & "\VideosDis", FileIO.DeleteDirectoryOption.DeleteAllContents)
+            End If
+
             If Exists(strDir & "\Videos") = True Then
                 ' RenameDirectory takes only the new name, so the folder stays in strDir.
                 FileIO.FileSystem.RenameDirectory(strDir & "\Videos", "VideosDis")
