@@ -738,9 +738,9 @@ Partial Public Class frmMain
 
     Private Sub mnuMainRunTQ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMainRunTQ.Click
 
-        ' This string is passed as-is when no custom command line is enabled; an enabled one
-        ' replaces it, preceded by a space.
-        Dim strCommandLine As String = "&H0"
+        ' The game gets no arguments unless a custom command line is enabled; an enabled one is
+        ' passed, preceded by a space.
+        Dim strCommandLine As String = ""
 
 
         If strTQCL <> "" And frmSettings.chkTQCL.Checked = True Then
@@ -807,7 +807,7 @@ Partial Public Class frmMain
 
         ' Same rule as the TQ launcher: this default applies unless the IT custom command line is
         ' set and enabled.
-        Dim strCommandLine As String = "&H0"
+        Dim strCommandLine As String = ""
 
         If strITCL <> "" And frmSettings.chkITCL.Checked = True Then
             strCommandLine = " " & strITCL
