@@ -32,16 +32,16 @@ Partial Public Class frmMain
         End If
 
         'Don't change if same
-        If CInt(strInputRes) = lblStatPoints.Text Then Exit Sub
+        If CDbl(strInputRes) = lblStatPoints.Text Then Exit Sub
 
         'Check maximum
-        If (CInt(strInputRes) > 16777215) Then
+        If (CDbl(strInputRes) > 16777215) Then
             MsgBox("# of points cannot be greater than 16,777,215!", MsgBoxStyle.OkOnly, "Maximum")
             Exit Sub
         End If
 
         'Check minimum
-        If (CInt(strInputRes) < 0) Then
+        If (CDbl(strInputRes) < 0) Then
             MsgBox("# of points cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
             Exit Sub
         End If
@@ -88,16 +88,16 @@ Partial Public Class frmMain
         End If
 
         'Don't change if same
-        If CInt(strInputRes) = lblSkillPoints.Text Then Exit Sub
+        If CDbl(strInputRes) = lblSkillPoints.Text Then Exit Sub
 
         'Check maximum
-        If (CInt(strInputRes) > 16777215) Then
+        If (CDbl(strInputRes) > 16777215) Then
             MsgBox("# of points cannot be greater than 16,777,215!", MsgBoxStyle.OkOnly, "Maximum")
             Exit Sub
         End If
 
         'Check minimum
-        If (CInt(strInputRes) < 0) Then
+        If (CDbl(strInputRes) < 0) Then
             MsgBox("# of points cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
             Exit Sub
         End If
@@ -141,7 +141,7 @@ Partial Public Class frmMain
         End If
 
         'Don't change if same
-        If CShort(strInputRes) = CShort(lblReclamationPoints.Text) Then Exit Sub
+        If CDbl(strInputRes) = CShort(lblReclamationPoints.Text) Then Exit Sub
 
         'Make Change
         Try
@@ -182,16 +182,16 @@ Partial Public Class frmMain
         intIndexLoc = CInt(lstSkillsIndex.Items(lstSkills.SelectedIndex))
 
         'Don't change if same
-        If CShort(strInputRes) = CShort(lblSkillLevel.Text) Then Exit Sub
+        If CDbl(strInputRes) = CShort(lblSkillLevel.Text) Then Exit Sub
 
         'Check maximum
-        If CShort(strInputRes) > 40 Then
+        If CDbl(strInputRes) > 40 Then
             MsgBox("Skill level cannot be greater than 40!", MsgBoxStyle.OkOnly, "Maximum")
             Exit Sub
         End If
 
         'Check minimum
-        If CShort(strInputRes) < 0 Then
+        If CDbl(strInputRes) < 0 Then
             MsgBox("Skill level cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
             Exit Sub
         End If
