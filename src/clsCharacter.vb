@@ -954,7 +954,7 @@ Public Class clsCharacter
                     Waypoints(2, intCity) = 0
                 Next
 
-                frmMain.chkCheckAllHades.Visible = True
+                frmMain.chkCheckAllHades.Visible = False
                 frmMain.lblHades.Enabled = False
 
             End If
@@ -1226,6 +1226,7 @@ Public Class clsCharacter
 
 
         Catch Ex As Exception
+            FileClose(intFile, intFileTmp)
             ErrorEvent(Err.GetException, "Failed to fix file(s).", "(FixCaravanFiles() Error)", Nothing)
         End Try
 
@@ -2595,7 +2596,8 @@ superExit:
 
         Try
             Length = CInt(MemoryStream.Length)
-            ReDim Buffer(Length)
+            ReDim Buffer(Length - 1)
+            MemoryStream.Position = 0
             MemoryStream.Read(Buffer, 0, Length)
         Catch ex As Exception
         Finally
@@ -2643,7 +2645,7 @@ superExit:
 
         Try
             Length = CInt(FileStream.Length)
-            ReDim Buffer(Length)
+            ReDim Buffer(Length - 1)
             FileStream.Read(Buffer, 0, Length)
         Catch ex As Exception
         Finally
