@@ -127,29 +127,9 @@ Public Class MainPageTests
         Assert.StartsWith("Error Occurred While Trying to Download Latest Version/News", frm.rtfLatestNews.Text)
     End Sub
 
+    ''' <summary>News that ends with a line break, then a newer version with more digits in a part.</summary>
     <Fact>
     Public Sub NewerVersionWithoutPromptOpensTheFullDownloadAndCloses()
-        Dim strDir As String = NewDir("tqd-upd-")
-        Dim strLog As String = Path.Combine(strDir, "browser.log")
-        Script(Path.Combine(strDir, "browser"), "$1", strLog)
-        Environment.SetEnvironmentVariable("BROWSER", Path.Combine(strDir, "browser"))
-        Dim frm = MainForm()
-        MyProject.Forms.frmSettings.chkDisableOutdated.Checked = True
-        Dim p As Process = Serve(ServerFiles("9.9.9"))
-        Try
-            frm.cmdGetNews.PerformClick()
-            Assert.Equal({"http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNET.zip"}, WaitLines(strLog, 1))
-            Assert.True(frm.IsDisposed)
-        Finally
-            p.Kill()
-            MyProject.Forms.frmSettings.chkDisableOutdated.Checked = False
-        End Try
-    End Sub
-
-    ''' <summary>News that ends with a line break, then a newer version with more digits in a part:
-    ''' the update is still found.</summary>
-    <Fact>
-    Public Sub NewsEndingWithALineBreakStillFindsALongerNewerVersion()
         Dim strDir As String = NewDir("tqd-upd-")
         Dim strLog As String = Path.Combine(strDir, "browser.log")
         Script(Path.Combine(strDir, "browser"), "$1", strLog)
@@ -164,6 +144,7 @@ Public Class MainPageTests
                 frm.cmdGetNews.PerformClick()
             End Using
             Assert.Equal({"http://www.tqtools.example/apps/tqdefiler/downloads/TQDefilerNET.zip"}, WaitLines(strLog, 1))
+            Assert.True(frm.IsDisposed)
         Finally
             p.Kill()
             MyProject.Forms.frmSettings.chkDisableOutdated.Checked = False
