@@ -123,11 +123,11 @@ Module modChecksum
                 Return "1.30"
             ElseIf strtmp = "140:47:90:124" Then
                 Return "1.20"
-            ElseIf strtmp = ChrW(30) & "143:166:212:57" Then
+            ElseIf strtmp = "143:166:212:57" Then
                 Return "1.15"
             ElseIf strtmp = "143:164:157:57" Then
                 Return "1.11"
-            ElseIf strtmp = ChrW(30) & "143:34:220:57" Then
+            ElseIf strtmp = "143:34:220:57" Then
                 Return "1.08"
             ElseIf strtmp = "144:168:148:92" Then
                 Return "1.01"

@@ -148,6 +148,19 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub TheChecksumsOfVersions115And108AreKnown()
+        ' The same one-bit-per-byte file as above builds 143:166:212:57 and 143:34:220:57.
+        For Each pair In {({&H39D4A68FUI, "1.15"}), ({&H39DC228FUI, "1.08"})}
+            Dim bytFile(48) As Byte
+            For i = 0 To 31
+                bytFile(16 + i) = CByte((CUInt(pair(0)) >> (31 - i)) And 1UI)
+            Next
+            File.WriteAllBytes(Path.Combine(strGame, "ArchiveTool.exe"), bytFile)
+            Assert.Equal(pair(1), TQDefilerNET.modChecksum.CreateChecksum(strGame))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub RecoverDetectReadsTheRegistry()
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(strRoot, "registry"))
         Dim strIT As String = Path.Combine(strRoot, "ITGame")
