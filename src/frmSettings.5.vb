@@ -184,8 +184,9 @@ Partial Public Class frmSettings
         Try
             ' Removes "\Defiler Backups" and "\player.chr" from the stored character path to reach
             ' the folder holding the live files. If no character is selected, the index -1 throws
-            ' here, before any file is touched.
+            ' here, before any file is touched; with no backup selected nothing is asked or moved.
             Dim path As String = Replace(Replace(CStr(lstABCharacterFiles.Items(lstABCharacters.SelectedIndex)), "\Defiler Backups", ""), "\player.chr", "")
+            If lstBackups.SelectedIndex = -1 Then Exit Sub
 
             ' The confirmation reads the backup name as a time in its last four characters and a
             ' date in its first ten, with dots shown as slashes.

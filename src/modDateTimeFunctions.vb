@@ -3,8 +3,9 @@ Module modDateTimeFunctions
     ''' <summary>
     ''' Converts a time such as "9:05 PM" to four-digit 24-hour form. Spaces are removed and the
     ''' text is split on ':'; the hour comes from the first part, the minute from the first two
-    ''' characters of the second, and a trailing "PM" on the last part adds 12, giving "2105". Empty
-    ''' input gives the current hour and minute, and input without ':' fails and returns "".
+    ''' characters of the second, and a trailing "PM" on the last part adds 12 to hours below 12,
+    ''' giving "2105" ("12:30 PM" stays "1230"). Empty input gives the current hour and minute,
+    ''' and input without ':' fails and returns "".
     ''' </summary>
     Public Function ArmyTime(Optional ByVal strTime As String = "") As String
         'Mostly like AM, but no ':'. Military time (24 hour, ex: 21:00 [9 PM] -> 2100)
@@ -21,7 +22,7 @@ Module modDateTimeFunctions
                 strTempTime = Split(strTime, ":")
                 strHour = strTempTime(0)
                 strMinute = Left(strTempTime(1), 2)
-                If Right(UCase(strTempTime(UBound(strTempTime))), 2) = "PM" Then
+                If Right(UCase(strTempTime(UBound(strTempTime))), 2) = "PM" And CInt(strHour) < 12 Then
                     strHour = CStr(CInt(strHour) + 12)
                 End If
                 If Len(strHour) = 1 Then
@@ -43,8 +44,8 @@ Module modDateTimeFunctions
 
     ''' <summary>
     ''' Converts four-digit 24-hour text to 12-hour form using its first two and last two
-    ''' characters: "2100" becomes "9:00 PM" and "0930" becomes "9:30 AM". Empty input gives the
-    ''' current time with seconds, and non-numeric input returns "".
+    ''' characters: "2100" becomes "9:00 PM", "1230" becomes "12:30 PM" and "0930" becomes
+    ''' "9:30 AM". Empty input gives the current time with seconds, and non-numeric input returns "".
     ''' </summary>
     Public Function NormalTime(Optional ByVal strTime As String = "") As String
         'Mostly like AM, but with ':' and "AM" or "PM" appended (ex: 2100 -> 9:00 PM)
@@ -58,6 +59,8 @@ Module modDateTimeFunctions
                 If CInt(Left(strTime, 2)) > 12 Then
                     strTime = CStr(CInt(Left(strTime, 2) - 12)) & ":" & Right(strTime, 2)
                     strTime += " PM"
+                ElseIf CInt(Left(strTime, 2)) = 12 Then
+                    strTime = "12:" & Right(strTime, 2) & " PM"
                 Else
                     strTime = CStr(CInt(Left(strTime, 2))) & ":" & Right(strTime, 2)
                     strTime = LTrim(strTime) & " AM"

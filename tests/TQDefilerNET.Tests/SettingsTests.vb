@@ -293,6 +293,47 @@ Public Class SettingsTests
         Assert.False(frm.cmdRestore.Enabled)
     End Sub
 
+    ''' <summary>
+    ''' Closes the error message the next ticks bring up, and clicks Yes on a question, as a user
+    ''' would; the mailer that follows an error is hidden by the test.
+    ''' </summary>
+    Private Function AnswerMessages() As Timer
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                     Dim btnYes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                     If btnYes IsNot Nothing Then
+                                         btnYes.PerformClick()
+                                     ElseIf f.Text.EndsWith("Error)") Then
+                                         f.Close()
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
+
+    <Fact>
+    Public Sub RestoreWithNoBackupChosenLeavesTheCharacterAndNoonReadsPM()
+        Dim strHero As String = Path.Combine(strRoot, "TQ", "Defiler Backups", "Main", "Hero")
+        Directory.CreateDirectory(strHero)
+        File.WriteAllText(Path.Combine(strHero, "player 01.01.2020.1230.chr"), "backup")
+        frm.tabSettings.SelectedTab = frm.AutoBackup
+        frm.lstABCharacters.SelectedIndex = Array.IndexOf(Names(frm.lstABCharacters), "Hero [TQ]")
+        frm.lstBackups.SelectedIndex = 0
+        frm.lstBackups.SelectedIndex = -1
+        Console.Error.WriteLine("DBG enabled=" & frm.cmdRestore.Enabled & " sel=" & frm.lstBackups.SelectedIndex & " n=" & frm.lstBackups.Items.Count & " char=" & frm.lstABCharacters.SelectedIndex)
+
+        Using tmr = AnswerMessages()
+            frm.cmdRestore.PerformClick()
+        End Using
+        MyProject.Forms.frmMailer.Hide()
+
+        Assert.Equal("TQ/Main/_Hero", File.ReadAllText(Path.Combine(strRoot, "TQ", "Main", "_Hero", "player.chr")))
+        ' The confirmation shows the backup's time of day this way.
+        Assert.Equal("12:30 PM", TQDefilerNET.modDateTimeFunctions.NormalTime("1230"))
+    End Sub
+
     <Fact>
     Public Sub ExplicitModeCopiesTheChosenCharacterKeepingTwo()
         frm.cboExplicitMinutes.SelectedIndex = 0
