@@ -215,10 +215,10 @@ Partial Public Class frmSettings
             End If
 
             ' The caravan backup path comes from the character backup path by swapping "player"
-            ' for "winsys" and "chr" for "dxb". Replace changes every occurrence in the full path,
-            ' so "...\player X.chr" becomes "...\winsys X.dxb".
-            If Exists(Replace(Replace(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), "player", "winsys"), "chr", "dxb")) Then
-                FileCopy(Replace(Replace(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), "player", "winsys"), "chr", "dxb"), path & "\winsys.dxb")
+            ' for "winsys" and "chr" for "dxb" in its file name alone, so "...\player X.chr" becomes
+            ' "...\winsys X.dxb" whatever the folders above it are called.
+            If Exists(IO.Path.GetDirectoryName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) & "\" & Replace(Replace(IO.Path.GetFileName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))), "player", "winsys"), "chr", "dxb")) Then
+                FileCopy(IO.Path.GetDirectoryName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) & "\" & Replace(Replace(IO.Path.GetFileName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))), "player", "winsys"), "chr", "dxb"), path & "\winsys.dxb")
                 restoredCaravan = True
             End If
 
@@ -231,8 +231,8 @@ Partial Public Class frmSettings
                 FileIO.FileSystem.DeleteFile(path & "\winsys.dxg")
             End If
 
-            If Exists(Replace(Replace(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), "player", "winsys"), "chr", "dxg")) Then
-                FileCopy(Replace(Replace(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), "player", "winsys"), "chr", "dxg"), path & "\winsys.dxg")
+            If Exists(IO.Path.GetDirectoryName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) & "\" & Replace(Replace(IO.Path.GetFileName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))), "player", "winsys"), "chr", "dxg")) Then
+                FileCopy(IO.Path.GetDirectoryName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) & "\" & Replace(Replace(IO.Path.GetFileName(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))), "player", "winsys"), "chr", "dxg"), path & "\winsys.dxg")
                 restoredCaravan = True
             End If
 
