@@ -9,7 +9,8 @@ Partial Public Class frmSettings
     ''' <summary>
     ''' Each tick lowers the Tag by one and shows it, so "5" becomes 4 and the label reads "4 min".
     ''' Only the tick that brings it to zero takes a backup of the selected character and then
-    ''' resets the countdown. Both Try blocks leave early on failure without resetting the Tag.
+    ''' resets the countdown. A failure in either Try block resets it too before it is reported,
+    ''' so the next attempt comes one interval later.
     ''' </summary>
     Private Sub tmrExplicit_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrExplicit.Tick
         tmrExplicit.Tag = CInt(tmrExplicit.Tag) - 1
@@ -37,6 +38,7 @@ Partial Public Class frmSettings
                 If Not Exists(frmMain.TQChar.ITCharPath & "\Defiler Backups\Explicit\Main") Then MkDir(frmMain.TQChar.ITCharPath & "\Defiler Backups\Explicit\Main")
                 If Not Exists(frmMain.TQChar.ITCharPath & "\Defiler Backups\Explicit\Custom") Then MkDir(frmMain.TQChar.ITCharPath & "\Defiler Backups\Explicit\Custom")
             Catch oops As Exception
+                tmrExplicit.Tag = cboExplicitMinutes.Text
                 ErrorEvent(oops, "Failed to check or create needed backup folders.", "(Explicit Mode Error)", Nothing)
                 Exit Sub
             End Try
@@ -85,12 +87,12 @@ Partial Public Class frmSettings
                     MkDir(strBakDir)
                     ' Copies the whole character save folder into the new backup folder.
                     CopyDirectory(lstExplicitDirs.Items(cboExplicitCharacter.SelectedIndex), strBakDir)
-                    ' The countdown restarts from the chosen interval only after the copy has
-                    ' succeeded.
+                    ' After the copy the countdown restarts from the chosen interval.
                     tmrExplicit.Tag = cboExplicitMinutes.Text
                     lblCountDownExplicit.Text = tmrExplicit.Tag & " min"
                 End If
             Catch opps As Exception
+                tmrExplicit.Tag = cboExplicitMinutes.Text
                 ErrorEvent(opps, "Failed to create explicit backup.", "(Explicit Mode Error)", Nothing)
                 Exit Sub
             End Try

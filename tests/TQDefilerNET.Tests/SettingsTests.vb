@@ -335,6 +335,22 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub AFailedExplicitBackupStartsTheCountdownAgain()
+        frm.cboExplicitMinutes.SelectedIndex = 0
+        frm.chkExplicitMode.Checked = True
+        frm.cboExplicitCharacter.SelectedIndex = -1
+        frm.tmrExplicit.Tag = "1"
+
+        Using tmr = AnswerMessages()
+            RaiseTick(frm.tmrExplicit)
+        End Using
+        MyProject.Forms.frmMailer.Hide()
+        RaiseTick(frm.tmrExplicit)
+
+        Assert.Equal("4 min", frm.lblCountDownExplicit.Text)
+    End Sub
+
+    <Fact>
     Public Sub ExplicitModeCopiesTheChosenCharacterKeepingTwo()
         frm.cboExplicitMinutes.SelectedIndex = 0
         frm.chkExplicitMode.Checked = True
