@@ -118,8 +118,8 @@ Partial Public Class frmSettings
                 fbDialog.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
             End If
 
-            ' The dialog result is not read; the check below decides by SelectedPath alone.
-            fbDialog.ShowDialog()
+            ' A cancelled dialog changes nothing, whatever folder it was started at.
+            If fbDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             If fbDialog.SelectedPath <> "" And Exists(fbDialog.SelectedPath) Then
                 lblTQVaultPath.Text = fbDialog.SelectedPath

@@ -139,7 +139,7 @@ Partial Public Class frmSettings
             If Exists(lblTQExe.Text) Then
                 ofDialog.InitialDirectory = lblTQExe.Text
             Else
-                ofDialog.InitialDirectory = 17
+                ofDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
             End If
             ofDialog.ShowDialog()
             ' The pick is kept only when a file was chosen and it exists on disk.
@@ -161,7 +161,7 @@ Partial Public Class frmSettings
             If Exists(lblITExe.Text) Then
                 ofDialog.InitialDirectory = lblITExe.Text
             Else
-                ofDialog.InitialDirectory = 17
+                ofDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
             End If
             ofDialog.ShowDialog()
             If ofDialog.FileName <> "" And Exists(ofDialog.FileName) Then
@@ -203,9 +203,9 @@ Partial Public Class frmSettings
             If Exists(frmMain.strTQExeSD) Then
                 fbDialog.SelectedPath = frmMain.strTQExeSD
             Else
-                fbDialog.SelectedPath = 17
+                fbDialog.RootFolder = Environment.SpecialFolder.MyComputer
             End If
-            fbDialog.ShowDialog()
+            If fbDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
             If fbDialog.SelectedPath <> "" And Exists(fbDialog.SelectedPath) Then
                 frmMain.strTQExeSD = fbDialog.SelectedPath
             End If
@@ -231,9 +231,9 @@ Partial Public Class frmSettings
             If Exists(frmMain.strITExeSD) Then
                 fbDialog.SelectedPath = frmMain.strITExeSD
             Else
-                fbDialog.SelectedPath = 17
+                fbDialog.RootFolder = Environment.SpecialFolder.MyComputer
             End If
-            fbDialog.ShowDialog()
+            If fbDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
             If fbDialog.SelectedPath <> "" And Exists(fbDialog.SelectedPath) Then
                 frmMain.strITExeSD = fbDialog.SelectedPath
             End If

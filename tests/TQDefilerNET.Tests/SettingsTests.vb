@@ -75,8 +75,8 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>
-    ''' Answers the next file or folder dialog as a user would: its result is set, then it is
-    ''' closed (Mono shows these dialogs in a form named DialogForm; the handlers read the path).
+    ''' Answers the next file or folder dialog as a user would: its result is set, then OK closes
+    ''' it (Mono shows these dialogs in a form named DialogForm; the handlers read the path).
     ''' </summary>
     Private Sub AnswerDialog(setResult As Action)
         Dim tmr As New Timer With {.Interval = 100}
@@ -85,7 +85,7 @@ Public Class SettingsTests
                                  If dlg Is Nothing Then Return
                                  tmr.Dispose()
                                  setResult()
-                                 dlg.Close()
+                                 dlg.DialogResult = DialogResult.OK
                              End Sub
         tmr.Start()
     End Sub
