@@ -195,7 +195,7 @@ Partial Public Class frmSettings
             ' The last two probes use fixed absolute folders, checking the 32-bit Program Files
             ' location before the plain one.
             If Exists("C:\Program Files (x86)\talverio\TQVault\TQVault.exe") Then
-                If MsgBox("TQ Vault was found within its own install folder, use this path as the TQ Vault path?" & vbNewLine & vbNewLine & VaultDirectory(), MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "TQ Vault Found!") = MsgBoxResult.Yes Then
+                If MsgBox("TQ Vault was found within its own install folder, use this path as the TQ Vault path?" & vbNewLine & vbNewLine & "C:\Program Files (x86)\talverio\TQVault", MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "TQ Vault Found!") = MsgBoxResult.Yes Then
                     frmMain.strTQVaultDir = "C:\Program Files (x86)\talverio\TQVault"
                     lblTQVaultPath.Text = frmMain.strTQVaultDir
 
@@ -204,7 +204,7 @@ Partial Public Class frmSettings
             End If
 
             If Exists("C:\Program Files\talverio\TQVault\TQVault.exe") Then
-                If MsgBox("TQ Vault was found within its own install folder, use this path as the TQ Vault path?" & vbNewLine & vbNewLine & VaultDirectory(), MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "TQ Vault Found!") = MsgBoxResult.Yes Then
+                If MsgBox("TQ Vault was found within its own install folder, use this path as the TQ Vault path?" & vbNewLine & vbNewLine & "C:\Program Files\talverio\TQVault", MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "TQ Vault Found!") = MsgBoxResult.Yes Then
                     frmMain.strTQVaultDir = "C:\Program Files\talverio\TQVault"
                     lblTQVaultPath.Text = frmMain.strTQVaultDir
 
