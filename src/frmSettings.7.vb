@@ -237,9 +237,8 @@ Partial Public Class frmSettings
         'Find out if Titan Quest Main Quest is visible.
         strMainTQ = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowTQMain", "1"))
         ' Visibility values default to "1" and are lowercased first, so only "0" or "false" in any
-        ' letter case hide a category; any other value leaves the box as it was, because it is
-        ' never set to checked here.
-        If strMainTQ = "0" Or strMainTQ = "false" Then chkTQMain.Checked = False
+        ' letter case hide a category; any other value checks the box.
+        chkTQMain.Checked = Not (strMainTQ = "0" Or strMainTQ = "false")
 
         'Determine the Titan Quest Custom Quest Tag
         frmMain.strCustomTag = ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "CustomTag", "")
@@ -250,7 +249,7 @@ Partial Public Class frmSettings
 
         'Find out if Titan Quest Custom Quest is visible.
         strCustomTQ = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowTQCustom", "1"))
-        If strCustomTQ = "0" Or strCustomTQ = "false" Then chkTQCustom.Checked = False
+        chkTQCustom.Checked = Not (strCustomTQ = "0" Or strCustomTQ = "false")
 
         'Determine the Titan Quest Immortal Throne Main Quest Tag
         frmMain.strMainITTag = ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "MainITTag", "")
@@ -259,7 +258,7 @@ Partial Public Class frmSettings
 
         'Find out if Titan Quest Immortal Throne Main Quest is visible.
         strMainIT = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowITMain", "1"))
-        If strMainIT = "0" Or strMainIT = "false" Then chkITMain.Checked = False
+        chkITMain.Checked = Not (strMainIT = "0" Or strMainIT = "false")
 
         'Determine the Titan Quest Immortal Throne Custom Quest Tag
         frmMain.strCustomITTag = ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "CustomITTag", "")
@@ -268,31 +267,31 @@ Partial Public Class frmSettings
 
         'Find out if Titan Quest Immortal Throne Custom Quest is visible.
         strCustomIT = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowITCustom", "1"))
-        If strCustomIT = "0" Or strCustomIT = "false" Then chkITCustom.Checked = False
+        chkITCustom.Checked = Not (strCustomIT = "0" Or strCustomIT = "false")
 
         'Find out if Immortal Throne characters are being removed from the listings.
         strShowIT = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowITOnly", "0"))
         ' The opt-in flags work the other way round: they default to "0", only "1" or "true" check
-        ' the box, and nothing here unchecks a box that is already checked.
-        If strShowIT = "1" Or strShowIT = "true" Then chkShowITOnly.Checked = True
+        ' the box, and any other value unchecks it.
+        chkShowITOnly.Checked = (strShowIT = "1" Or strShowIT = "true")
 
         'Find out if the user wants to disable the newsletter version checking.
         strUpdates = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "CheckNewsVersion", "0"))
         ' The value is stored under CheckNewsVersion, yet a stored "1" checks the Disable box; the
         ' next setting reuses strUpdates in the same way.
-        If strUpdates = "1" Or strUpdates = "true" Then chkDisableNewsVersion.Checked = True
+        chkDisableNewsVersion.Checked = (strUpdates = "1" Or strUpdates = "true")
 
         'Find out if the user wants to disable outdated version checking.
         strUpdates = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "ShowUpdates", "0"))
-        If strUpdates = "1" Or strUpdates = "true" Then chkDisableOutdated.Checked = True
+        chkDisableOutdated.Checked = (strUpdates = "1" Or strUpdates = "true")
 
         'Find out if the user wants to disable Titan Quest warning messages
         strWarnings = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "DisableWarning", "0"))
-        If strWarnings = "1" Or strWarnings = "true" Then chkDisableTQWarnings.Checked = True
+        chkDisableTQWarnings.Checked = (strWarnings = "1" Or strWarnings = "true")
 
         'Find out if the user wants to disable the quote of the day.
         strQuote = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "DisableQuote", "0"))
-        If strQuote = "1" Or strQuote = "true" Then chkDisableQuote.Checked = True
+        chkDisableQuote.Checked = (strQuote = "1" Or strQuote = "true")
 
         'Determine the Automatic Backup Minutes
         iData = CType(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "BackupMinutes", "0"), Integer)
@@ -323,7 +322,7 @@ Partial Public Class frmSettings
 
         'Determine if explicit mode should be enabled
         strExplicit = LCase(ReadKey("HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler", "EnableEM", "0"))
-        ' Like the other opt-in flags, explicit mode is only ever switched on here, never off.
-        If strExplicit = "1" Or strExplicit = "true" Then chkExplicitMode.Checked = True
+        ' Like the other opt-in flags, explicit mode is switched on or off as stored.
+        chkExplicitMode.Checked = (strExplicit = "1" Or strExplicit = "true")
     End Sub
 End Class

@@ -167,9 +167,11 @@ Public Class SettingsTests
         Directory.CreateDirectory(strIT)
         File.WriteAllText(Path.Combine(strIT, "Tqit.exe"), "")
         Dim strKey As String = "HKEY_LOCAL_MACHINE\SOFTWARE\DT\Defiler"
+        ' Recovery sets every box as stored: news and quote stay off for the other tests.
         Dim values = {"GameDirectory", strGame, "ITGameDirectory", strIT, "GameVersion", "1.20", "ITGameVersion", "1.10",
                       "CharPath", Path.Combine(strRoot, "TQ"), "ITCharPath", Path.Combine(strRoot, "Immortal Throne"),
-                      "MainTag", "<M>", "ShowTQMain", "0", "ShowITOnly", "1", "BackupMinutes", "3", "BackupNumber", "1", "ExplicitMinutes", "1"}
+                      "MainTag", "<M>", "ShowTQMain", "0", "ShowITOnly", "1", "BackupMinutes", "3", "BackupNumber", "1", "ExplicitMinutes", "1",
+                      "CheckNewsVersion", "1", "DisableQuote", "1"}
         Try
             For i = 0 To values.Length - 1 Step 2
                 TQDefilerNET.modOther.WriteKey(strKey, values(i), values(i + 1))
