@@ -105,7 +105,7 @@ Module modOther
         If Right(strString, 1) = "\" Then
             strString = Left(strString, Len(strString) - 1)
         End If
-        Replace(Right(strString, 15), "//", "/")
+        strString = Replace(strString, "//", "/")
         Return strString
     End Function
 
