@@ -9,7 +9,7 @@ Imports System.Text
 ''' </summary>
 Module modProtection
 
-    Public Function Encrypt(ByVal Original As String, Optional ByVal Key() As Byte = Nothing, Optional ByVal IV() As Byte = Nothing) As String
+    Public Function Encrypt(ByVal Original As String, ByVal Key() As Byte, ByVal IV() As Byte) As String
 
         Dim strEncrypted As String = ""
 
@@ -19,17 +19,16 @@ Module modProtection
 
             Dim rc2CSP As New RC2CryptoServiceProvider
 
-            ' With no key passed, the provider's own generated key is copied into Key so
-            ' CreateEncryptor receives it; the IV below follows the same rule. The generated
-            ' values are not handed back to the caller.
+            ' Without the caller's key and IV the text could never be decrypted, so a missing one
+            ' fails here and is reported instead of returning ciphertext nobody can read.
             If Key Is Nothing Then
-                Key = rc2CSP.Key
+                Throw New ArgumentNullException("Key")
             Else
                 rc2CSP.Key = Key
             End If
 
             If IV Is Nothing Then
-                IV = rc2CSP.IV
+                Throw New ArgumentNullException("IV")
             Else
                 rc2CSP.IV = IV
             End If
