@@ -113,19 +113,13 @@ Public Class ModHandlerTests
     <Fact>
     Public Sub PatcherRestoresEachEntryPastAnEmptyAddress()
         Dim strDir As String = NewGame("Game.dll", &H30), frm As TQDefilerNET.frmMods = MyProject.Forms.frmMods
-        Dim tmrError As New Timer With {.Interval = 100}
-        AddHandler tmrError.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                          If f.Text.EndsWith("(Patcher() Error)") Then f.Close()
-                                      Next
-                                  End Sub
         SetGames("", "N/A", "", "N/A")
         Try
-            tmrError.Start()
-            Assert.Equal(0L, TQDefilerNET.modPatcher.Patcher(Path.Combine(strDir, "Game.dll"), {"&H10", "", "&H20"}, {"AA", "", "BB"}, {"CC", "", "DD"}))
+            Using tmr = AnswerDialogs()
+                Assert.Equal(0L, TQDefilerNET.modPatcher.Patcher(Path.Combine(strDir, "Game.dll"), {"&H10", "", "&H20"}, {"AA", "", "BB"}, {"CC", "", "DD"}))
+            End Using
             Assert.Equal("BB", Read(Path.Combine(strDir, "Game.dll"), &H20, 1))
         Finally
-            tmrError.Dispose()
             frm.tmrRefresh.Enabled = False
         End Try
     End Sub

@@ -105,19 +105,10 @@ Public Class ModsTests
         Dim strIT As String = MakeIT()
         MakeFile(Path.Combine(strIT, "Game.dll"), &H190000, 514687, "EB00556677")
         SetGames("", "N/A", strIT, "1.10")
-        Dim tmrNotice As New Timer With {.Interval = 100}
-        AddHandler tmrNotice.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If f.Text = "Outdated Mod!" Or f.Text.EndsWith("(CheckITMods() Error)") Then f.Close()
-                                       Next
-                                   End Sub
-        Try
-            tmrNotice.Start()
+        Using tmr = AnswerDialogs()
             TQDefilerNET.modModsIT.CheckITMods()
-            Assert.Equal("74-04-55-66-77", BitConverter.ToString(File.ReadAllBytes(Path.Combine(strIT, "Game.dll")), 514687, 5))
-        Finally
-            tmrNotice.Dispose()
-        End Try
+        End Using
+        Assert.Equal("74-04-55-66-77", BitConverter.ToString(File.ReadAllBytes(Path.Combine(strIT, "Game.dll")), 514687, 5))
     End Sub
 
     ''' <summary>No base-game version: a refresh leaves its folder alone.</summary>

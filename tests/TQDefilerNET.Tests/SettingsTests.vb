@@ -295,26 +295,6 @@ Public Class SettingsTests
         Assert.False(frm.cmdRestore.Enabled)
     End Sub
 
-    ''' <summary>
-    ''' Closes the error message the next ticks bring up, and clicks Yes on a question, as a user
-    ''' would; the mailer that follows an error is hidden by the test.
-    ''' </summary>
-    Private Function AnswerMessages() As Timer
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                     Dim btnYes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-                                     If btnYes IsNot Nothing Then
-                                         btnYes.PerformClick()
-                                     ElseIf f.Text.EndsWith("Error)") Then
-                                         f.Close()
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
     <Fact>
     Public Sub RestoreWithNoBackupChosenLeavesTheCharacterAndNoonReadsPM()
         Dim strHero As String = Path.Combine(strRoot, "TQ", "Defiler Backups", "Main", "Hero")
@@ -324,9 +304,8 @@ Public Class SettingsTests
         frm.lstABCharacters.SelectedIndex = Array.IndexOf(Names(frm.lstABCharacters), "Hero [TQ]")
         frm.lstBackups.SelectedIndex = 0
         frm.lstBackups.SelectedIndex = -1
-        Console.Error.WriteLine("DBG enabled=" & frm.cmdRestore.Enabled & " sel=" & frm.lstBackups.SelectedIndex & " n=" & frm.lstBackups.Items.Count & " char=" & frm.lstABCharacters.SelectedIndex)
 
-        Using tmr = AnswerMessages()
+        Using tmr = AnswerDialogs()
             frm.cmdRestore.PerformClick()
         End Using
         MyProject.Forms.frmMailer.Hide()
@@ -343,7 +322,7 @@ Public Class SettingsTests
         frm.cboExplicitCharacter.SelectedIndex = -1
         frm.tmrExplicit.Tag = "1"
 
-        Using tmr = AnswerMessages()
+        Using tmr = AnswerDialogs()
             RaiseTick(frm.tmrExplicit)
         End Using
         MyProject.Forms.frmMailer.Hide()
