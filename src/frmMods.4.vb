@@ -691,6 +691,7 @@ Partial Public Class frmMods
     ''' large stacks.
     ''' </summary>
     Private Sub chkITBmanPotionStacking_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITBmanPotionStacking.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
 
         ' strHexOld here holds the two offset strings and strOffset holds the old byte strings.
         ' They go to Patcher in the same argument positions as strHexOff and strHexOld in the
@@ -835,6 +836,7 @@ Partial Public Class frmMods
     ''' sequence at each; as with potion stacking, only version "1.10" is accepted.
     ''' </summary>
     Private Sub chkITBmanShowHidden_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles chkITBmanShowHidden.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
 
         'Defines the string array for the hex values (old/new) and offsets (depending on the version)...
         Dim strHexOff(1), strHexNew(1), strHexOld(1) As String

@@ -11,6 +11,7 @@ Partial Public Class frmMods
     ''' checked and patched.
     ''' </summary>
     Private Sub chkITSSDisplayAnger_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSDisplayAnger.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -46,6 +47,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITDortadorRelicsInUniques_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInUniques.MouseUp, chkITBmanRelicsInUniques.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -77,6 +79,7 @@ Partial Public Class frmMods
     ''' &amp;H38F3B. Patcher's result also drives the link with the pet damage mod below.
     ''' </summary>
     Private Sub chkITDortadorShowDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowDamage.MouseUp, chkITBmanShowDamage.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -141,6 +144,7 @@ Partial Public Class frmMods
     ''' runs its patch as well.
     ''' </summary>
     Private Sub chkITDortadorShowPetDamage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowPetDamage.MouseUp, chkITBmanShowPetDamage.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -180,6 +184,7 @@ Partial Public Class frmMods
     ''' length at each index: three bytes at the first site, two at the second.
     ''' </summary>
     Private Sub chkITDortadorRelicsInAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsInAll.MouseUp, chkITBmanRelicsInAll.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -208,6 +213,7 @@ Partial Public Class frmMods
     ''' One two-byte site at &amp;HAA52E, with a check and patch of equal length.
     ''' </summary>
     Private Sub chkITDortadorRelicsAreRelative_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRelicsAreRelative.MouseUp, chkITBmanRelicsAreRelative.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -234,6 +240,7 @@ Partial Public Class frmMods
     ''' same patch is written.
     ''' </summary>
     Private Sub chkITDortadorFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorFlyingBodies.MouseUp, chkITBmanFlyingBodies.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -266,6 +273,7 @@ Partial Public Class frmMods
     ''' at &amp;H2E5A20.
     ''' </summary>
     Private Sub chkITDortadorRockinCriticals_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRockinCriticals.MouseUp, chkITBmanRockinCriticals.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -303,6 +311,7 @@ Partial Public Class frmMods
     ''' only where single bytes 33, 32 or 31 become 39.
     ''' </summary>
     Private Sub chkITDortadorNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorNoArtifactIngredients.MouseUp, chkITBmanNoArtifactIngredients.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -329,6 +338,7 @@ Partial Public Class frmMods
     ''' &amp;H2E5A30.
     ''' </summary>
     Private Sub chkITDortadorRemoveCommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveCommonItems.MouseUp, chkITBmanRemoveCommonItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -363,6 +373,7 @@ Partial Public Class frmMods
     ''' One two-byte site at &amp;HE18D, where "7408" is checked and "9090" written.
     ''' </summary>
     Private Sub chkITDortadorRemoveBrokenItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveBrokenItems.MouseUp, chkITBmanRemoveBrokenItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -389,6 +400,7 @@ Partial Public Class frmMods
     ''' bytes at &amp;H2E1144.
     ''' </summary>
     Private Sub chkITDortadorRemoveUncommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorRemoveUncommonItems.MouseUp, chkITBmanRemoveUncommonItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -425,6 +437,7 @@ Partial Public Class frmMods
     ''' the usual offset, check and patch arrays and hands all four to Patcher.
     ''' </summary>
     Private Sub chkITDortadorUniqueChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorUniqueChanceMultiplier.MouseUp, chkITBmanUniqueChanceMultiplier.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -514,6 +527,7 @@ Partial Public Class frmMods
     ''' bytes and share their first six bytes.
     ''' </summary>
     Private Sub chkITDortadorShowItemsToggle_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITDortadorShowItemsToggle.MouseUp, chkITBmanShowItemsToggle.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -543,6 +557,7 @@ Partial Public Class frmMods
     ''' One single-byte site at &amp;H7C3F6, checking "74" and writing "EB".
     ''' </summary>
     Private Sub chkITSSDisableZeusSpeech_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSDisableZeusSpeech.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
@@ -573,6 +588,7 @@ Partial Public Class frmMods
     ''' it), through ITPatch.
     ''' </summary>
     Private Sub chkITSSRemoveDeathPenalty_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveDeathPenalty.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H8E81C", "D91C24", "909090")
     End Sub
 

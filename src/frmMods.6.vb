@@ -18,6 +18,7 @@ Partial Public Class frmMods
     ''' each byte written as two hex digits.
     ''' </summary>
     Private Sub chkBmanPotionStacking_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanPotionStacking.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(1), strNewBytes(1), strOldBytes(1) As String
 
         ' Version is compared as an exact string, so only the six listed versions get offsets.
@@ -72,6 +73,7 @@ Partial Public Class frmMods
     ''' in every version, for example &amp;H9755F - &amp;H9755A for 1.30.
     ''' </summary>
     Private Sub chkBmanRelicsInUniques_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRelicsInUniques.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(1), strNewBytes(1), strOldBytes(1) As String
 
         If frmMain.TQChar.Version = "1.30" Then
@@ -116,6 +118,7 @@ Partial Public Class frmMods
     ''' &amp;H3B (59) and then &amp;H49 (73) bytes, and the same gaps hold for every listed version.
     ''' </summary>
     Private Sub chkBmanShowDamage_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanShowDamage.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(2), strNewBytes(2), strOldBytes(2) As String
 
         ' Holds Patcher's result so the follow-up, either a note or the pet-damage cleanup, can be
@@ -193,6 +196,7 @@ Partial Public Class frmMods
     ''' early with a warning on any unlisted version.
     ''' </summary>
     Private Sub chkBmanRelicsAreRelative_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRelicsAreRelative.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(0), strNewBytes(0), strOldBytes(0) As String
 
         If frmMain.TQChar.Version = "1.30" Then
@@ -233,6 +237,7 @@ Partial Public Class frmMods
     ''' lengths match within each pair.
     ''' </summary>
     Private Sub chkBmanRelicsInAll_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRelicsInAll.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(1), strNewBytes(1), strOldBytes(1) As String
 
         If frmMain.TQChar.Version = "1.30" Then
@@ -278,6 +283,7 @@ Partial Public Class frmMods
     ''' Writes one 2-byte pair at a version-specific offset and discards Patcher's result.
     ''' </summary>
     Private Sub chkBmanRemoveBrokenItems_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRemoveBrokenItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strValues(0), strNewBytes(0), strOldBytes(0) As String
 
         ' Versions 1.30 and 1.20 use the same offset &H1A55E, but they sit in separate branches.

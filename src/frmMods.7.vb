@@ -6,6 +6,7 @@ Partial Public Class frmMods
     ''' call applies this patch; it also pulls in the required show-damage mod when needed.
     ''' </summary>
     Private Sub chkBmanShowPetDamage_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanShowPetDamage.MouseUp, chkDortadorShowPetDamage.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ' Offset, expected bytes and replacement bytes are parallel arrays matched by index; here
         ' every array holds a single entry at index 0.
         Dim strOffset(0) As String
@@ -64,6 +65,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkSSDisableZeusSpeech_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkSSDisableZeusSpeech.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset(0) As String
         Dim strData() As String
         Dim intData(0) As String
@@ -97,6 +99,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkNoGoldDrops_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkNoGoldDrops.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ' Gold drops take two independent patch sites, so every array has two slots and each
         ' version supplies both offsets.
         Dim strOffset(1) As String
@@ -154,6 +157,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkDortadorFlyingBodies_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkDortadorFlyingBodies.MouseUp, chkBmanFlyingBodies.MouseUp, chkBmanRockinCriticals.MouseUp, chkSSIgnoreItemRequirements.MouseUp, chkSSMoneyNeverGoesDown.MouseUp, chkSSRemoveDeathPenalty.MouseUp, chkSSRemoveSkillCooldown.MouseUp, chkSSUndoMasteryAnytime.MouseUp, chkSSUnlimitedEnergyPlayerMonsters.MouseUp, chkSSUnlimitedHealthPlayerMonsters.MouseUp, chkMaxSoundFreezeTime.MouseUp, chkRavenExperienceMultiplier.MouseUp, chkRavenStatsPerLevel.MouseUp, chkRavenSkillsPerLevel.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation, "Error!")
     End Sub
 

@@ -19,6 +19,7 @@ Partial Public Class frmMods
     ''' state the user has just set.
     ''' </summary>
     Private Sub chkRavenChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkRavenChanceMultiplier.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(2) As String, searchoffset(2) As String, patchData(2) As String, bytes(8) As String, modifier As String
 
         ' offset(i) pairs with searchoffset(i) and patchData(i). offset(2) is also the base from
@@ -147,6 +148,7 @@ Partial Public Class frmMods
     ''' always patches in mode 0, and then shows the update message.
     ''' </summary>
     Sub chkRavenChestItems_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkRavenChestItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(2) As String, searchoffset(2) As String, patchData(2) As String, bytes(8) As String, modifier As String = ""
 
         If frmMain.TQChar.Version = "1.30" Then
@@ -268,6 +270,7 @@ Partial Public Class frmMods
     ''' it with the chest items' count, and removes the code once both boxes are clear.
     ''' </summary>
     Private Sub chkITRavenChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenChanceMultiplier.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim modifier As String = "1"
         If frmMain.TQChar.ITVersion <> "1.10" Then
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
@@ -296,6 +299,7 @@ Partial Public Class frmMods
     ''' update is reported.
     ''' </summary>
     Public Sub chkITRavenChestItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenChestItems.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim modifier As String = "0"
         If frmMain.TQChar.ITVersion <> "1.10" Then
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")
@@ -347,6 +351,7 @@ Partial Public Class frmMods
     ''' box asks the value and writes it, an unchecked one writes 0.
     ''' </summary>
     Private Sub chkITRavenExperienceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRavenExperienceMultiplier.MouseUp, chkITRavenStatsPerLevel.MouseUp, chkITRavenSkillsPerLevel.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim chk As CheckBox = sender, modifier As String = "1", strValue As String = "", strOffset As String = "", intMode As Integer = 1
         Select Case chk.Name
             Case "chkITRavenExperienceMultiplier"
@@ -406,6 +411,7 @@ Partial Public Class frmMods
     ''' neither opens the file held here nor sets the box again meanwhile.
     ''' </summary>
     Private Sub chkSSPermanentPatchGame_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkSSPermanentPatchGame.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Try
             tmrRefresh.Enabled = False
             Dim tqhWindow As Long, getByte As Integer, patchname As String, tQVersion As String, pBytes(4) As Byte
@@ -534,6 +540,7 @@ Partial Public Class frmMods
     ''' slots, followed by Nothing, mode -1 and False.
     ''' </summary>
     Private Sub chkITSSIgnoreItemRequirements_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkITSSIgnoreItemRequirements.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(1) As String, patchData(1) As String, bytes(1) As String
 
         ' Only ITVersion 1.10 has addresses; every other value stops with the version message.
@@ -562,6 +569,7 @@ Partial Public Class frmMods
     ''' again with a second value in patchData(0) and False, keeping the same offset and bytes.
     ''' </summary>
     Private Sub chkITSSLesserFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSLesserFlyingBodies.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(0) As String, patchData(0) As String, bytes(0) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
@@ -593,6 +601,7 @@ Partial Public Class frmMods
     ''' and a four-byte pair at offset(1), each with matching hex lengths.
     ''' </summary>
     Private Sub chkITSSAllBags_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSAllBags.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(1) As String, patchData(1) As String, bytes(1) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
@@ -636,6 +645,7 @@ Partial Public Class frmMods
     ''' Game.dll.
     ''' </summary>
     Private Sub chkITRickSocketFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRickSocketFix.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim offset(1) As String, patchData(1) As String, bytes(1) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
@@ -679,6 +689,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSRemoveSkillCooldown_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveSkillCooldown.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&HF9003", "E8BFF0FF", "90909090")
     End Sub
 
@@ -687,6 +698,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSMoneyNeverGoesDown_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSMoneyNeverGoesDown.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&HC19C", "2B442404", "90909090")
     End Sub
 
@@ -695,6 +707,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSUnlimitedHealthPlayerMonsters_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUnlimitedHealthPlayerMonsters.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H1A996", "D8642404", "90909090")
     End Sub
 
@@ -703,6 +716,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSUnlimitedEnergyPlayerMonsters_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUnlimitedEnergyPlayerMonsters.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H1A96E", "D9442404", "90909090")
     End Sub
 
@@ -711,6 +725,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSUndoMasteryAnytime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSUndoMasteryAnytime.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Tqit.exe", "&H93C2B", "74", "EB")
     End Sub
 
@@ -719,6 +734,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSNoArtifactIngredients.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Tqit.exe", "&H684D9", "74", "90")
     End Sub
 
@@ -727,6 +743,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITSSRemoveReclaimCost_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSRemoveReclaimCost.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H1151B3", "7E", "EB")
     End Sub
 
@@ -735,6 +752,7 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITNoGoldDrops_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITNoGoldDrops.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H8245D", "0F84", "90E9")
     End Sub
 
@@ -743,10 +761,12 @@ Partial Public Class frmMods
     End Sub
 
     Private Sub chkITLoSSlowCastFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITLoSSlowCastFix.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Game.dll", "&H188", "B04A1A", "26B031")
     End Sub
 
     Private Sub chkITEJFuddRNGFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITEJFuddRNGFix.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         ITPatch("Engine.dll", "&H17751B", "00", "CC")
     End Sub
 
@@ -761,6 +781,7 @@ Partial Public Class frmMods
     ''' mod writes the marker back alone.
     ''' </summary>
     Private Sub chkITMaxSoundFreezeTime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITMaxSoundFreezeTime.MouseUp
+        If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strTime As String = "0", intMode As Integer = 1
         If frmMain.TQChar.ITVersion <> "1.10" Then
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error!")

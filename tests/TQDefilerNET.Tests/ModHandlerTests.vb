@@ -44,9 +44,9 @@ Public Class ModHandlerTests
     End Function
 
     ''' <summary>A click on the box as the program receives it: the new Checked state, then MouseUp.</summary>
-    Private Shared Sub Click(ByVal chk As CheckBox, ByVal blnChecked As Boolean)
+    Private Shared Sub Click(ByVal chk As CheckBox, ByVal blnChecked As Boolean, Optional ByVal btn As MouseButtons = MouseButtons.Left)
         chk.Checked = blnChecked
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(chk, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(chk, {New MouseEventArgs(btn, 1, 5, 5, 0)})
     End Sub
 
     <Fact>
@@ -64,6 +64,8 @@ Public Class ModHandlerTests
         Try
             For Each m As Object() In mods
                 Dim chk As CheckBox = m(0), strFile As String = Path.Combine(strIT, m(1))
+                Click(chk, False, MouseButtons.Right)           ' a right-click changes neither box nor file
+                Assert.Equal(m(3), Read(strFile, m(2), Len(m(3)) \ 2))
                 Click(chk, True)                                ' Patcher's refresh reads the status back
                 Assert.Equal(m(4), Read(strFile, m(2), Len(m(4)) \ 2))
                 Assert.True(chk.Checked)
