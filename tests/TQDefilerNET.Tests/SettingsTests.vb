@@ -124,16 +124,23 @@ Public Class SettingsTests
         Assert.Contains("""[showitonly]=True""", SettingsDat())
     End Sub
 
-    <Fact>
-    Public Sub GameVersionComboAndAutoDetectByTheArchiveToolChecksum()
-        ' The checksum rotates its sum left by a bit and adds each byte, skipping bytes 12-15 and
-        ' the last byte: after a zero header, 32 one-bit bytes build 84:245:195:117 (1.30) bit by bit.
+    ''' <summary>
+    ''' The checksum rotates its sum left by a bit and adds each byte, skipping bytes 12-15 and the
+    ''' last byte: after a zero header, 32 one-bit bytes build the sum bit by bit (&amp;H75C3F554
+    ''' gives 84:245:195:117).
+    ''' </summary>
+    Private Sub WriteArchiveTool(ByVal uintSum As UInteger)
         Dim bytFile(48) As Byte
         For i = 0 To 31
-            bytFile(16 + i) = CByte((&H75C3F554UI >> (31 - i)) And 1UI)
+            bytFile(16 + i) = CByte((uintSum >> (31 - i)) And 1UI)
         Next
-        Assert.Equal("N/A", TQDefilerNET.modChecksum.CreateChecksum(strGame))
         File.WriteAllBytes(Path.Combine(strGame, "ArchiveTool.exe"), bytFile)
+    End Sub
+
+    <Fact>
+    Public Sub GameVersionComboAndAutoDetectByTheArchiveToolChecksum()
+        Assert.Equal("N/A", TQDefilerNET.modChecksum.CreateChecksum(strGame))
+        WriteArchiveTool(&H75C3F554UI)
         Assert.Equal("1.30", TQDefilerNET.modChecksum.CreateChecksum(strGame))
 
         frm.cboTQ.SelectedIndex = 0
@@ -149,15 +156,11 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub TheChecksumsOfVersions115And108AreKnown()
-        ' The same one-bit-per-byte file as above builds 143:166:212:57 and 143:34:220:57.
-        For Each pair In {({&H39D4A68FUI, "1.15"}), ({&H39DC228FUI, "1.08"})}
-            Dim bytFile(48) As Byte
-            For i = 0 To 31
-                bytFile(16 + i) = CByte((CUInt(pair(0)) >> (31 - i)) And 1UI)
-            Next
-            File.WriteAllBytes(Path.Combine(strGame, "ArchiveTool.exe"), bytFile)
-            Assert.Equal(pair(1), TQDefilerNET.modChecksum.CreateChecksum(strGame))
-        Next
+        ' 143:166:212:57 and 143:34:220:57.
+        WriteArchiveTool(&H39D4A68FUI)
+        Assert.Equal("1.15", TQDefilerNET.modChecksum.CreateChecksum(strGame))
+        WriteArchiveTool(&H39DC228FUI)
+        Assert.Equal("1.08", TQDefilerNET.modChecksum.CreateChecksum(strGame))
     End Sub
 
     <Fact>
