@@ -73,17 +73,12 @@ Module modOther
     Public Sub OpenWeb(ByVal strURL As String)
         On Error Resume Next
         Dim rtn As Long
-        Dim strValue1 As String
-        Dim strValue2 As String
 
-        rtn = ShellExecute(frmMain.Handle, "open", strURL, 0, 0, 1)
+        rtn = ShellExecute(frmMain.Handle, "open", strURL, 0, 0, SW_SHOWNORMAL)
 
-        If rtn = 31 Then
+        If rtn = SE_ERR_NOASSOC Then
             MsgBox("Couldn't load the default web application!")
-            strValue1 = "rundll32.exe shell32.dll,OpenAs_RunDLL "
-            strValue2 = strValue1 & strURL
-
-            rtn = Shell(strValue2, 1)
+            rtn = Shell("rundll32.exe shell32.dll,OpenAs_RunDLL " & strURL, AppWinStyle.NormalFocus)
         End If
     End Sub
 
