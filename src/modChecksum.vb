@@ -17,11 +17,11 @@ Module modChecksum
         Dim InData() As Byte
         Dim bytCarry As Byte
         Dim shtValue As Short
-        Dim local1 As Short
-        Dim local2 As Short
-        Dim local3 As Short
-        Dim local4 As Short
-        Dim local5 As Short
+        Dim shtSum1 As Short
+        Dim shtSum2 As Short
+        Dim shtSum3 As Short
+        Dim shtSum4 As Short
+        Dim shtOverflow As Short
         Dim retval As String = Chr(34)
         Dim strchk() As String
         Dim strtmp As String
@@ -35,7 +35,7 @@ Module modChecksum
                 fs = New FileStream(strPath & "\ArchiveTool.exe", FileMode.Open, FileAccess.Read)
             Catch ex As Exception
                 ErrorEvent(ex, "Failed to open file needed to determine checksum.  Please make sure the file exists and is not in use." & vbNewLine & vbNewLine & "File: " & strPath & "\ArchiveTool.exe", "(CreateChecksum() Error)", Nothing)
-                GoTo e0
+                GoTo Finish
             End Try
 
             ' Same 1-based buffer as elsewhere: file byte k is stored at InData(k+1).
@@ -57,9 +57,9 @@ Module modChecksum
             InData(13) = 0 : InData(14) = 0 : InData(15) = 0 : InData(16) = 0
             bytCarry = 0
             shtValue = 0
-            local1 = 0 : local2 = 0 : local3 = 0 : local4 = 0 : local5 = 0
+            shtSum1 = 0 : shtSum2 = 0 : shtSum3 = 0 : shtSum4 = 0 : shtOverflow = 0
 
-            ' local1 to local4 hold the low to high bytes of a 32-bit sum; each step rotates the
+            ' shtSum1 to shtSum4 hold the low to high bytes of a 32-bit sum; each step rotates the
             ' sum left by one bit and adds the next byte, modulo 2^32.
             For i As Integer = 1 To x
 
@@ -68,39 +68,39 @@ Module modChecksum
                 shtValue = CShort(InData(i)) + bytCarry
 
                 ' Each byte is doubled and then receives the overflow of the byte below it (at
-                ' most 2, since local1 can reach 255*2+256); anything local4 pushes past 255 is
+                ' most 2, since shtSum1 can reach 255*2+256); anything shtSum4 pushes past 255 is
                 ' dropped, which gives the modulo.
-                local1 = local1 * 2 + shtValue
-                local2 *= 2
-                If local1 > 255 Then
-                    local2 += (local1 - (local1 Mod 256)) / 256
-                    local1 = (local1 Mod 256)
+                shtSum1 = shtSum1 * 2 + shtValue
+                shtSum2 *= 2
+                If shtSum1 > 255 Then
+                    shtSum2 += (shtSum1 - (shtSum1 Mod 256)) / 256
+                    shtSum1 = (shtSum1 Mod 256)
                 End If
-                local3 *= 2
-                If local2 > 255 Then
-                    local3 += (local2 - (local2 Mod 256)) / 256
-                    local2 = (local2 Mod 256)
+                shtSum3 *= 2
+                If shtSum2 > 255 Then
+                    shtSum3 += (shtSum2 - (shtSum2 Mod 256)) / 256
+                    shtSum2 = (shtSum2 Mod 256)
                 End If
-                local4 *= 2
-                If local3 > 255 Then
-                    local4 += (local3 - (local3 Mod 256)) / 256
-                    local3 = (local3 Mod 256)
+                shtSum4 *= 2
+                If shtSum3 > 255 Then
+                    shtSum4 += (shtSum3 - (shtSum3 Mod 256)) / 256
+                    shtSum3 = (shtSum3 Mod 256)
                 End If
-                If local4 > 255 Then
-                    local5 = ((local4 - (local4 Mod 256)) / 256)
-                    local4 = (local4 Mod 256)
+                If shtSum4 > 255 Then
+                    shtOverflow = ((shtSum4 - (shtSum4 Mod 256)) / 256)
+                    shtSum4 = (shtSum4 Mod 256)
                 End If
 
                 ' Example: with the sum at 0x80000001 this sets the carry, and a next byte of 0x10
-                ' gives local1 = 2+16+1 = 0x13 while local4 overflows from 256 to 0, giving
+                ' gives shtSum1 = 2+16+1 = 0x13 while shtSum4 overflows from 256 to 0, giving
                 ' 0x00000013.
-                If (local4 And &H80) <> 0 Then
+                If (shtSum4 And &H80) <> 0 Then
                     bytCarry = 1
                 Else
                     bytCarry = 0
                 End If
 
-                local5 = 0
+                shtOverflow = 0
 
             Next
 
@@ -108,7 +108,7 @@ Module modChecksum
 
             ' Formats the sum as decimal bytes, low byte first, joined by colons, such as
             ' "156:4:135:142".
-            strchk(0) = CByte(local1) : strchk(1) = ":" : strchk(2) = CByte(local2) : strchk(3) = ":" : strchk(4) = CByte(local3) : strchk(5) = ":" : strchk(6) = CByte(local4)
+            strchk(0) = CByte(shtSum1) : strchk(1) = ":" : strchk(2) = CByte(shtSum2) : strchk(3) = ":" : strchk(4) = CByte(shtSum3) : strchk(5) = ":" : strchk(6) = CByte(shtSum4)
             strtmp = Join(strchk, "")
 
             ' Known signatures map to version labels; several builds share a label, and any other
@@ -140,7 +140,7 @@ Module modChecksum
             If fs Is Nothing = False Then fs.Close()
         End Try
 
-e0:
+Finish:
         Return retval
 
     End Function
@@ -157,17 +157,17 @@ e0:
         Dim InData() As Byte
         Dim bytCarry As Byte
         Dim shtValue As Short
-        Dim local1 As Short
-        Dim local2 As Short
-        Dim local3 As Short
-        Dim local4 As Short
-        Dim local5 As Short
+        Dim shtSum1 As Short
+        Dim shtSum2 As Short
+        Dim shtSum3 As Short
+        Dim shtSum4 As Short
+        Dim shtOverflow As Short
         Dim retval As String = ""
 
         Try
             If Exists(frmMain.strGameDir & "\Titan Quest.exe") = False And Exists(frmMain.strGameDir & "\Titan QuestD.exe") = False Then
                 retval = ""
-                GoTo e0
+                GoTo Finish
             End If
 
             Try
@@ -176,11 +176,11 @@ e0:
                 ElseIf Exists(frmMain.strGameDir & "\Titan QuestD.exe") = True Then
                     fs = New FileStream(CleanStr(frmMain.strGameDir & "\Titan QuestD.exe"), FileMode.Open, FileAccess.Read)
                 Else
-                    GoTo e0
+                    GoTo Finish
                 End If
             Catch ex As Exception
                 ErrorEvent(ex, "Failed to open file needed to determine checksum.  Please make sure the file exists and is not in use." & vbNewLine & vbNewLine & "File: " & CleanStr(frmMain.strGameDir & "\Titan Quest.exe") & " (or Titan QuestD.exe)", "(CreateGameChecksum() Error)", Nothing)
-                GoTo e0
+                GoTo Finish
             End Try
 
             ReDim InData(0)
@@ -198,53 +198,53 @@ e0:
             InData(13) = 0 : InData(14) = 0 : InData(15) = 0 : InData(16) = 0
             bytCarry = 0
             shtValue = 0
-            local1 = 0 : local2 = 0 : local3 = 0 : local4 = 0 : local5 = 0
+            shtSum1 = 0 : shtSum2 = 0 : shtSum3 = 0 : shtSum4 = 0 : shtOverflow = 0
 
             For i As Integer = 1 To x
 
                 shtValue = CShort(InData(i)) + bytCarry
 
-                local1 = local1 * 2 + shtValue
-                local2 *= 2
-                If local1 > 255 Then
-                    local2 += (local1 - (local1 Mod 256)) / 256
-                    local1 = (local1 Mod 256)
+                shtSum1 = shtSum1 * 2 + shtValue
+                shtSum2 *= 2
+                If shtSum1 > 255 Then
+                    shtSum2 += (shtSum1 - (shtSum1 Mod 256)) / 256
+                    shtSum1 = (shtSum1 Mod 256)
                 End If
-                local3 *= 2
-                If local2 > 255 Then
-                    local3 += (local2 - (local2 Mod 256)) / 256
-                    local2 = (local2 Mod 256)
+                shtSum3 *= 2
+                If shtSum2 > 255 Then
+                    shtSum3 += (shtSum2 - (shtSum2 Mod 256)) / 256
+                    shtSum2 = (shtSum2 Mod 256)
                 End If
-                local4 *= 2
-                If local3 > 255 Then
-                    local4 += (local3 - (local3 Mod 256)) / 256
-                    local3 = (local3 Mod 256)
+                shtSum4 *= 2
+                If shtSum3 > 255 Then
+                    shtSum4 += (shtSum3 - (shtSum3 Mod 256)) / 256
+                    shtSum3 = (shtSum3 Mod 256)
                 End If
-                If local4 > 255 Then
-                    local5 = ((local4 - (local4 Mod 256)) / 256)
-                    local4 = (local4 Mod 256)
+                If shtSum4 > 255 Then
+                    shtOverflow = ((shtSum4 - (shtSum4 Mod 256)) / 256)
+                    shtSum4 = (shtSum4 Mod 256)
                 End If
 
-                If (local4 And &H80) <> 0 Then
+                If (shtSum4 And &H80) <> 0 Then
                     bytCarry = 1
                 Else
                     bytCarry = 0
                 End If
 
-                local5 = 0
+                shtOverflow = 0
 
             Next
 
             ' Unlike CreateChecksum, the bytes come back as characters built with Chr rather than
             ' as a colon-separated decimal string.
-            retval = Chr(CByte(local1)) & Chr(CByte(local2)) & Chr(CByte(local3)) & Chr(CByte(local4))
+            retval = Chr(CByte(shtSum1)) & Chr(CByte(shtSum2)) & Chr(CByte(shtSum3)) & Chr(CByte(shtSum4))
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while creating game checksum.", "(Game Checksum Creation Error)", Nothing)
         Finally
             If fs Is Nothing = False Then fs.Close()
         End Try
 
-e0:
+Finish:
         Return retval
 
     End Function
