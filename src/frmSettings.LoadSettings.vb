@@ -19,7 +19,7 @@ Partial Public Class frmSettings
 
         ' FreeFile returns an unused file number, which FileOpen, EOF, LineInput and FileClose
         ' below all share.
-        Dim c As Integer = FreeFile()
+        Dim intFile As Integer = FreeFile()
         Dim strLine As String
         ' This is declared as Object so that Split's array can be indexed late-bound and its
         ' strings converted implicitly when assigned to Boolean or numeric properties.
@@ -41,11 +41,11 @@ Partial Public Class frmSettings
             ' runs instead.
             If Exists(frmMain.strSettingsDir & "\Settings.dat") Then
 
-                FileOpen(c, frmMain.strSettingsDir & "\Settings.dat", OpenMode.Input)
+                FileOpen(intFile, frmMain.strSettingsDir & "\Settings.dat", OpenMode.Input)
 
-                While Not (EOF(c))
+                While Not (EOF(intFile))
 
-                    strLine = LineInput(c)
+                    strLine = LineInput(intFile)
 
                     ' One character is dropped from each end of the line, leaving the bracketed
                     ' key, "=", and the value. For example, a line of the form X[tqexe]=game.exeX
@@ -333,7 +333,7 @@ Partial Public Class frmSettings
             ErrorEvent(ex, "Error occurred while loading settings data.", "(Load Settings Error)", Nothing)
         Finally
             ' The file number is closed on every path, including after an error.
-            FileClose(c)
+            FileClose(intFile)
         End Try
 
         ' A missing key defaults the box to checked. A key that was present keeps the value read
