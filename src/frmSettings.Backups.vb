@@ -45,13 +45,13 @@ Partial Public Class frmSettings
     Private Sub ScanBackups()
         ' With no character selected, the lists keep whatever they showed before.
         If lstABCharacters.SelectedIndex = -1 Then Exit Sub
-        Dim search As String
+        Dim strCharFile As String
         Dim fileMap As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
         Dim parts As Object
 
         Try
-            search = CStr(lstABCharacterFiles.Items.Item(lstABCharacters.SelectedIndex))
-            parts = Split(search, "\")
+            strCharFile = CStr(lstABCharacterFiles.Items.Item(lstABCharacters.SelectedIndex))
+            parts = Split(strCharFile, "\")
             If InStr(lstABCharacters.Text, "[TQ]") > 0 Then
                 If Not Exists(frmMain.TQChar.TQCharPath & "\Defiler Backups\" & Replace(parts(UBound(parts) - 2), "User", "Custom") & "\" & Replace(parts(UBound(parts) - 1), "_", "")) Then
                     MkDir(frmMain.TQChar.TQCharPath & "\Defiler Backups\" & Replace(parts(UBound(parts) - 2), "User", "Custom") & "\" & Replace(parts(UBound(parts) - 1), "_", ""))
@@ -176,9 +176,9 @@ Partial Public Class frmSettings
     ''' The flags record which steps ran for the final report.
     ''' </summary>
     Private Sub cmdRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRestore.Click
-        Dim backedUpOC As Boolean = False
+        Dim backedUpCharacter As Boolean = False
         Dim backedUpCaravan As Boolean = False
-        Dim restoredC As Boolean = False
+        Dim restoredCharacter As Boolean = False
         Dim restoredCaravan As Boolean = False
 
         Try
@@ -194,17 +194,17 @@ Partial Public Class frmSettings
                       "NOTE: A backup file will be created if the character has a player.chr file currently in its directory.", MsgBoxStyle.Exclamation Or vbYesNo Or vbQuestion, "Are You Sure?") = vbNo Then Exit Sub
 
             If Exists(path & "\player.chr") Then
-                backedUpOC = True
+                backedUpCharacter = True
                 If Exists(path & "\player.restorebak") Then FileIO.FileSystem.DeleteFile(path & "\player.restorebak")
                 FileCopy(path & "\player.chr", path & "\player.restorebak")
                 FileIO.FileSystem.DeleteFile(path & "\player.chr")
             End If
 
 
-            ' If the backup file is gone, restoredC stays False and the folder has no player.chr.
+            ' If the backup file is gone, restoredCharacter stays False and the folder has no player.chr.
             If Exists(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) Then
                 FileCopy(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), path & "\player.chr")
-                restoredC = True
+                restoredCharacter = True
             End If
 
             If Exists(path & "\winsys.dxb") Then
@@ -238,9 +238,9 @@ Partial Public Class frmSettings
 
             ' Shown whenever no exception occurred, even if all four flags are False.
             MsgBox("Restoration completed with no errors!  The original character file was renamed to player.restorebak if you ever need it, this is deleted and replaced by a new copy each time you restore the character.  The same goes for the caravan files (if they exist).   The following status report was gathered:" & vbCrLf & vbCrLf & _
-                   "Original Character Backed Up=" & CStr(backedUpOC) & vbCrLf & _
+                   "Original Character Backed Up=" & CStr(backedUpCharacter) & vbCrLf & _
                    "Original Caravan Backed Up=" & CStr(backedUpCaravan) & vbCrLf & _
-                   "Character Restored=" & CStr(restoredC) & vbCrLf & _
+                   "Character Restored=" & CStr(restoredCharacter) & vbCrLf & _
                     "Caravan Restored=" & CStr(restoredCaravan), MsgBoxStyle.Information, "Complete!")
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while attempting to restore backup.", "(Restore Character Error)", Nothing)
