@@ -13,10 +13,10 @@ Partial Public Class frmSettings
     ''' </summary>
     Private Sub cmdCreateBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCreateBackup.Click
         'Create backup of everything
-        Dim ic As Integer
-        ' cb and ic count Titan Quest and Immortal Throne characters for the closing message, and
-        ' ib drives the pruning loops.
-        Dim cb As Integer
+        Dim intITCount As Integer
+        ' intTQCount and intITCount count Titan Quest and Immortal Throne characters for the closing
+        ' message, and ib drives the pruning loops.
+        Dim intTQCount As Integer
         Dim ib As Integer
         ' An empty choice falls back to the first list entry, so the later CInt and comparisons on
         ' these texts get a value.
@@ -65,7 +65,7 @@ Partial Public Class frmSettings
                 ' InStr returns 0 when the text is absent, so any nonzero position marks an
                 ' Immortal Throne save.
                 If Not InStr(1, frmMain.lstCharFiles.Items(i), "Immortal Throne") = 0 Then
-                    ic = ic + 1
+                    intITCount = intITCount + 1
 
                     ' The character folder is created on first backup, and later runs reuse it.
                     If Not Exists(frmMain.TQChar.ITCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "")) Then
@@ -108,7 +108,7 @@ Partial Public Class frmSettings
                         Next ib
                     End If
                 Else
-                    cb = cb + 1
+                    intTQCount = intTQCount + 1
 
                     If Not Exists(frmMain.TQChar.TQCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", "")) Then
                         MkDir(frmMain.TQChar.TQCharPath & "\Defiler Backups\" & Replace(strSplit(UBound(strSplit) - 2), "User", "Custom") & "\" & Replace(strSplit(UBound(strSplit) - 1), "_", ""))
@@ -132,7 +132,7 @@ Partial Public Class frmSettings
                 End If
             Next i
             'Success dialog
-            MsgBox("Backup(s) created with no errors!  A total of " & cb & " Titan Quest characters were backed up and " & ic & " Immortal Throne characters!", MsgBoxStyle.Information, "Success!")
+            MsgBox("Backup(s) created with no errors!  A total of " & intTQCount & " Titan Quest characters were backed up and " & intITCount & " Immortal Throne characters!", MsgBoxStyle.Information, "Success!")
             'Restart auto-backup timer
             If chkAutoBackup.Checked = True Then tmrAB.Enabled = True
         Catch ex As Exception
