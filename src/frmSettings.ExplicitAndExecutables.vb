@@ -17,7 +17,7 @@ Partial Public Class frmSettings
         lblCountDownExplicit.Text = tmrExplicit.Tag & " min"
 
         If tmrExplicit.Tag = "0" Then
-            Dim strParentTemp As String
+            Dim strBakName As String
             Dim strPath As String
             Dim colSubDirs As ReadOnlyCollection(Of String)
             Dim strGameDir As String
@@ -82,8 +82,8 @@ Partial Public Class frmSettings
                     End If
                     ' The new backup folder is named from the month, day and year helpers and the
                     ' ArmyTime result, joined by dots.
-                    strParentTemp = vbMonth() & "." & vbDay() & "." & vbYear() & "." & ArmyTime("")
-                    strBakDir = strGameDir & "\Defiler Backups\Explicit\" & Replace$(SplitTemp(UBound(SplitTemp, 1) - 1), "User", "Custom") & "\" & SplitTemp(UBound(SplitTemp, 1)) & "\" & strParentTemp
+                    strBakName = vbMonth() & "." & vbDay() & "." & vbYear() & "." & ArmyTime("")
+                    strBakDir = strGameDir & "\Defiler Backups\Explicit\" & Replace$(SplitTemp(UBound(SplitTemp, 1) - 1), "User", "Custom") & "\" & SplitTemp(UBound(SplitTemp, 1)) & "\" & strBakName
                     MkDir(strBakDir)
                     ' Copies the whole character save folder into the new backup folder.
                     CopyDirectory(lstExplicitDirs.Items(cboExplicitCharacter.SelectedIndex), strBakDir)
