@@ -136,13 +136,13 @@ Module modScan
             End If
             ' No character folder at all matches an empty list (Split would give one empty name).
             If strDirList = "" Then Return lstNames.Items.Count <> 0
-            Dim strDirs2 As Object = Split(strDirList, "*")
+            Dim strNames As Object = Split(strDirList, "*")
             ' Equal counts lead to a position-by-position comparison, because both methods use
             ' a fixed order. The first differing entry, or a differing count, marks a change.
-            If lstNames.Items.Count = UBound(strDirs2) + 1 Then
+            If lstNames.Items.Count = UBound(strNames) + 1 Then
                 Dim intCount As Short
                 For intCount = 0 To lstNames.Items.Count - 1
-                    If Not lstNames.Items(intCount) = strDirs2(intCount) Then
+                    If Not lstNames.Items(intCount) = strNames(intCount) Then
                         blnChanged = True
                         Exit For
                     End If
