@@ -39,7 +39,6 @@ Module modOther
     Public Function GetData(ByRef URI As Uri) As String
         Dim strTempFileName As String = ""
         Dim strStreamLine As String = ""
-        Dim strOutput As String = ""
         Try
             strTempFileName = IO.Path.GetTempFileName
             If IO.File.Exists(strTempFileName) Then
@@ -62,8 +61,7 @@ Module modOther
             End If
         End Try
         URI = Nothing
-        strOutput = strStreamLine
-        Return strOutput
+        Return strStreamLine
     End Function
 
     Public Sub DisplayIcon(ByVal strMessage As String, Optional ByVal strTitle As String = Nothing, Optional ByVal sysIcon As System.Windows.Forms.ToolTipIcon = ToolTipIcon.None, Optional ByVal intTimeOut As Integer = 2000)
