@@ -328,11 +328,11 @@ Partial Class frmMain
         Me.picDonate = New System.Windows.Forms.PictureBox()
         Me.picTwitter = New System.Windows.Forms.PictureBox()
         Me.cmdMailerTool = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.Button3 = New System.Windows.Forms.Button()
-        Me.Button4 = New System.Windows.Forms.Button()
-        Me.Button5 = New System.Windows.Forms.Button()
+        Me.cmdEncryptTest = New System.Windows.Forms.Button()
+        Me.cmdEncodingTest = New System.Windows.Forms.Button()
+        Me.cmdErrorTest = New System.Windows.Forms.Button()
+        Me.cmdHexTest = New System.Windows.Forms.Button()
+        Me.cmdRunAsTest = New System.Windows.Forms.Button()
         Me.cmdByteTest = New System.Windows.Forms.Button()
         Me.cmdCRCTest = New System.Windows.Forms.Button()
         Me.MenuStripMain.SuspendLayout()
@@ -839,11 +839,11 @@ Partial Class frmMain
         Me.About.Controls.Add(Me.picDonate)
         Me.About.Controls.Add(Me.picTwitter)
         Me.About.Controls.Add(Me.cmdMailerTool)
-        Me.About.Controls.Add(Me.Button1)
-        Me.About.Controls.Add(Me.Button2)
-        Me.About.Controls.Add(Me.Button3)
-        Me.About.Controls.Add(Me.Button4)
-        Me.About.Controls.Add(Me.Button5)
+        Me.About.Controls.Add(Me.cmdEncryptTest)
+        Me.About.Controls.Add(Me.cmdEncodingTest)
+        Me.About.Controls.Add(Me.cmdErrorTest)
+        Me.About.Controls.Add(Me.cmdHexTest)
+        Me.About.Controls.Add(Me.cmdRunAsTest)
         Me.About.Controls.Add(Me.cmdByteTest)
         Me.About.Controls.Add(Me.cmdCRCTest)
         Me.About.Location = New System.Drawing.Point(4, 22)
@@ -3052,55 +3052,55 @@ Partial Class frmMain
         Me.cmdMailerTool.Text = "Mailer Tool..."
         Me.cmdMailerTool.UseVisualStyleBackColor = True
         '
-        'Button1
+        'cmdEncryptTest
         '
-        Me.Button1.Location = New System.Drawing.Point(140, 290)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(56, 24)
-        Me.Button1.TabIndex = 13
-        Me.Button1.Text = "Button1"
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
+        Me.cmdEncryptTest.Location = New System.Drawing.Point(140, 290)
+        Me.cmdEncryptTest.Name = "cmdEncryptTest"
+        Me.cmdEncryptTest.Size = New System.Drawing.Size(56, 24)
+        Me.cmdEncryptTest.TabIndex = 13
+        Me.cmdEncryptTest.Text = "Button1"
+        Me.cmdEncryptTest.UseVisualStyleBackColor = True
+        Me.cmdEncryptTest.Visible = False
         '
-        'Button2
+        'cmdEncodingTest
         '
-        Me.Button2.Location = New System.Drawing.Point(200, 290)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(56, 24)
-        Me.Button2.TabIndex = 14
-        Me.Button2.Text = "Button2"
-        Me.Button2.UseVisualStyleBackColor = True
-        Me.Button2.Visible = False
+        Me.cmdEncodingTest.Location = New System.Drawing.Point(200, 290)
+        Me.cmdEncodingTest.Name = "cmdEncodingTest"
+        Me.cmdEncodingTest.Size = New System.Drawing.Size(56, 24)
+        Me.cmdEncodingTest.TabIndex = 14
+        Me.cmdEncodingTest.Text = "Button2"
+        Me.cmdEncodingTest.UseVisualStyleBackColor = True
+        Me.cmdEncodingTest.Visible = False
         '
-        'Button3
+        'cmdErrorTest
         '
-        Me.Button3.Location = New System.Drawing.Point(260, 290)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(56, 24)
-        Me.Button3.TabIndex = 15
-        Me.Button3.Text = "Button3"
-        Me.Button3.UseVisualStyleBackColor = True
-        Me.Button3.Visible = False
+        Me.cmdErrorTest.Location = New System.Drawing.Point(260, 290)
+        Me.cmdErrorTest.Name = "cmdErrorTest"
+        Me.cmdErrorTest.Size = New System.Drawing.Size(56, 24)
+        Me.cmdErrorTest.TabIndex = 15
+        Me.cmdErrorTest.Text = "Button3"
+        Me.cmdErrorTest.UseVisualStyleBackColor = True
+        Me.cmdErrorTest.Visible = False
         '
-        'Button4
+        'cmdHexTest
         '
-        Me.Button4.Location = New System.Drawing.Point(320, 290)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(56, 24)
-        Me.Button4.TabIndex = 16
-        Me.Button4.Text = "Button4"
-        Me.Button4.UseVisualStyleBackColor = True
-        Me.Button4.Visible = False
+        Me.cmdHexTest.Location = New System.Drawing.Point(320, 290)
+        Me.cmdHexTest.Name = "cmdHexTest"
+        Me.cmdHexTest.Size = New System.Drawing.Size(56, 24)
+        Me.cmdHexTest.TabIndex = 16
+        Me.cmdHexTest.Text = "Button4"
+        Me.cmdHexTest.UseVisualStyleBackColor = True
+        Me.cmdHexTest.Visible = False
         '
-        'Button5
+        'cmdRunAsTest
         '
-        Me.Button5.Location = New System.Drawing.Point(380, 290)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(56, 24)
-        Me.Button5.TabIndex = 17
-        Me.Button5.Text = "Button5"
-        Me.Button5.UseVisualStyleBackColor = True
-        Me.Button5.Visible = False
+        Me.cmdRunAsTest.Location = New System.Drawing.Point(380, 290)
+        Me.cmdRunAsTest.Name = "cmdRunAsTest"
+        Me.cmdRunAsTest.Size = New System.Drawing.Size(56, 24)
+        Me.cmdRunAsTest.TabIndex = 17
+        Me.cmdRunAsTest.Text = "Button5"
+        Me.cmdRunAsTest.UseVisualStyleBackColor = True
+        Me.cmdRunAsTest.Visible = False
         '
         'cmdByteTest
         '

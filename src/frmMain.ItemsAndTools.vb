@@ -60,7 +60,7 @@ Partial Public Class frmMain
             ErrorEvent(ex, "intBoo=strTest", "Test Error", Me)
         End Try
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub cmdErrorTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdErrorTest.Click
         Try
             Call Test()
         Catch ex As Exception
@@ -71,7 +71,7 @@ Partial Public Class frmMain
     ''' Encrypts test.txt from the working directory into test2.txt with RC2 and the key and IV that
     ''' RC2.Create generates for this object.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub cmdEncryptTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEncryptTest.Click
         Dim objRC2Encrypt As System.Security.Cryptography.RC2 = System.Security.Cryptography.RC2.Create()
         Dim fstmInput As System.IO.FileStream = Nothing
         Dim fstmOutput As System.IO.FileStream = Nothing
@@ -113,7 +113,7 @@ Partial Public Class frmMain
         Me.Enabled = True
         Me.Focus()
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub cmdEncodingTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEncodingTest.Click
         ' Shows the code page number and then the name of the system's default ANSI encoding, in
         ' two separate boxes.
         MsgBox(System.Text.Encoding.Default.CodePage)
@@ -123,7 +123,7 @@ Partial Public Class frmMain
         ' Routes the button through the menu item so both paths share one handler.
         mnuMailerTool.PerformClick()
     End Sub
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub cmdHexTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHexTest.Click
         Dim hex As String = "00E01400FC100000B04A1A0070617463682E646C6C00000070617463680016B0310000000000A8591A000000000000000000BE5C1A0030EE1400C45A1A0000000000000000000E5D1A004CEF140048591A000000000000000000785E1A00D0ED1400884B1A000000000000000000881A1B0010E01400E45A1A000000000000000000F2351B006CEF1400F8591A0000000000000000001E361B0080EE1400005A1A000000000000000000F8371B0088EE1400784B1A000000000000000000F6391B0000E01400DC5A1A000000000000000000203A1B0064EF14001EB0310000000000000000000CB031001EB03100000000000000000000000000000000000000"
         Dim val As String = "{"
         ' Reads the text two hex digits at a time and appends each byte as a decimal preceded by a
@@ -134,7 +134,7 @@ Partial Public Class frmMain
         val &= "}"
         Debug.Print(val)
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub cmdRunAsTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRunAsTest.Click
         Try
             Dim psi As System.Diagnostics.ProcessStartInfo = New System.Diagnostics.ProcessStartInfo()
 

@@ -103,17 +103,17 @@ Partial Public Class frmMain
 	Friend WithEvents lblBasicItemInfo As System.Windows.Forms.Label
 	Friend WithEvents mnuCharacterTitanCalcLink As System.Windows.Forms.ToolStripMenuItem
 	''' <summary>
-	''' The generic Button names say nothing of their purpose. What each does is set only by the
-	''' Handles clauses or AddHandler calls that reference them.
+	''' Hidden test buttons; their captions (Button1 to Button5) are generic, and what each does is
+	''' set only by the Handles clause that references it.
 	''' </summary>
-	Friend WithEvents Button3 As System.Windows.Forms.Button
-	Friend WithEvents Button1 As System.Windows.Forms.Button
+	Friend WithEvents cmdErrorTest As System.Windows.Forms.Button
+	Friend WithEvents cmdEncryptTest As System.Windows.Forms.Button
 	Friend WithEvents mnuMailerTool As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents Button2 As System.Windows.Forms.Button
+	Friend WithEvents cmdEncodingTest As System.Windows.Forms.Button
 	Friend WithEvents cmdMailerTool As System.Windows.Forms.Button
 	Friend WithEvents lblRevision As System.Windows.Forms.Label
-	Friend WithEvents Button4 As System.Windows.Forms.Button
-	Friend WithEvents Button5 As System.Windows.Forms.Button
+	Friend WithEvents cmdHexTest As System.Windows.Forms.Button
+	Friend WithEvents cmdRunAsTest As System.Windows.Forms.Button
 	Friend WithEvents mnuLinksUpdatedCommunityPatch As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents btnResetDeaths As System.Windows.Forms.Button
 
