@@ -39,10 +39,10 @@ Partial Public Class frmMain
     End Sub
     Private Sub mnuCharacterTitanCalcLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterTitanCalcLink.Click
         Try
-            Dim intLink As String = "http://www.titancalc.com/TitanCalc.asp?mastery="
+            Dim strLink As String = "http://www.titancalc.com/TitanCalc.asp?mastery="
             ' InputBox shows the link in an editable, selectable box so it can be copied; the
             ' value it returns is discarded.
-            InputBox("Here is your generated TitanCalc link:", "TitanCalc Link", intLink)
+            InputBox("Here is your generated TitanCalc link:", "TitanCalc Link", strLink)
         Catch ex As Exception
             ErrorEvent(ex, "Error occurred while generating TitanCalc link.", "(Generate TitanCalc Link Error)", Nothing)
         End Try
@@ -51,18 +51,18 @@ Partial Public Class frmMain
     ''' Assigning the non-numeric text "Dkd" to an Integer throws an invalid cast, which exercises
     ''' ErrorEvent with this form passed as its last argument.
     ''' </summary>
-    Public Sub Test()
-        Dim Str As String = "Dkd"
-        Dim Int As Integer
+    Public Sub RaiseTestError()
+        Dim strText As String = "Dkd"
+        Dim intValue As Integer
         Try
-            Int = Str
+            intValue = strText
         Catch ex As Exception
             ErrorEvent(ex, "intBoo=strTest", "Test Error", Me)
         End Try
     End Sub
     Private Sub cmdErrorTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdErrorTest.Click
         Try
-            Call Test()
+            Call RaiseTestError()
         Catch ex As Exception
             ErrorEvent(ex, "Calling test.", "Click Error", Me)
         End Try
@@ -84,15 +84,15 @@ Partial Public Class frmMain
         Dim strInputFilename As String, strOutputFilename As String
         strInputFilename = "test.txt" : strOutputFilename = "test2.txt"
 
-        Dim str As String
+        Dim strText As String
         fstmOutput = New System.IO.FileStream(strOutputFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
         csStream = New System.Security.Cryptography.CryptoStream(fstmOutput, objRC2Encrypt.CreateEncryptor(), System.Security.Cryptography.CryptoStreamMode.Write)
 
         'Create a new StreamWriter that is opened for writing.
         swWriter = New System.IO.StreamWriter(csStream)
         srrInput = New System.IO.StreamReader(strInputFilename)
-        str = srrInput.ReadToEnd()
-        swWriter.Write(str)
+        strText = srrInput.ReadToEnd()
+        swWriter.Write(strText)
         ' Closing the writer closes the CryptoStream, which writes the final padded block and then
         ' closes fstmOutput, so this close must run before test2.txt is complete.
         swWriter.Close()
@@ -124,15 +124,15 @@ Partial Public Class frmMain
         mnuMailerTool.PerformClick()
     End Sub
     Private Sub cmdHexTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHexTest.Click
-        Dim hex As String = "00E01400FC100000B04A1A0070617463682E646C6C00000070617463680016B0310000000000A8591A000000000000000000BE5C1A0030EE1400C45A1A0000000000000000000E5D1A004CEF140048591A000000000000000000785E1A00D0ED1400884B1A000000000000000000881A1B0010E01400E45A1A000000000000000000F2351B006CEF1400F8591A0000000000000000001E361B0080EE1400005A1A000000000000000000F8371B0088EE1400784B1A000000000000000000F6391B0000E01400DC5A1A000000000000000000203A1B0064EF14001EB0310000000000000000000CB031001EB03100000000000000000000000000000000000000"
-        Dim val As String = "{"
+        Dim strHex As String = "00E01400FC100000B04A1A0070617463682E646C6C00000070617463680016B0310000000000A8591A000000000000000000BE5C1A0030EE1400C45A1A0000000000000000000E5D1A004CEF140048591A000000000000000000785E1A00D0ED1400884B1A000000000000000000881A1B0010E01400E45A1A000000000000000000F2351B006CEF1400F8591A0000000000000000001E361B0080EE1400005A1A000000000000000000F8371B0088EE1400784B1A000000000000000000F6391B0000E01400DC5A1A000000000000000000203A1B0064EF14001EB0310000000000000000000CB031001EB03100000000000000000000000000000000000000"
+        Dim strBytes As String = "{"
         ' Reads the text two hex digits at a time and appends each byte as a decimal preceded by a
         ' comma; "00E0" yields "{,0,224}".
-        For i As Integer = 1 To Len(hex) Step 2
-            val &= "," & CByte("&H" & Mid(hex, i, 2))
+        For i As Integer = 1 To Len(strHex) Step 2
+            strBytes &= "," & CByte("&H" & Mid(strHex, i, 2))
         Next
-        val &= "}"
-        Debug.Print(val)
+        strBytes &= "}"
+        Debug.Print(strBytes)
     End Sub
     Private Sub cmdRunAsTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRunAsTest.Click
         Try
