@@ -3,36 +3,36 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Shared by the five item lists: the sender's control name chooses which clsCharacter.Item
-    ''' array to read, so a renamed list matches no Case and leaves Parent as Nothing.
+    ''' array to read, so a renamed list matches no Case and leaves arrItems as Nothing.
     ''' </summary>
     Private Sub lstItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstInventory.SelectedIndexChanged, lstBag1.SelectedIndexChanged, lstBag2.SelectedIndexChanged, lstBag3.SelectedIndexChanged, lstEquipped.SelectedIndexChanged
         ' Any error, such as no matching array, skips the failing statement and goes on to the
         ' next one, so the handler never raises.
         On Error Resume Next
         Dim intIndexLoc As Integer
-        Dim Parent() As clsCharacter.Item = Nothing
+        Dim arrItems() As clsCharacter.Item = Nothing
         Select Case sender.name
             Case "lstInventory"
-                Parent = TQChar.Inventory
+                arrItems = TQChar.Inventory
             Case "lstBag1"
-                Parent = TQChar.Bag1
+                arrItems = TQChar.Bag1
             Case "lstBag2"
-                Parent = TQChar.Bag2
+                arrItems = TQChar.Bag2
             Case "lstBag3"
-                Parent = TQChar.Bag3
+                arrItems = TQChar.Bag3
             Case "lstEquipped"
-                Parent = TQChar.Equipped
+                arrItems = TQChar.Equipped
         End Select
-        ' List rows start at 0 but items are read one element later, so row 0 shows Parent(1) and
-        ' row 2 shows Parent(3).
+        ' List rows start at 0 but items are read one element later, so row 0 shows arrItems(1) and
+        ' row 2 shows arrItems(3).
         intIndexLoc = sender.SelectedIndex + 1
-        Dim strInfo As String = "File Location: " & Parent(intIndexLoc).lBaseName & vbNewLine & vbNewLine
-        strInfo &= "Record: " & Parent(intIndexLoc).Record & vbNewLine
-        strInfo &= "Seed: " & Parent(intIndexLoc).Seed & vbNewLine
-        strInfo &= "Prefix: " & Parent(intIndexLoc).PrefixName & vbNewLine
-        strInfo &= "Suffix: " & Parent(intIndexLoc).SuffixName & vbNewLine
-        strInfo &= "Relic: " & Parent(intIndexLoc).RelicName & vbNewLine
-        strInfo &= "Grid Coord: " & Parent(intIndexLoc).X & "," & Parent(intIndexLoc).Y
+        Dim strInfo As String = "File Location: " & arrItems(intIndexLoc).lBaseName & vbNewLine & vbNewLine
+        strInfo &= "Record: " & arrItems(intIndexLoc).Record & vbNewLine
+        strInfo &= "Seed: " & arrItems(intIndexLoc).Seed & vbNewLine
+        strInfo &= "Prefix: " & arrItems(intIndexLoc).PrefixName & vbNewLine
+        strInfo &= "Suffix: " & arrItems(intIndexLoc).SuffixName & vbNewLine
+        strInfo &= "Relic: " & arrItems(intIndexLoc).RelicName & vbNewLine
+        strInfo &= "Grid Coord: " & arrItems(intIndexLoc).X & "," & arrItems(intIndexLoc).Y
         ' The caption drops the three-letter prefix from the control name, so "lstBag1" (7
         ' characters) keeps its right 4 and becomes "Bag1".
         MsgBox(strInfo, vbInformation + vbOKOnly, Strings.Right(sender.name, Len(sender.name) - 3))
