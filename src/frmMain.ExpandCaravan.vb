@@ -41,9 +41,9 @@ Partial Public Class frmMain
         Dim OldCheckSum As Integer
         Dim strTempFile As String
         Dim FileNum As Integer
-        Dim Scale As Short
+        Dim intLoop As Short
         Dim WantedBuffer As Byte
-        Dim strError As Exception
+        Dim ex As Exception
 
         ' The first figure defaults to 8, so both expansions keep that width; for example, the
         ' first expansion gives 8X10. Only the max-size and starting-size branches set it
@@ -93,8 +93,8 @@ Partial Public Class frmMain
         If Exists(TQChar.GetCaravanFile2()) Then My.Computer.FileSystem.CopyFile(TQChar.GetCaravanFile2(), TQChar.GetCaravanFile2() & "resizebak", True)
 
         Try
-            For Scale = 0 To 1
-                If Scale = 0 Then
+            For intLoop = 0 To 1
+                If intLoop = 0 Then
                     strTempFile = TQChar.GetCaravanFile1()
                 Else
                     strTempFile = TQChar.GetCaravanFile2()
@@ -133,8 +133,8 @@ Partial Public Class frmMain
             Next
 
             MsgBox("Operation completed successfully!  " & TQChar.Name & "'s new caravan size is now " & NewSize(0) & "X" & NewSize(2) & "!", MsgBoxStyle.Information, "Success!")
-        Catch strError
-            ErrorEvent(strError, "Error occurred while attempting to expand caravan!", "(Expand Caravan Error)", Nothing)
+        Catch ex
+            ErrorEvent(ex, "Error occurred while attempting to expand caravan!", "(Expand Caravan Error)", Nothing)
         End Try
     End Sub
 
@@ -157,9 +157,9 @@ Partial Public Class frmMain
         Dim OldCheckSum As Integer
         Dim strTempFile As String
         Dim FileNum As Integer
-        Dim Scale As Integer
+        Dim intLoop As Integer
         Dim WantedBuffer As Byte
-        Dim strError As Exception
+        Dim ex As Exception
 
         NewSize(0) = 6
         FileNum = FreeFile()
@@ -196,8 +196,8 @@ Partial Public Class frmMain
         If Exists(CleanStr(TQChar.ITCharPath & "\Sys\winsys.dxg")) Then My.Computer.FileSystem.CopyFile(CleanStr(TQChar.ITCharPath & "\Sys\winsys.dxg"), CleanStr(TQChar.ITCharPath & "\Sys\winsys.dxgresizebak"), True)
 
         Try
-            For Scale = 0 To 1
-                If Scale = 0 Then
+            For intLoop = 0 To 1
+                If intLoop = 0 Then
                     strTempFile = CleanStr(TQChar.ITCharPath & "\Sys\winsys.dxb")
                 Else
                     strTempFile = CleanStr(TQChar.ITCharPath & "\Sys\winsys.dxg")
@@ -224,8 +224,8 @@ Partial Public Class frmMain
             Next
 
             MsgBox("Operation completed successfully!  New shared storage size is now " & NewSize(0) & "X" & NewSize(2) & "!", MsgBoxStyle.Information, "Success!")
-        Catch strError
-            ErrorEvent(strError, "Error occurred while attempting to expand shared storage!", "(Expand Shared Storage Error)", Nothing)
+        Catch ex
+            ErrorEvent(ex, "Error occurred while attempting to expand shared storage!", "(Expand Shared Storage Error)", Nothing)
         End Try
     End Sub
 
@@ -264,8 +264,8 @@ Partial Public Class frmMain
                 ' stay in step for each waypoint.
                 TQChar.SetWaypoint(fraSelectDifficulty.Tag, i, colCity(i + 1).Checked)
             Next
-        Catch strError As Exception
-            ErrorEvent(strError, "Error occurred while attempting to check all.", "(CheckAll Error)", Nothing)
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to check all.", "(CheckAll Error)", Nothing)
         End Try
 
         ' The counts are refreshed after the Try block, so the radio-button labels are updated
@@ -308,7 +308,7 @@ Partial Public Class frmMain
         End If
 
         Dim intFile As Integer
-        Dim strError As Exception
+        Dim ex As Exception
         intFile = FreeFile()
 
         ' Each existing game.dll is opened for appending, which writes nothing and keeps its bytes,
@@ -324,7 +324,7 @@ Partial Public Class frmMain
                 FileOpen(intFile, TQChar.ITCharPath & "\game.dll", OpenMode.Append)
                 FileClose(intFile)
             End If
-        Catch strError
+        Catch ex
             MsgBox("The Defiler.NET failed to open the files needed for modification successfully.  This occurs when Vista UAC or XP file protection has blocked this program from opening the file.  You must run the Defiler.NET with administrator privileges in order to apply/remove mods!", MsgBoxStyle.Critical, "File Check Failed!")
             Exit Sub
         End Try
@@ -415,8 +415,8 @@ Partial Public Class frmMain
             ' failed write leaves the displayed level unchanged.
             TQChar.Level = CInt(strAnswer)
             lblLevel.Text = Format(CInt(strAnswer), "#,##0")
-        Catch strError As Exception
-            ErrorEvent(strError, "Error occurred while attempting to change level.", "(Level Error)", Nothing)
+        Catch ex As Exception
+            ErrorEvent(ex, "Error occurred while attempting to change level.", "(Level Error)", Nothing)
         End Try
     End Sub
 
