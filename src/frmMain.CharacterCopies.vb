@@ -8,19 +8,19 @@ Partial Public Class frmMain
     ''' overwritten.
     ''' </summary>
     Private Sub mnuCharacterCopyToMainQuest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterCopyToMainQuest.Click
-        Dim filehandle As Integer, temp As Long, startpack As Byte, backuphandle As Integer, CharDir As String
+        Dim filehandle As Integer, hWnd As Long, bytMainQuest As Byte, CharDir As String
         ' The game is treated as running when FindWindow returns a nonzero handle for a window
         ' whose class and title match. TQChar.IT picks which window is checked and which save root
         ' is used below.
         If TQChar.IT = True Then
-            temp = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
-            If temp <> 0 Then
+            hWnd = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
+            If hWnd <> 0 Then
                 Call MsgBox("Titan Quest: Immortal Throne is currently running, this feature cannot be run while the character may be active!", MsgBoxStyle.Exclamation, "Game Running!")
                 Exit Sub
             End If
         Else
-            temp = FindWindow("Titan Quest", "Titan Quest")
-            If temp <> 0 Then
+            hWnd = FindWindow("Titan Quest", "Titan Quest")
+            If hWnd <> 0 Then
                 Call MsgBox("Titan Quest is currently running, this feature cannot be run while the character may be active!", MsgBoxStyle.Exclamation, "Game Running!")
                 Exit Sub
             End If
@@ -112,13 +112,11 @@ Partial Public Class frmMain
             TQChar.File = CharDir & "\Main\_" & TQChar.Name & "\player.chr"
             TQChar.BackupCharacter("mainquestcopybak")
             filehandle = FreeFile()
-            ' This number is never opened in this handler.
-            backuphandle = FreeFile() + 1
-            startpack = 1
+            bytMainQuest = 1
             FileOpen(filehandle, TQChar.File, OpenMode.Binary)
-            ' Writes the single byte 1 (startpack is a Byte) at offset locMainQuest of the new
+            ' Writes the single byte 1 (bytMainQuest is a Byte) at offset locMainQuest of the new
             ' copy. Binary mode positions are 1-based.
-            FilePut(filehandle, startpack, TQChar.locMainQuest)
+            FilePut(filehandle, bytMainQuest, TQChar.locMainQuest)
             FileClose(filehandle)
             If TQChar.IT = True Then
                 TQChar.FixCaravanFiles("", False, "", True)
@@ -143,16 +141,16 @@ Partial Public Class frmMain
     ''' for the copied player.chr.
     ''' </summary>
     Private Sub mnuCharacterMakeACopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterMakeACopy.Click
-        Dim filehandle As Integer, backuphandle As Integer, CharName As String, filetopos As Long, startpack As Byte, loadhere As Integer, temp As Long
+        Dim filehandle As Integer, tempfilehandle As Integer, CharName As String, filetopos As Long, bytOne As Byte, intNameLoc As Integer, hWnd As Long
         ' Unlike the main-quest copy, both game windows are checked here whatever TQChar.IT is.
         If Exists(TQChar.File) = False Then Exit Sub
-        temp = FindWindow("Titan Quest", "Titan Quest")
-        If temp <> 0 Then
+        hWnd = FindWindow("Titan Quest", "Titan Quest")
+        If hWnd <> 0 Then
             Call MsgBox("Titan Quest is currently running, this feature cannot be run while the character may be active!", MsgBoxStyle.Exclamation, "Game Running!")
             Exit Sub
         End If
-        temp = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
-        If temp <> 0 Then
+        hWnd = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
+        If hWnd <> 0 Then
             Call MsgBox("Titan Quest: Immortal Throne is currently running, this feature cannot be run while the character may be active!", MsgBoxStyle.Exclamation, "Game Running!")
             Exit Sub
         End If
@@ -177,36 +175,36 @@ Partial Public Class frmMain
             ' FreeFile returns the lowest unused number, and the first number is not open yet when
             ' this line runs. Calling FreeFile again would return the same value, so one is added
             ' to get a distinct handle.
-            backuphandle = FreeFile() + 1
+            tempfilehandle = FreeFile() + 1
             FileOpen(filehandle, TQChar.File, OpenMode.Binary)
-            FileOpen(backuphandle, TQChar.GetTempFile(), OpenMode.Binary)
+            FileOpen(tempfilehandle, TQChar.GetTempFile(), OpenMode.Binary)
             ' Bytes 1 through locCharName are copied unchanged, one at a time. Reads use explicit
             ' positions, while writes go to the temp file's current position.
             For filetopos = 1 To TQChar.locCharName
-                FileGet(filehandle, startpack, filetopos)
-                FilePut(backuphandle, startpack)
+                FileGet(filehandle, bytOne, filetopos)
+                FilePut(tempfilehandle, bytOne)
             Next filetopos
             ' These loops cover 16 bytes starting at locUniqueID and 20 bytes starting at
             ' locStreamData in the temp file, writing whatever byte is currently held in
-            ' startpack.
+            ' bytOne.
             For filetopos = TQChar.locUniqueID To TQChar.locUniqueID + 15
-                FilePut(backuphandle, startpack, filetopos)
+                FilePut(tempfilehandle, bytOne, filetopos)
             Next filetopos
             For filetopos = TQChar.locStreamData To TQChar.locStreamData + 19
-                FilePut(backuphandle, startpack, filetopos)
+                FilePut(tempfilehandle, bytOne, filetopos)
             Next filetopos
             ' Len returns an Integer, and FilePut writes an Integer as 4 bytes, so the name length
             ' fills locCharName-3 through locCharName and the text starts at locCharName+1.
-            FilePut(backuphandle, Len(CharName), TQChar.locCharName - 3)
-            loadhere = 1
+            FilePut(tempfilehandle, Len(CharName), TQChar.locCharName - 3)
+            intNameLoc = 1
             ' Each character takes two bytes: its code at odd offsets and a zero at even offsets.
             ' For "Ab" that is locCharName+1=65, +2=0, +3=98, +4=0.
             For filetopos = 1 To Len(CharName) * 2
                 If filetopos Mod 2 = 0 Then
-                    FilePut(backuphandle, CByte(0), TQChar.locCharName + filetopos)
+                    FilePut(tempfilehandle, CByte(0), TQChar.locCharName + filetopos)
                 Else
-                    FilePut(backuphandle, Asc(Mid$(CharName, loadhere, 1)), TQChar.locCharName + filetopos)
-                    loadhere = loadhere + 1
+                    FilePut(tempfilehandle, Asc(Mid$(CharName, intNameLoc, 1)), TQChar.locCharName + filetopos)
+                    intNameLoc = intNameLoc + 1
                 End If
             Next filetopos
             ' Copying resumes after the old name's 2*Len(Name) bytes, but writes continue right
@@ -214,10 +212,10 @@ Partial Public Class frmMain
             ' characters and new name 3 gives a tail read from locCharName+11 and written from
             ' locCharName+7, so the file is 4 bytes shorter.
             For filetopos = TQChar.locCharName + Len(TQChar.Name) * 2 + 1 To LOF(filehandle)
-                FileGet(filehandle, startpack, filetopos)
-                FilePut(backuphandle, startpack)
+                FileGet(filehandle, bytOne, filetopos)
+                FilePut(tempfilehandle, bytOne)
             Next filetopos
-            FileClose(backuphandle)
+            FileClose(tempfilehandle)
             FileClose(filehandle)
             ' Both paths assume File ends in "\_Name\player.chr". For "C:\Save\_Bob\player.chr"
             ' (23 characters), the first Left removes 11 to give "C:\Save\_Bob". The second
