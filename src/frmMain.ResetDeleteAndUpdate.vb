@@ -4,12 +4,9 @@ Partial Public Class frmMain
     Private Sub mnuCharacterResetUniqueID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharacterResetUniqueID.Click
         If Exists(TQChar.File) = False Then Exit Sub
 
-        Dim strGameWinCaption As String = "Titan Quest"
-        Dim strClassName As String = "Titan Quest"
+        Dim hWnd As Long = FindWindow("Titan Quest", "Titan Quest")
 
-        Dim lProcess As Long = FindWindow(strGameWinCaption, strClassName)
-
-        If Not (lProcess = 0) Then MsgBox("Titan Quest is currently running, please make sure you do not edit a character that's currently in the game, this will have untested results!", MsgBoxStyle.Exclamation, "Game Running!")
+        If Not (hWnd = 0) Then MsgBox("Titan Quest is currently running, please make sure you do not edit a character that's currently in the game, this will have untested results!", MsgBoxStyle.Exclamation, "Game Running!")
 
         Dim bResult As Boolean = (MsgBox("This will reset your character's unique ID to nothing in order to assign it a new one.  If you do not know what this is used for, then you probably shouldn't continue.  For this feature to work you MUST be able to use the 'Patch Game' feature or Vaultsmith's TQ Vault Monitor utility, if neither of these work for you then do NOT continue!  The only current fix would be to email it to the author of this program.  This feature can be used for making copies of characters or fixing characters that have the same ID (such as characters imported to custom, then after being renamed are copied back to main).  Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Continue?") = MsgBoxResult.No)
         If bResult = True Then Exit Sub
