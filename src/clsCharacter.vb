@@ -1,7 +1,5 @@
 Public Class clsCharacter
 
-    Private Const V As Short = -1
-
     Public FileSize As Long
     Public fMemoryStream As New System.IO.MemoryStream
 
@@ -1062,7 +1060,6 @@ Public Class clsCharacter
 
         Dim intLoop As Short
 
-        Dim strCurrentFile As String
         Dim strCurrentFileArray As String
         Dim strTempString As String
 
@@ -1239,7 +1236,6 @@ Public Class clsCharacter
         Dim bteVarCommalyEncodedStr As Byte
 
         Dim intFile As Short
-        Dim lngFinalFilePosition As Integer
 
         Dim intLoop As Short
         Dim strCurrentFileArray As String
@@ -1367,14 +1363,14 @@ Public Class clsCharacter
             Try
                 ' Get Gender/Class
                 bteByte = GetByte(46)
-                If bteByte = 7 Or bteByte = 9 Then
+                If bteByte = GenderEnum.Male Or bteByte = GenderEnum.Female Then
                     Gender = bteByte
                 Else
                     MsgBox("Unknown gender class value, file may be corrupted, cancelling operation!", MsgBoxStyle.Exclamation, "Gender Error!")
                     GoTo superExit
                 End If
 
-                If bteByte = 9 Then frmMain.optFemale.Checked = True Else frmMain.optMale.Checked = True
+                If bteByte = GenderEnum.Female Then frmMain.optFemale.Checked = True Else frmMain.optMale.Checked = True
 
                 locGender = 46
                 locUniqueID = 62 + Gender
@@ -1433,9 +1429,9 @@ Public Class clsCharacter
 
                         intFile = FreeFile()
                         FileOpen(intFile, File, OpenMode.Binary)
-                        If Gender = 7 Then
+                        If Gender = GenderEnum.Male Then
                             FilePut(intFile, "Warrior", locGender + 4, False)
-                        ElseIf Gender = 9 Then
+                        ElseIf Gender = GenderEnum.Female Then
                             FilePut(intFile, "Sorceress", locGender + 4, False)
                         Else
                             MsgBox("Character has an unknown class length, unable to continue!", MsgBoxStyle.Critical, "Error!")
@@ -1732,7 +1728,7 @@ Public Class clsCharacter
                 locCharacterTexture = locCompassState + 101
                 bteByte = GetByte(locCharacterTexture)
                 CharacterTexture = ""
-                For lngAddress = locCharacterTexture + 4 To locCharacterTexture + 3 + Int(bteByte)
+                For lngAddress = locCharacterTexture + 4 To locCharacterTexture + 3 + bteByte
                     bteByte = GetByte(lngAddress)
                     If bteByte <> 0 Then CharacterTexture = CharacterTexture & Chr(bteByte)
                 Next
@@ -2207,7 +2203,6 @@ superExit:
 
         Dim arrItems As Item()
         Dim lstObject As ListBox
-        Dim strAddress As Integer
         Dim intAddress As Integer
 
         Dim lngAddress As Integer
