@@ -1051,7 +1051,7 @@ Public Class clsCharacter
 
     Public Function FixCaravanFiles(Optional ByVal strPath As String = "", Optional ByVal blnSpecialSlashes As Boolean = False, Optional ByVal strNewPath As String = "", Optional ByVal blnCreateBackup As Boolean = True) As Short
 
-        Dim bteVarCommalyEncodedStr As Byte
+        Dim bteByte As Byte
 
         Dim intFile As Short
         Dim intFileTmp As Short
@@ -1060,17 +1060,17 @@ Public Class clsCharacter
 
         Dim intLoop As Short
 
-        Dim strCurrentFileArray As String
+        Dim strCaravanFile As String
         Dim strTempString As String
 
         Dim intCaravanCheck As Integer
         Dim intReadCaravanCheck As Integer
 
-        Dim bteCommaCount As Byte = 0
+        Dim bteSlashCount As Byte = 0
 
         Dim lngFinalFilePosition As Integer
 
-        Dim bteCharacterCharInt As Byte
+        Dim btePathLength As Byte
 
         Dim strFinalString As String
 
@@ -1090,17 +1090,17 @@ Public Class clsCharacter
             For intLoop = 0 To 1
 
                 'First set the character so that the winsys.dxb file is updated first
-                If intLoop = 0 Then strCurrentFileArray = "\winsys.dxb" Else strCurrentFileArray = "\winsys.dxg"
+                If intLoop = 0 Then strCaravanFile = "\winsys.dxb" Else strCaravanFile = "\winsys.dxg"
 
                 strFinalString = ""
-                If Exists(strPath & strCurrentFileArray) Then
+                If Exists(strPath & strCaravanFile) Then
 
-                    FileOpen(intFile, strPath & strCurrentFileArray, OpenMode.Binary)
-                    FileGet(intFile, bteCharacterCharInt, 53)
+                    FileOpen(intFile, strPath & strCaravanFile, OpenMode.Binary)
+                    FileGet(intFile, btePathLength, 53)
                     'Read the line after the next byte
-                    For lngFinalFilePosition = 57 To 56 + bteCharacterCharInt
-                        FileGet(intFile, bteVarCommalyEncodedStr, lngFinalFilePosition)
-                        strFinalString = strFinalString & Chr(bteVarCommalyEncodedStr)
+                    For lngFinalFilePosition = 57 To 56 + btePathLength
+                        FileGet(intFile, bteByte, lngFinalFilePosition)
+                        strFinalString = strFinalString & Chr(bteByte)
                     Next
                     FileClose(intFile)
 
@@ -1109,21 +1109,21 @@ Public Class clsCharacter
                     strFinalString = Replace(strFinalString, "\\", "\")
 
                     'If the string is different than what it originally was, fix it
-                    If LCase(strFinalString) <> LCase(strPath) & strCurrentFileArray Then
+                    If LCase(strFinalString) <> LCase(strPath) & strCaravanFile Then
                         'Backup and fix
                         If blnCreateBackup = True Then
-                            If Exists(strPath & strCurrentFileArray & "fixbak") = True Then Kill(strPath & strCurrentFileArray & "fixbak")
-                            FileCopy(strPath & strCurrentFileArray, strPath & strCurrentFileArray & "fixbak")
+                            If Exists(strPath & strCaravanFile & "fixbak") = True Then Kill(strPath & strCaravanFile & "fixbak")
+                            FileCopy(strPath & strCaravanFile, strPath & strCaravanFile & "fixbak")
                         End If
 
-                        If Exists(strPath & strCurrentFileArray & "tmp") = True Then Kill(strPath & strCurrentFileArray & "tmp")
+                        If Exists(strPath & strCaravanFile & "tmp") = True Then Kill(strPath & strCaravanFile & "tmp")
 
-                        FileOpen(intFile, strPath & strCurrentFileArray, OpenMode.Binary)
-                        FileOpen(intFileTmp, strPath & strCurrentFileArray & "tmp", OpenMode.Binary)
+                        FileOpen(intFile, strPath & strCaravanFile, OpenMode.Binary)
+                        FileOpen(intFileTmp, strPath & strCaravanFile & "tmp", OpenMode.Binary)
                         'Write the first 56 bytes
                         For lngFinalFilePosition = 1 To 56
-                            FileGet(intFile, bteVarCommalyEncodedStr, lngFinalFilePosition)
-                            FilePut(intFileTmp, bteVarCommalyEncodedStr)
+                            FileGet(intFile, bteByte, lngFinalFilePosition)
+                            FilePut(intFileTmp, bteByte)
                         Next
 
 
@@ -1132,7 +1132,7 @@ Public Class clsCharacter
                         'In the folder path before "winsys.dxb/g" after the game installation directory
                         'Write that backwards to an empty tmp file and replace backwards back to original file
 
-                        bteCommaCount = 0
+                        bteSlashCount = 0
 
                         strTempString = ""
 
@@ -1143,18 +1143,18 @@ Public Class clsCharacter
 
 
                         If blnSpecialSlashes = False Then
-                            bteVarCommalyEncodedStr = 6
-                            strNewFileString = strNewPath & strCurrentFileArray
+                            bteByte = 6
+                            strNewFileString = strNewPath & strCaravanFile
                         Else
-                            bteVarCommalyEncodedStr = 7
-                            strNewFileString = Replace(strNewPath & strCurrentFileArray, "SaveData\Sys", "\SaveData\Sys\")
+                            bteByte = 7
+                            strNewFileString = Replace(strNewPath & strCaravanFile, "SaveData\Sys", "\SaveData\Sys\")
                         End If
 
 
                         For lngCharByPos = Len(strNewFileString) To 1 Step -1
-                            If Mid(strNewFileString, lngCharByPos, 1) = "\" And bteCommaCount < bteVarCommalyEncodedStr Then
+                            If Mid(strNewFileString, lngCharByPos, 1) = "\" And bteSlashCount < bteByte Then
                                 strTempString = strTempString & "/"
-                                bteCommaCount = bteCommaCount + 1
+                                bteSlashCount = bteSlashCount + 1
                             Else
                                 strTempString = strTempString & Mid(strNewFileString, lngCharByPos, 1)
                             End If
@@ -1181,12 +1181,12 @@ Public Class clsCharacter
                         FilePut(intFileTmp, strNewFileString, , False) 'Write new file path
 
                         'Get byte 53 which is a numerical byte with the total length of these backslash/newpath
-                        FileGet(intFile, bteVarCommalyEncodedStr, 53)
+                        FileGet(intFile, bteByte, 53)
 
                         'Write remaining lines
-                        For lngFinalFilePosition = 57 + bteVarCommalyEncodedStr To LOF(intFile)
-                            FileGet(intFile, bteVarCommalyEncodedStr, lngFinalFilePosition)
-                            FilePut(intFileTmp, bteVarCommalyEncodedStr)
+                        For lngFinalFilePosition = 57 + bteByte To LOF(intFile)
+                            FileGet(intFile, bteByte, lngFinalFilePosition)
+                            FilePut(intFileTmp, bteByte)
                         Next
                         'Write the length of the new script file
                         'UNKNOWN LENGTH ISSUES MIGHT BE RELATED TO THE NEW PATH IS TOO LONG OR TOO SHORT FOR SPECIFIC LENGTH
@@ -1197,16 +1197,16 @@ Public Class clsCharacter
                         FileClose(intFileTmp)
                         FileClose(intFile)
 
-                        Kill(strPath & strCurrentFileArray)
-                        FileCopy(strPath & strCurrentFileArray & "tmp", strPath & strCurrentFileArray)
-                        Kill(strPath & strCurrentFileArray & "tmp")
+                        Kill(strPath & strCaravanFile)
+                        FileCopy(strPath & strCaravanFile & "tmp", strPath & strCaravanFile)
+                        Kill(strPath & strCaravanFile & "tmp")
 
                         FixCaravanFiles = 1
                     End If
 
-                    intCaravanCheck = CreateCaravanCheck(strPath & strCurrentFileArray)
+                    intCaravanCheck = CreateCaravanCheck(strPath & strCaravanFile)
 
-                    FileOpen(intFile, strPath & strCurrentFileArray, OpenMode.Binary)
+                    FileOpen(intFile, strPath & strCaravanFile, OpenMode.Binary)
                     FileGet(intFile, intReadCaravanCheck, 1)
 
                     If intReadCaravanCheck <> intCaravanCheck Then
@@ -1233,12 +1233,12 @@ Public Class clsCharacter
 
     Public Function ExpandCaravan(Optional ByVal strPath As String = "", Optional ByVal bteWidth As Short = 0, Optional ByVal bteHeight As Short = 0) As Short
 
-        Dim bteVarCommalyEncodedStr As Byte
+        Dim bteByte As Byte
 
         Dim intFile As Short
 
         Dim intLoop As Short
-        Dim strCurrentFileArray As String
+        Dim strCaravanFile As String
 
         If strPath = "" Then strPath = Replace(File, "\player.chr", "")
 
@@ -1251,13 +1251,13 @@ Public Class clsCharacter
         Try
 
             For intLoop = 0 To 1
-                If intLoop = 0 Then strCurrentFileArray = "\winsys.dxb" Else strCurrentFileArray = "\winsys.dxg"
-                If Not Exists(strPath & strCurrentFileArray) Then Continue For
-                FileOpen(intFile, strPath & strCurrentFileArray, OpenMode.Binary)
+                If intLoop = 0 Then strCaravanFile = "\winsys.dxb" Else strCaravanFile = "\winsys.dxg"
+                If Not Exists(strPath & strCaravanFile) Then Continue For
+                FileOpen(intFile, strPath & strCaravanFile, OpenMode.Binary)
 
                 If bteHeight = 0 And bteWidth = 0 Then
-                    FileGet(intFile, bteVarCommalyEncodedStr, 53)
-                    FileGet(intFile, bteWidth, bteVarCommalyEncodedStr + 70)
+                    FileGet(intFile, bteByte, 53)
+                    FileGet(intFile, bteWidth, bteByte + 70)
                     If bteWidth = 6 Or bteWidth = 9 Then
                         bteWidth = 9
                         bteHeight = 15
@@ -1267,11 +1267,11 @@ Public Class clsCharacter
                     End If
                 End If
 
-                FileGet(intFile, bteVarCommalyEncodedStr, 53)
+                FileGet(intFile, bteByte, 53)
 
-                FilePut(intFile, bteWidth, bteVarCommalyEncodedStr + 70)
-                FilePut(intFile, bteHeight, bteVarCommalyEncodedStr + 88)
-                FilePut(intFile, CreateCaravanCheck(strPath & strCurrentFileArray), 1)
+                FilePut(intFile, bteWidth, bteByte + 70)
+                FilePut(intFile, bteHeight, bteByte + 88)
+                FilePut(intFile, CreateCaravanCheck(strPath & strCaravanFile), 1)
 
                 FileClose(intFile)
             Next
