@@ -2205,18 +2205,18 @@ superExit:
         Dim lstObject As ListBox
         Dim intAddress As Integer
 
-        Dim lngAddress As Integer
+        Dim intItemCount As Integer
         Dim intLoop As Integer
         Dim intLoop2 As Integer
 
-        Dim lngNumberOfItems As Integer = locNumberOfItems
+        Dim lngAddress As Integer = locNumberOfItems
 
         Try
 
 
             For intLoop = 1 To (NumberOfSacks + 1)
                 If intLoop = 1 Then
-                    lngAddress = NumberOfItems
+                    intItemCount = NumberOfItems
                     ReDim Inventory(NumberOfItems)
                     arrItems = Inventory
                 ElseIf intLoop = NumberOfSacks + 1 Then
@@ -2224,31 +2224,31 @@ superExit:
                 Else
                     Select Case intLoop
                         Case 2
-                            locNumberOfBag1Items = lngNumberOfItems
-                            NumberOfBag1Items = GetInteger(lngNumberOfItems)
-                            lngAddress = NumberOfBag1Items
+                            locNumberOfBag1Items = lngAddress
+                            NumberOfBag1Items = GetInteger(lngAddress)
+                            intItemCount = NumberOfBag1Items
                             ReDim Bag1(NumberOfBag1Items)
                             arrItems = Bag1
                         Case 3
-                            locNumberOfBag2Items = lngNumberOfItems
-                            NumberOfBag2Items = GetInteger(lngNumberOfItems)
-                            lngAddress = NumberOfBag2Items
+                            locNumberOfBag2Items = lngAddress
+                            NumberOfBag2Items = GetInteger(lngAddress)
+                            intItemCount = NumberOfBag2Items
                             ReDim Bag2(NumberOfBag2Items)
                             arrItems = Bag2
                         Case 4
-                            locNumberOfBag3Items = lngNumberOfItems
-                            NumberOfBag3Items = GetInteger(lngNumberOfItems)
-                            lngAddress = NumberOfBag3Items
+                            locNumberOfBag3Items = lngAddress
+                            NumberOfBag3Items = GetInteger(lngAddress)
+                            intItemCount = NumberOfBag3Items
                             ReDim Bag3(NumberOfBag3Items)
                             arrItems = Bag3
                     End Select
                 End If
 
-                lngNumberOfItems = lngNumberOfItems + 54
+                lngAddress = lngAddress + 54
 
-                For intLoop2 = 1 To lngAddress
+                For intLoop2 = 1 To intItemCount
 
-                    arrItems(intLoop2).lBaseName = lngNumberOfItems
+                    arrItems(intLoop2).lBaseName = lngAddress
                     arrItems(intLoop2).RecordLength = GetInteger(arrItems(intLoop2).lBaseName)
                     arrItems(intLoop2).Record = GetString(arrItems(intLoop2).lBaseName + 4, arrItems(intLoop2).RecordLength)
 
@@ -2282,18 +2282,18 @@ superExit:
                         arrItems(intLoop2).X = GetInteger(arrItems(intLoop2).lPointX)
                         arrItems(intLoop2).Y = GetInteger(arrItems(intLoop2).lPointY)
 
-                        lngNumberOfItems = arrItems(intLoop2).lPointY + 71
+                        lngAddress = arrItems(intLoop2).lPointY + 71
                     Else
                         arrItems(intLoop2).lItemAttached = arrItems(intLoop2).lVar1 + 37
                         arrItems(intLoop2).ItemAttached = GetByte(arrItems(intLoop2).lItemAttached)
 
-                        lngNumberOfItems = arrItems(intLoop2).lItemAttached + 35
+                        lngAddress = arrItems(intLoop2).lItemAttached + 35
 
                     End If
 
                 Next
 
-                lngNumberOfItems = lngNumberOfItems + 10
+                lngAddress = lngAddress + 10
 
             Next
         Catch Ex As Exception
