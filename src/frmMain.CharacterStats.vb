@@ -162,9 +162,9 @@ Partial Public Class frmMain
         ElseIf CDbl(NewExp) = CDbl(txtExperience.Text) Then
             Exit Sub
         ElseIf CDbl(NewExp) > 2147483647 Then
-            MsgBox("Experience cannot be greater than 2,147,483,647!", 0, "Maximum")
+            MsgBox("Experience cannot be greater than 2,147,483,647!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CDbl(NewExp) < 0 Then
-            MsgBox("Experience cannot be less than 0!", 0, "Minimum")
+            MsgBox("Experience cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -206,9 +206,9 @@ Partial Public Class frmMain
         ElseIf CDbl(NewGold) = CDbl(txtGold.Text) Then
             Exit Sub
         ElseIf CDbl(NewGold) > 2147483647 Then
-            MsgBox("Gold cannot be greater than 2,147,483,647!", 0, "Maximum")
+            MsgBox("Gold cannot be greater than 2,147,483,647!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CDbl(NewGold) < 0 Then
-            MsgBox("Gold cannot be less than 0!", 0, "Minimum")
+            MsgBox("Gold cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -283,9 +283,9 @@ Partial Public Class frmMain
         ElseIf CSng(NewHealth) = CSng(lblHealth.Text) Then
             Exit Sub
         ElseIf CSng(NewHealth) > 100000000 Then
-            MsgBox("Health cannot be greater than 100,000,000!", 0, "Maximum")
+            MsgBox("Health cannot be greater than 100,000,000!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CSng(NewHealth) < 0 Then
-            MsgBox("Health cannot be less than 0!", 0, "Minimum")
+            MsgBox("Health cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -328,9 +328,9 @@ Partial Public Class frmMain
         ElseIf CSng(NewEnergy) = CSng(lblEnergy.Text) Then
             Exit Sub
         ElseIf CSng(NewEnergy) > 100000000 Then
-            MsgBox("Energy cannot be greater than 100,000,000!", 0, "Maximum")
+            MsgBox("Energy cannot be greater than 100,000,000!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CSng(NewEnergy) < 0 Then
-            MsgBox("Energy cannot be less than 0!", 0, "Minimum")
+            MsgBox("Energy cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -370,9 +370,9 @@ Partial Public Class frmMain
         ElseIf CSng(NewStrength) = lblStrength.Text Then
             Exit Sub
         ElseIf CSng(NewStrength) > 100000000 Then
-            MsgBox("Strength cannot be greater than 100,000,000!", 0, "Maximum")
+            MsgBox("Strength cannot be greater than 100,000,000!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CSng(NewStrength) < 0 Then
-            MsgBox("Strength cannot be less than 0!", 0, "Minimum")
+            MsgBox("Strength cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -412,9 +412,9 @@ Partial Public Class frmMain
         ElseIf CSng(NewIntelligence) = lblIntelligence.Text Then
             Exit Sub
         ElseIf CSng(NewIntelligence) > 100000000 Then
-            MsgBox("Intelligence cannot be greater than 100,000,000!", 0, "Maximum")
+            MsgBox("Intelligence cannot be greater than 100,000,000!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CSng(NewIntelligence) < 0 Then
-            MsgBox("Intelligence cannot be less than 0!", 0, "Minimum")
+            MsgBox("Intelligence cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
@@ -454,9 +454,9 @@ Partial Public Class frmMain
         ElseIf CSng(NewDex) = lblDexterity.Text Then
             Exit Sub
         ElseIf CSng(NewDex) > 100000000 Then
-            MsgBox("Dexterity cannot be greater than 100,000,000!", 0, "Maximum")
+            MsgBox("Dexterity cannot be greater than 100,000,000!", MsgBoxStyle.OkOnly, "Maximum")
         ElseIf CSng(NewDex) < 0 Then
-            MsgBox("Dexterity cannot be less than 0!", 0, "Minimum")
+            MsgBox("Dexterity cannot be less than 0!", MsgBoxStyle.OkOnly, "Minimum")
         Else
 
             Try
