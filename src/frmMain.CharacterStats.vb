@@ -40,10 +40,10 @@ Partial Public Class frmMain
 
             ' The timer stays off for the whole rewrite and folder move. It is switched back on at
             ' the end of the method, even after an error.
-            tmrFixMe.Enabled = 0
+            tmrFixMe.Enabled = False
 
             ' Hides the list-reload message for the rename; FixMe sets it back after that reload.
-            blnHideRefreshMSG = 1
+            blnHideRefreshMSG = True
 
             ' FreeFile returns the same number until a file is opened on it, so the second handle
             ' adds one to get a distinct number before either FileOpen runs.
@@ -110,7 +110,7 @@ Partial Public Class frmMain
 
             ' Only expansion characters get this follow-up call, which is passed the new folder
             ' path.
-            If TQChar.IT Then TQChar.FixCaravanFiles(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName, False, "", 1)
+            If TQChar.IT Then TQChar.FixCaravanFiles(Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName, False, "", True)
             ' Set last in the Try block, so the Tag holds the new player.chr path only when every
             ' step above succeeded. TQChar keeps its old Name and File in this method.
             tmrFixMe.Tag = Strings.Left(TQChar.File, Len(TQChar.File) - (Len(TQChar.Name) + 2) - Len("player.chr")) & "_" & strNewName & "\player.chr"
@@ -133,7 +133,7 @@ Partial Public Class frmMain
         End If
 
         ' Re-enabled unconditionally, pairing with the disable before the rewrite.
-        tmrFixMe.Enabled = 1
+        tmrFixMe.Enabled = True
 
     End Sub
 
@@ -236,28 +236,28 @@ Partial Public Class frmMain
         If Not modOther.Exists(strITGameDir) Then mnuMainDisableITIntroVideo.Enabled = False
         ' An item is enabled when its game folder holds either Videos or VideosDis, and it is
         ' checked when only VideosDis is found. Videos is tested first, so if both exist the item
-        ' shows unchecked. The integers 1 and 0 convert to True and False.
+        ' shows unchecked.
         If modOther.Exists(strGameDir & "\Videos") Then
-            mnuMainDisableTQIntroVideos.Enabled = 1
-            mnuMainDisableTQIntroVideos.Checked = 0
+            mnuMainDisableTQIntroVideos.Enabled = True
+            mnuMainDisableTQIntroVideos.Checked = False
         Else
             If modOther.Exists(strGameDir & "\VideosDis") Then
-                mnuMainDisableTQIntroVideos.Enabled = 1
-                mnuMainDisableTQIntroVideos.Checked = 1
+                mnuMainDisableTQIntroVideos.Enabled = True
+                mnuMainDisableTQIntroVideos.Checked = True
             Else
-                mnuMainDisableTQIntroVideos.Enabled = 0
+                mnuMainDisableTQIntroVideos.Enabled = False
             End If
         End If
         ' Same test for the expansion folder.
         If modOther.Exists(strITGameDir & "\Videos") Then
-            mnuMainDisableITIntroVideo.Enabled = 1
-            mnuMainDisableITIntroVideo.Checked = 0
+            mnuMainDisableITIntroVideo.Enabled = True
+            mnuMainDisableITIntroVideo.Checked = False
         Else
             If modOther.Exists(strITGameDir & "\VideosDis") Then
-                mnuMainDisableITIntroVideo.Enabled = 1
-                mnuMainDisableITIntroVideo.Checked = 1
+                mnuMainDisableITIntroVideo.Enabled = True
+                mnuMainDisableITIntroVideo.Checked = True
             Else
-                mnuMainDisableITIntroVideo.Enabled = 0
+                mnuMainDisableITIntroVideo.Enabled = False
             End If
         End If
     End Sub
