@@ -16,7 +16,7 @@ Module modCaravanCheck
         Dim dwCrc As Integer
         Dim y As Integer
         Dim InData() As Byte
-        Dim instances As Integer
+        Dim dwEntry As Integer
         Dim retval As Integer
         Dim fs As FileStream = Nothing
         Dim r As Integer
@@ -27,19 +27,19 @@ Module modCaravanCheck
             ' Builds the reflected lookup table: each entry is its index shifted right eight
             ' times, with the polynomial Xored in whenever the bit shifted out is 1.
             For i As Integer = 0 To 255
-                instances = i
+                dwEntry = i
                 For j As Integer = 0 To 7
-                    If instances And 1 Then
+                    If dwEntry And 1 Then
                         ' Dividing the even value by 2 and then clearing bit 31 acts as an
                         ' unsigned right shift on the signed Integer; And binds tighter than Xor,
                         ' so the polynomial is applied after the shift.
-                        instances = ((instances And &HFFFFFFFE) \ 2) And &H7FFFFFFF Xor dwPolynomial
+                        dwEntry = ((dwEntry And &HFFFFFFFE) \ 2) And &H7FFFFFFF Xor dwPolynomial
                     Else
-                        instances = ((instances And &HFFFFFFFE) \ 2) And &H7FFFFFFF
+                        dwEntry = ((dwEntry And &HFFFFFFFE) \ 2) And &H7FFFFFFF
                     End If
                 Next
 
-                Crc32Table(i) = instances
+                Crc32Table(i) = dwEntry
             Next
 
             If Exists(strFile) = False Then GoTo e0
