@@ -100,7 +100,7 @@ Partial Public Class frmMain
             FileOpen(iFileNum, TQChar.File, OpenMode.Binary)
 
             '.modifierPoints======================
-            TQChar.ModifierPoints = Int(TQChar.ModifierPoints) + ((CInt(sLevel) - TQChar.Level) * 2)
+            TQChar.ModifierPoints = TQChar.ModifierPoints + ((CInt(sLevel) - TQChar.Level) * 2)
             ' The gain is measured against the old Level, so this and the skill point step must
             ' run before Level is reassigned; raising from 10 to 15 adds 5 × 2 = 10 stat points
             ' here and 5 × 3 = 15 skill points below.
@@ -108,7 +108,7 @@ Partial Public Class frmMain
             lblStatPoints.Text = TQChar.ModifierPoints
 
             '.skillPoints=========================
-            TQChar.SkillPoints = Int(TQChar.SkillPoints) + ((CInt(sLevel) - TQChar.Level) * 3)
+            TQChar.SkillPoints = TQChar.SkillPoints + ((CInt(sLevel) - TQChar.Level) * 3)
             FilePut(iFileNum, TQChar.SkillPoints, TQChar.locSkillPoints)
             lblSkillPoints.Text = TQChar.SkillPoints
 

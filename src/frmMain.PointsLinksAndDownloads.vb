@@ -595,7 +595,7 @@ just_add:
             End If
 
             'Reload Character
-            strFile = CStr(TQChar.File)
+            strFile = TQChar.File
             TQChar.Clear()
             TQChar.File = strFile
             TQChar.LoadChar(False)
