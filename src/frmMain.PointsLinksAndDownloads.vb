@@ -399,7 +399,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region "Help"
+#Region "Downloads"
     Private Sub mnuDownloadBmansTQVault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDownloadBmansTQVault.Click
         OpenWeb("http://www.tqtools.example/apps/tqdefiler/downloads/TQVault.zip")
     End Sub

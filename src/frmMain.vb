@@ -124,7 +124,7 @@ Partial Public Class frmMain
 	Public TQChar         As New clsCharacter
 	''' <summary>
 	''' Collection here is the Visual Basic Collection type, whose positional indexes start at 1,
-	''' unlike the zero-based chkCity numbering above. It is Nothing until a New Collection is
+	''' unlike the zero-based chkCity0 to chkCity29. It is Nothing until a New Collection is
 	''' assigned.
 	''' </summary>
 	Public colCity        As Collection
