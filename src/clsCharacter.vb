@@ -2341,33 +2341,33 @@ superExit:
 
     Public Sub SetValue(ByVal lngAddress As Long, ByRef Value As Object, Optional ByVal strBackupName As String = "")
 
-        Dim lng As Integer
+        Dim intFile As Integer
         Dim stream As New System.IO.BinaryWriter(fMemoryStream)
         Dim strDataType As String
 
         If strBackupName <> "" Then BackupCharacter(strBackupName)
 
-        lng = FreeFile()
+        intFile = FreeFile()
 
         Try
-            FileOpen(lng, File, OpenMode.Binary)
+            FileOpen(intFile, File, OpenMode.Binary)
             strDataType = Value.GetType.ToString
 
             If strDataType = "System.Int16" Then
-                FilePut(lng, CShort(Value), lngAddress)
+                FilePut(intFile, CShort(Value), lngAddress)
             ElseIf strDataType = "System.Int32" Then
-                FilePut(lng, CInt(Value), lngAddress)
+                FilePut(intFile, CInt(Value), lngAddress)
             ElseIf strDataType = "System.Single" Then
-                FilePut(lng, CSng(Value), lngAddress)
+                FilePut(intFile, CSng(Value), lngAddress)
             ElseIf strDataType = "System.String" Then
-                FilePut(lng, CStr(Value), lngAddress, False)
+                FilePut(intFile, CStr(Value), lngAddress, False)
             Else
                 MsgBox("Unrecognized data type, unable to continue." & vbNewLine & vbNewLine & "Data Type: " & Value.GetType.ToString, MsgBoxStyle.Exclamation, "Unknown Data Type")
-                FileClose(lng)
+                FileClose(intFile)
                 Exit Sub
             End If
 
-            FileClose(lng)
+            FileClose(intFile)
         Catch Ex As Exception
             ErrorEvent(Err.GetException, "Failed to set file value.", "(SetValue() Error)", Nothing)
         End Try
