@@ -37,7 +37,7 @@ Partial Public Class frmMods
     Friend WithEvents chkITSSUndoMasteryAnytime As System.Windows.Forms.CheckBox
     ''' <summary>
     ''' The labels whose names begin with lblD2D have no checkbox of the same stem; they stand
-    ''' alone, and the same is true at 69, 146 and 164.
+    ''' alone, as do the other lblD2D labels.
     ''' </summary>
     Friend WithEvents lblD2DSSITUndoMasteryAnytime As System.Windows.Forms.Label
     ''' <summary>
@@ -64,8 +64,8 @@ Partial Public Class frmMods
     Friend WithEvents lblITSSIgnoreItemRequirements As System.Windows.Forms.Label
     Friend WithEvents chkITSSIgnoreItemRequirements As System.Windows.Forms.CheckBox
     ''' <summary>
-    ''' The IT Dortador group holds fifteen pairs, against nine in the group without the prefix at
-    ''' 104.
+    ''' The IT Dortador group holds fifteen pairs, against nine in the group without the prefix
+    ''' further down.
     ''' </summary>
     Friend WithEvents fraITDortador As System.Windows.Forms.GroupBox
     Friend WithEvents lblITDortadorShowItemsToggle As System.Windows.Forms.Label
@@ -99,7 +99,7 @@ Partial Public Class frmMods
     Friend WithEvents lblD2DITDortadorShowItemsToggle As System.Windows.Forms.Label
     ''' <summary>
     ''' The IT groups SeldeVik, PelvaZo, Raven, Dortador and BelsaRia each have an unprefixed twin
-    ''' further down, but PelneTro, Rick and LoS appear only with the IT prefix.
+    ''' further down, but EJFudd, Rick and LoS appear only with the IT prefix.
     ''' </summary>
     Friend WithEvents fraITSeldeVik As System.Windows.Forms.GroupBox
     Friend WithEvents fraITPelvaZo As System.Windows.Forms.GroupBox
@@ -148,7 +148,7 @@ Partial Public Class frmMods
     Friend WithEvents lblITDortadorShowHidden As System.Windows.Forms.Label
     Friend WithEvents chkITDortadorShowHidden As System.Windows.Forms.CheckBox
     ''' <summary>
-    ''' DisplayAnger, LesserFlyingBodies, AllBags and RemoveReclaimCost at 182 exist only in the IT
+    ''' DisplayAnger, LesserFlyingBodies, AllBags and RemoveReclaimCost exist only in the IT
     ''' SS set.
     ''' </summary>
     Friend WithEvents chkITSSDisplayAnger As System.Windows.Forms.CheckBox
@@ -158,13 +158,13 @@ Partial Public Class frmMods
     Friend WithEvents chkITSSAllBags As System.Windows.Forms.CheckBox
     Friend WithEvents lblITSSAllBags As System.Windows.Forms.Label
     ''' <summary>
-    ''' lblAllBagsDirections, lblPathInfo, lblRNGFixNote at 181 and lblSlowCastNote at 189 are
+    ''' lblAllBagsDirections, lblPathInfo, lblRNGFixNote and lblSlowCastNote are
     ''' informational labels with no checkbox beside them.
     ''' </summary>
     Friend WithEvents lblAllBagsDirections As System.Windows.Forms.Label
     Friend WithEvents lblPathInfo As System.Windows.Forms.Label
     ''' <summary>
-    ''' PelneTro, Rick and LoS are single-tweak groups, each holding one label and one checkbox.
+    ''' EJFudd, Rick and LoS are single-tweak groups, each holding one label and one checkbox.
     ''' </summary>
     Friend WithEvents fraITEJFudd As System.Windows.Forms.GroupBox
     Friend WithEvents lblITEJFuddRNGFix As System.Windows.Forms.Label
