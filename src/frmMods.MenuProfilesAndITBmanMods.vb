@@ -693,19 +693,19 @@ Partial Public Class frmMods
     Private Sub chkITBmanPotionStacking_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITBmanPotionStacking.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
 
-        ' strHexOld here holds the two offset strings and strOffset holds the old byte strings.
-        ' They go to Patcher in the same argument positions as strHexOff and strHexOld in the
+        ' strHexOff holds the two offset strings and strHexOld the old byte strings; they go to
+        ' Patcher in the same argument positions as strHexOff and strHexOld in the
         ' show-hidden handler.
-        Dim strHexOld(1), strHexNew(1), strOffset(1) As String, bytOldPotion(5), bytNewPotion(2) As Byte, intFile As Integer, lngPosition As Long, bytByte As Byte, intCurr As Integer
+        Dim strHexOff(1), strHexNew(1), strHexOld(1) As String, bytOldPotion(5), bytNewPotion(2) As Byte, intFile As Integer, lngPosition As Long, bytByte As Byte, intCurr As Integer
 
         'Check for version and if not, report it to the user...
         If frmMain.TQChar.ITVersion = "1.10" Then
 
             'Disables the 30 max limit...
-            strHexOld(0) = "&HCDC8A"
+            strHexOff(0) = "&HCDC8A"
             ' Both offsets depend on the version; any other version string ends the handler before
             ' the file is opened.
-            strHexOld(1) = "&HCDCE1"
+            strHexOff(1) = "&HCDCE1"
 
         Else
 
@@ -795,15 +795,15 @@ Partial Public Class frmMods
         End Try
 
         'New down stacking edit (removes good bmans 30 max limit)...
-        strOffset(0) = "76"
+        strHexOld(0) = "76"
         ' The stacking edit itself is two old/new pairs, each new string the same length as its
         ' old one: "76" with "EB" at one byte, and "1BC040" with "29C090" at three bytes.
-        strOffset(1) = "1BC040"
+        strHexOld(1) = "1BC040"
         strHexNew(0) = "EB"
         strHexNew(1) = "29C090"
 
         'Runs the patch...
-        If Patcher(frmMain.strITGameDir & "\Game.dll", strHexOld, strOffset, strHexNew, Nothing, -1, False) = 1 Then MsgBox("Please note that large stacks of potions may cause your game to lag and various character functions to take longer as the game keeps track of each potion individually.  This effect will be more drastic on low-end computers!", vbOKOnly + MsgBoxStyle.Information, "Large Potion Quantities")
+        If Patcher(frmMain.strITGameDir & "\Game.dll", strHexOff, strHexOld, strHexNew, Nothing, -1, False) = 1 Then MsgBox("Please note that large stacks of potions may cause your game to lag and various character functions to take longer as the game keeps track of each potion individually.  This effect will be more drastic on low-end computers!", vbOKOnly + MsgBoxStyle.Information, "Large Potion Quantities")
 
     End Sub
 
