@@ -87,7 +87,7 @@ Partial Public Class frmMods
         ReDim strOffset(2), strCheck(2), strPatch(2)
         ' Receives Patcher's numeric result, which selects the follow-up message and the action on
         ' the pet damage box.
-        Dim blnMod As Long
+        Dim lngResult As Long
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
                 strOffset(0) = "&H38EAB"
@@ -108,11 +108,11 @@ Partial Public Class frmMods
         strPatch(1) = "3C"
         strPatch(2) = "3C"
 
-        blnMod = Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
+        lngResult = Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
         ' Judging by the messages, the code treats 1 as the mod switched on and 2 as the mod
         ' switched off. Any other result, such as 0, skips both follow-ups.
-        If blnMod <= 2 AndAlso blnMod >= 1 Then
-            Select Case blnMod
+        If lngResult <= 2 AndAlso lngResult >= 1 Then
+            Select Case lngResult
                 Case 1
                     MsgBox("Remember that you must have the 'Show Criticals' feature active in-game for this mod to do anything!", MsgBoxStyle.Information, "Mod Requirements")
                 Case 2
@@ -150,7 +150,7 @@ Partial Public Class frmMods
         Dim strCheck As String()
         Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
-        Dim blnMod As Long
+        Dim lngResult As Long
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
                 strOffset(0) = "&H38FD6"
@@ -160,10 +160,10 @@ Partial Public Class frmMods
         End Select
         strCheck(0) = "757C"
         strPatch(0) = "9090"
-        blnMod = Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
+        lngResult = Patcher(frmMain.strITGameDir & "\Game.dll", strOffset, strCheck, strPatch)
         ' Only a result of 1 triggers the dependency; any other result leaves the damage box
         ' untouched.
-        If blnMod = 1 Then
+        If lngResult = 1 Then
             If chkITBmanShowDamage.Checked = False Then
                 MsgBox("In order for this mod to work, you must have the 'Show Criticals' option in-game enabled, and have Dortador's 'Show All Damage' mod enabled.  Dortador's 'Show All Damage' mod will now be activated for you.", MsgBoxStyle.Information, "Mod Requirements")
                 chkITBmanShowDamage.Checked = True

@@ -15,7 +15,7 @@ Partial Public Class frmMods
         ReDim strData(0)
         ' Receives the value Patcher returns, which decides below whether the dependency mod gets
         ' turned on.
-        Dim strTmpLog2 As Long
+        Dim lngResult As Long
 
         ' Each supported version has its own offset into Game.dll, kept as a hex-literal string
         ' such as "&H38B46" for version 1.30; any version not listed here is rejected.
@@ -40,10 +40,10 @@ Partial Public Class frmMods
         ' is checked and written at the offset.
         intData(0) = "0F8592000000"
         strData(0) = "909090909090"
-        strTmpLog2 = Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
+        lngResult = Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
         ' Only a Patcher result of 1 leads to the dependency check; any other result leaves the
         ' show-damage box alone.
-        If strTmpLog2 = 1 Then
+        If lngResult = 1 Then
             If chkBmanShowDamage.Checked = False Then
                 MsgBox("In order for this mod to work, you must have the 'Show Criticals' option in-game enabled, and have Dortador's 'Show All Damage' mod enabled.  Dortador's 'Show All Damage' mod will now be activated for you.", MsgBoxStyle.Information, "Mod Requirements")
                 ' Checking the box does not apply that mod by itself, so its MouseUp handler is
