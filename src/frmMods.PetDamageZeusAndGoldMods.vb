@@ -10,9 +10,9 @@ Partial Public Class frmMods
         ' Offset, expected bytes and replacement bytes are parallel arrays matched by index; here
         ' every array holds a single entry at index 0.
         Dim strOffset(0) As String
-        Dim strData() As String
-        Dim intData(0) As String
-        ReDim strData(0)
+        Dim strNewBytes() As String
+        Dim strOldBytes(0) As String
+        ReDim strNewBytes(0)
         ' Receives the value Patcher returns, which decides below whether the dependency mod gets
         ' turned on.
         Dim lngResult As Long
@@ -38,9 +38,9 @@ Partial Public Class frmMods
         End If
         ' The expected and replacement strings are both 12 hex digits, so the same count of bytes
         ' is checked and written at the offset.
-        intData(0) = "0F8592000000"
-        strData(0) = "909090909090"
-        lngResult = Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
+        strOldBytes(0) = "0F8592000000"
+        strNewBytes(0) = "909090909090"
+        lngResult = Patcher(frmMain.strGameDir & "\Game.dll", strOffset, strOldBytes, strNewBytes, Nothing, -1, False)
         ' Only a Patcher result of 1 leads to the dependency check; any other result leaves the
         ' show-damage box alone.
         If lngResult = 1 Then
@@ -67,9 +67,9 @@ Partial Public Class frmMods
     Private Sub chkSSDisableZeusSpeech_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkSSDisableZeusSpeech.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset(0) As String
-        Dim strData() As String
-        Dim intData(0) As String
-        ReDim strData(0)
+        Dim strNewBytes() As String
+        Dim strOldBytes(0) As String
+        ReDim strNewBytes(0)
         If frmMain.TQChar.Version = "1.30" Then
             strOffset(0) = "&H752C9"
         ElseIf frmMain.TQChar.Version = "1.20" Then
@@ -87,9 +87,9 @@ Partial Public Class frmMods
             Exit Sub
         End If
         ' This mod checks and replaces a single byte at the chosen offset.
-        intData(0) = "74"
-        strData(0) = "EB"
-        Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
+        strOldBytes(0) = "74"
+        strNewBytes(0) = "EB"
+        Patcher(frmMain.strGameDir & "\Game.dll", strOffset, strOldBytes, strNewBytes, Nothing, -1, False)
     End Sub
 
     Private Sub chkNoGoldDrops_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNoGoldDrops.CheckedChanged
@@ -103,9 +103,9 @@ Partial Public Class frmMods
         ' Gold drops take two independent patch sites, so every array has two slots and each
         ' version supplies both offsets.
         Dim strOffset(1) As String
-        Dim strData() As String
-        Dim intData(1) As String
-        ReDim strData(1)
+        Dim strNewBytes() As String
+        Dim strOldBytes(1) As String
+        ReDim strNewBytes(1)
 
         If frmMain.TQChar.Version = "1.30" Then
             strOffset(0) = "&H7AA64"
@@ -129,18 +129,18 @@ Partial Public Class frmMods
             MsgBox("Your game version has not been set or you are using an unsupported version, please make sure you have the correct version selected for this game.", MsgBoxStyle.Exclamation, "Error!")
             Exit Sub
         End If
-        intData(0) = "0F84"
-        intData(1) = "0F"
+        strOldBytes(0) = "0F84"
+        strOldBytes(1) = "0F"
         ' The second site's expected bytes differ by version: 1.20 expects "0F84" and every other
         ' version expects "0F85", while the replacement "90E9" is the same for both sites.
         If frmMain.TQChar.Version = "1.20" Then
-            intData(1) &= "84"
+            strOldBytes(1) &= "84"
         Else
-            intData(1) &= "85"
+            strOldBytes(1) &= "85"
         End If
-        strData(0) = "90E9"
-        strData(1) = "90E9"
-        Patcher(frmMain.strGameDir & "\Game.dll", strOffset, intData, strData, Nothing, -1, False)
+        strNewBytes(0) = "90E9"
+        strNewBytes(1) = "90E9"
+        Patcher(frmMain.strGameDir & "\Game.dll", strOffset, strOldBytes, strNewBytes, Nothing, -1, False)
     End Sub
 
     ''' <summary>
