@@ -15,7 +15,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ' ReDim to upper bound 0 gives one slot per array, so one site. The check and patch
         ' strings at the same index have the same byte length: "740B" and "9090" are both two
         ' bytes.
@@ -51,7 +50,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ' There are two sites five bytes apart, at &HAAA43 and &HAAA48. Each has its own two-byte
         ' check and patch, and Patcher receives both in one call.
         ReDim strOffset(1), strCheck(1), strPatch(1)
@@ -83,7 +81,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(2), strCheck(2), strPatch(2)
         ' Receives Patcher's numeric result, which selects the follow-up message and the action on
         ' the pet damage box.
@@ -148,7 +145,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Dim lngResult As Long
         Select Case frmMain.TQChar.ITVersion
@@ -188,7 +184,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(1), strCheck(1), strPatch(1)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -217,7 +212,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -244,7 +238,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -277,7 +270,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(2), strCheck(2), strPatch(2)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -315,7 +307,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -342,7 +333,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(2), strCheck(2), strPatch(2)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -377,7 +367,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -404,7 +393,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(2), strCheck(2), strPatch(2)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -531,7 +519,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
@@ -561,7 +548,6 @@ Partial Public Class frmMods
         Dim strOffset As String()
         Dim strPatch As String()
         Dim strCheck As String()
-        Dim strFill As String()
         ReDim strOffset(0), strCheck(0), strPatch(0)
         Select Case frmMain.TQChar.ITVersion
             Case "1.10"
