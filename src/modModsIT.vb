@@ -22,9 +22,6 @@ Module modModsIT
         ' byte.
         Dim sh As Short
         Dim intTmp As Integer
-        ' FileClose takes a ParamArray of file numbers, so aryTmp exists only to pass the one
-        ' legacy file number to it.
-        Dim aryTmp() As Integer
         ' intFpointer holds the legacy file number from FreeFile. It is used only for the FilePut
         ' writes into game.dll when the outdated mod is found.
         Dim intFpointer As Integer
@@ -131,11 +128,9 @@ Module modModsIT
                         FilePut(intFpointer, CByte(116), 514688)
                         FilePut(intFpointer, CByte(4), 514689)
 
-                        ' The single file number is wrapped in an array for FileClose's
-                        ' ParamArray. Closing the handle completes the writes before the status
-                        ' checks continue.
-                        aryTmp = New Integer() {intFpointer}
-                        FileClose(aryTmp)
+                        ' Closing the handle completes the writes before the status checks
+                        ' continue.
+                        FileClose(intFpointer)
                     End If
 
                 End If
