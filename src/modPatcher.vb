@@ -21,7 +21,7 @@ Module modPatcher
         If Not UBound(strAddress) = UBound(strOriginal) Or Not UBound(strOriginal) = UBound(strModified) Then
             MsgBox("Number of given inputs must be equal!", MsgBoxStyle.Exclamation, "Patcher Error")
             mod_status = 0
-            GoTo 1
+            GoTo PatchFailed
         End If
 
         'Validate codes
@@ -31,7 +31,7 @@ Module modPatcher
             If Len(strOriginal(i)) <> Len(strModified(i)) Then
                 MsgBox("Code input length must be equal!", MsgBoxStyle.Exclamation, "Patcher Error")
                 mod_status = 0
-                GoTo 1
+                GoTo PatchFailed
             End If
             ' Empty addresses are skipped here and in the write loop below. A non-empty entry
             ' whose codes are equal would leave IsEnabled with no differing byte to test.
@@ -39,7 +39,7 @@ Module modPatcher
                 If strOriginal(i) = strModified(i) Then
                     MsgBox("Code input cannot be equal!", MsgBoxStyle.Exclamation, "Patcher Error")
                     mod_status = 0
-                    GoTo 1
+                    GoTo PatchFailed
                 End If
             End If
         Next i
@@ -89,7 +89,7 @@ Module modPatcher
                         mod_status = 0
                         Fstream.Close()
                         Bwriter.Close()
-                        GoTo 1
+                        GoTo PatchFailed
                     End If
 
                     j = 1
@@ -108,7 +108,7 @@ Module modPatcher
             mod_status = -1
             Fstream.Close()
             Bwriter.Close()
-            GoTo 1
+            GoTo PatchFailed
         End Try
 
         Try
@@ -135,7 +135,7 @@ Module modPatcher
         Catch ex As Exception
             ErrorEvent(ex, "Failed to output wildcard(s).", "(Patcher() Error)")
             mod_status = -1
-            GoTo 1
+            GoTo PatchFailed
         Finally
             Fstream.Close()
             Bwriter.Close()
@@ -147,7 +147,8 @@ Module modPatcher
         frmMods.RefreshTimer()
         Exit Function
 
-1:      If Patcher = 1 Or Patcher = 2 Then
+PatchFailed:
+        If Patcher = 1 Or Patcher = 2 Then
             frmMods.tmrRefresh.Enabled = True
             frmMods.RefreshTimer()
             Exit Function
@@ -157,13 +158,14 @@ Module modPatcher
         If mod_status = 0 Then
             ' When IgnoreError is True, a validation or state failure returns 0 without writing
             ' the original bytes back.
-            If Not IgnoreError Then GoTo 2
+            If Not IgnoreError Then GoTo RestoreOriginal
             frmMods.tmrRefresh.Enabled = True
             frmMods.RefreshTimer()
             Return 0
         End If
 
-2:      If frmMailer.Visible Then
+RestoreOriginal:
+        If frmMailer.Visible Then
             ' ErrorEvent may have shown the report form, so the restore waits until the user
             ' closes it.
             While frmMailer.Visible
