@@ -129,17 +129,17 @@ Partial Public Class frmMods
     ''' path are valid, or disabled when they are not.
     ''' </summary>
     Private Sub tmrRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRefresh.Tick
-        Dim lngNWnls As Long, lngITnls As Long
+        Dim lngTQWindow As Long, lngITWindow As Long
         ' Stopped for the pass, so no further tick fires until the pass ends.
         tmrRefresh.Enabled = False
         Try
             ' The Win32 FindWindow call matches both the window class and the title, and returns a
             ' nonzero handle when such a window exists or 0 when none does.
-            lngNWnls = FindWindow("Titan Quest", "Titan Quest")
-            lngITnls = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
+            lngTQWindow = FindWindow("Titan Quest", "Titan Quest")
+            lngITWindow = FindWindow("Titan Quest: Immortal Throne", "Titan Quest: Immortal Throne")
             ' Either game running is enough to lock both pages, so mods are only changed while the
             ' game is closed.
-            If lngNWnls <> 0 Or lngITnls <> 0 Then 'game is running
+            If lngTQWindow <> 0 Or lngITWindow <> 0 Then 'game is running
                 'disable game version tabs
                 If tabMain.TabPages.IndexOf(TQ) <> -1 Then
                     tabMain.TabPages(tabMain.TabPages.IndexOf(TQ)).Enabled = False
