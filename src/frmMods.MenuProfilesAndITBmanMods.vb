@@ -513,7 +513,7 @@ Partial Public Class frmMods
     ''' its box go unchecked, calls that mod's MouseUp patch routine. The refresh timer is stopped
     ''' during the loop and restarted afterwards.
     ''' </summary>
-    Private Sub mnuMainClearTQMods_Click(sender As System.Object, e As System.EventArgs) Handles mnuMainClearTQMods.Click, mnuMainClearITMods.Click
+    Private Sub mnuMainClearMods_Click(sender As System.Object, e As System.EventArgs) Handles mnuMainClearTQMods.Click, mnuMainClearITMods.Click
 
         'Declares the basic necessary variables...
         Dim tbClearing As New TabPage, intTQControlCount0 As Integer, intTQControlCount1 As Integer
