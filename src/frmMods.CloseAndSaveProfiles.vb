@@ -26,7 +26,7 @@ Partial Public Class frmMods
                     If Me.strModProfiles(Index) <> Nothing Then
                         ' Append mode adds one CRLF-terminated line per profile to the freshly
                         ' deleted file, so {"A", Nothing, "B"} produces "A" and "B" on two lines.
-                        My.Computer.FileSystem.WriteAllText("ModProfiles.dat", Me.strModProfiles(Index).ToString & vbCrLf, True)
+                        My.Computer.FileSystem.WriteAllText("ModProfiles.dat", Me.strModProfiles(Index) & vbCrLf, True)
                     End If
                 Next
             End If

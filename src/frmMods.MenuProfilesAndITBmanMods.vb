@@ -356,7 +356,7 @@ Partial Public Class frmMods
                 If strModProfiles(intLoopCount) <> vbNullString Then
 
                     'Sets the object to a string array based on the $ deliminator...
-                    strSplitCombo = Split(strModProfiles(intLoopCount).ToString, "$")
+                    strSplitCombo = Split(strModProfiles(intLoopCount), "$")
                     ' Field 1 is the profile name and field 0 the type prefix (TQ, IT or Both);
                     ' the mod names after them are not displayed.
                     mnuProfile.ComboBox.Items.Add(strSplitCombo(1) & " (" & strSplitCombo(0) & ")")
