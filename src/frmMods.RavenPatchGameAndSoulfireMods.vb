@@ -434,16 +434,16 @@ Partial Public Class frmMods
                 Case ChrW(30) & "5Ü¤", "û4Þ´"
                     tQVersion = "1.20"
                 Case "Õþàr"
-                    Call MsgBox("Version 1.15 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly Or MsgBoxStyle.OkOnly, "Game Version Error!")
+                    Call MsgBox("Version 1.15 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly, "Game Version Error!")
                     Exit Sub
                 Case "ç‡" & ChrW(17) & "6"
-                    Call MsgBox("Version 1.11 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly Or MsgBoxStyle.OkOnly, "Game Version Error!")
+                    Call MsgBox("Version 1.11 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly, "Game Version Error!")
                     Exit Sub
                 Case "‚xiÕ"
-                    Call MsgBox("Version 1.08 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly Or MsgBoxStyle.OkOnly, "Game Version Error!")
+                    Call MsgBox("Version 1.08 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly, "Game Version Error!")
                     Exit Sub
                 Case "ÿÉ" & ChrW(25) & "\"
-                    Call MsgBox("Version 1.01 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly Or MsgBoxStyle.OkOnly, "Game Version Error!")
+                    Call MsgBox("Version 1.01 of Titan Quest cannot be patched by this feature!", MsgBoxStyle.OkOnly, "Game Version Error!")
                     Exit Sub
                 Case Else
                     Call MsgBox("Your game version is unknown, cannot continue!", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "Game Version Error!")
