@@ -20,9 +20,9 @@ Partial Public Class frmMods
     ''' </summary>
     Private Sub chkRavenChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkRavenChanceMultiplier.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(2) As String, searchoffset(2) As String, patchData(2) As String, bytes(8) As String, modifier As String
+        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, bytes(8) As String, modifier As String
 
-        ' offset(i) pairs with searchoffset(i) and patchData(i). offset(2) is also the base from
+        ' offset(i) pairs with originalData(i) and patchData(i). offset(2) is also the base from
         ' which the value addresses in bytes are derived. Only 1.30 and 1.20 have addresses, so
         ' any other version stops here before anything is touched.
         If frmMain.TQChar.Version = "1.30" Then
@@ -83,9 +83,9 @@ Partial Public Class frmMods
         ' These search strings, and patchData(2) below, are repeated exactly in
         ' chkRavenChestItems_MouseUp. Any change has to be made in both handlers or the two will
         ' write different data to the same regions.
-        searchoffset(0) = "8945688B4570894570"
-        searchoffset(1) = "8B45F83B45FC74"
-        searchoffset(2) = "0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
+        originalData(0) = "8945688B4570894570"
+        originalData(1) = "8B45F83B45FC74"
+        originalData(2) = "0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
 
         ' patchData(0) and patchData(1) depend on the version, while patchData(2) is shared. The
         ' version check above means only these two cases can reach this point.
@@ -122,9 +122,9 @@ Partial Public Class frmMods
         ' Mode 0 is passed while either Raven box is checked, and mode 1 only when both are clear,
         ' because the shared regions serve both mods.
         If chkRavenChanceMultiplier.Checked = True Or chkRavenChestItems.Checked = True Then
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, searchoffset, patchData, bytes, 0, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
         Else
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, searchoffset, patchData, bytes, 1, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 1, False)
         End If
     End Sub
 
@@ -149,7 +149,7 @@ Partial Public Class frmMods
     ''' </summary>
     Sub chkRavenChestItems_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkRavenChestItems.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(2) As String, searchoffset(2) As String, patchData(2) As String, bytes(8) As String, modifier As String = ""
+        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, bytes(8) As String, modifier As String = ""
 
         If frmMain.TQChar.Version = "1.30" Then
             offset(0) = "&H7AF6D"
@@ -214,9 +214,9 @@ Partial Public Class frmMods
             modifier = "0"
         End If
 
-        searchoffset(0) = "8945688B4570894570"
-        searchoffset(1) = "8B45F83B45FC74"
-        searchoffset(2) = "0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
+        originalData(0) = "8945688B4570894570"
+        originalData(1) = "8B45F83B45FC74"
+        originalData(2) = "0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
 
         Select Case frmMain.TQChar.Version
             Case "1.30"
@@ -250,12 +250,12 @@ Partial Public Class frmMods
         ' updated.
         If Not sender Is Nothing Then
             If chkRavenChestItems.Checked = True Or chkRavenChanceMultiplier.Checked = True Then
-                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, searchoffset, patchData, bytes, 0, False)
+                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
             Else
-                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, searchoffset, patchData, bytes, 1, False)
+                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 1, False)
             End If
         Else
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, searchoffset, patchData, bytes, 0, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
             MsgBox("Old version of [Corvin's Unique Chance Multiplier/Increase Chest Items] mod was detected, update with new code complete.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Old Mod Detected")
         End If
     End Sub
