@@ -535,13 +535,13 @@ Partial Public Class frmMods
     End Sub
 
     ''' <summary>
-    ''' Makes two two-byte edits in the expansion's Game.dll. Each patchData string has the same hex
-    ''' length as its bytes entry. Patcher receives offset, patchData and bytes in its first three
+    ''' Makes two two-byte edits in the expansion's Game.dll. Each originalData string has the same hex
+    ''' length as its patchData entry. Patcher receives offset, originalData and patchData in its first three
     ''' slots, followed by Nothing, mode -1 and False.
     ''' </summary>
     Private Sub chkITSSIgnoreItemRequirements_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkITSSIgnoreItemRequirements.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(1) As String, patchData(1) As String, bytes(1) As String
+        Dim offset(1) As String, originalData(1) As String, patchData(1) As String
 
         ' Only ITVersion 1.10 has addresses; every other value stops with the version message.
         If frmMain.TQChar.ITVersion = "1.10" Then
@@ -552,12 +552,12 @@ Partial Public Class frmMods
             Exit Sub
         End If
 
-        patchData(0) = "7D06"
-        patchData(1) = "7A04"
-        bytes(0) = "9090"
-        bytes(1) = "9090"
+        originalData(0) = "7D06"
+        originalData(1) = "7A04"
+        patchData(0) = "9090"
+        patchData(1) = "9090"
 
-        Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, patchData, bytes, Nothing, -1, False)
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, originalData, patchData, Nothing, -1, False)
     End Sub
 
     Private Sub chkITSSLesserFlyingBodies_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkITSSLesserFlyingBodies.CheckedChanged
@@ -566,11 +566,11 @@ Partial Public Class frmMods
 
     ''' <summary>
     ''' Patcher is called first with True as the last argument. If that returns 0, it is called
-    ''' again with a second value in patchData(0) and False, keeping the same offset and bytes.
+    ''' again with a second value in originalData(0) and False, keeping the same offset and patchData.
     ''' </summary>
     Private Sub chkITSSLesserFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSLesserFlyingBodies.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(0) As String, patchData(0) As String, bytes(0) As String
+        Dim offset(0) As String, originalData(0) As String, patchData(0) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
             offset(0) = "&H38C44"
@@ -579,12 +579,12 @@ Partial Public Class frmMods
             Exit Sub
         End If
 
-        patchData(0) = "A0F016"
-        bytes(0) = "081A18"
+        originalData(0) = "A0F016"
+        patchData(0) = "081A18"
 
-        If Patcher(frmMain.strITGameDir & "\Game.dll", offset, patchData, bytes, Nothing, -1, True) = 0 Then
-            patchData(0) = "20D61A"
-            Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, patchData, bytes, Nothing, -1, False)
+        If Patcher(frmMain.strITGameDir & "\Game.dll", offset, originalData, patchData, Nothing, -1, True) = 0 Then
+            originalData(0) = "20D61A"
+            Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, originalData, patchData, Nothing, -1, False)
         End If
     End Sub
 
@@ -602,7 +602,7 @@ Partial Public Class frmMods
     ''' </summary>
     Private Sub chkITSSAllBags_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSAllBags.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(1) As String, patchData(1) As String, bytes(1) As String
+        Dim offset(1) As String, originalData(1) As String, patchData(1) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
             offset(0) = "&HD8AF8"
@@ -612,12 +612,12 @@ Partial Public Class frmMods
             Exit Sub
         End If
 
-        patchData(0) = "85C07E10760E"
-        patchData(1) = "3BC2720D"
-        bytes(0) = "83C003909090"
-        bytes(1) = "90909090"
+        originalData(0) = "85C07E10760E"
+        originalData(1) = "3BC2720D"
+        patchData(0) = "83C003909090"
+        patchData(1) = "90909090"
 
-        Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, patchData, bytes, Nothing, -1, False)
+        Call Patcher(frmMain.strITGameDir & "\Game.dll", offset, originalData, patchData, Nothing, -1, False)
     End Sub
 
     Private Sub lblITSSAllBags_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblITSSAllBags.Click
@@ -646,7 +646,7 @@ Partial Public Class frmMods
     ''' </summary>
     Private Sub chkITRickSocketFix_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITRickSocketFix.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(1) As String, patchData(1) As String, bytes(1) As String
+        Dim offset(1) As String, originalData(1) As String, patchData(1) As String
 
         If frmMain.TQChar.ITVersion = "1.10" Then
             offset(0) = "&H164A0F"
@@ -656,12 +656,12 @@ Partial Public Class frmMods
             Exit Sub
         End If
 
-        patchData(0) = "01"
-        patchData(1) = "03"
-        bytes(0) = "11"
-        bytes(1) = "02"
+        originalData(0) = "01"
+        originalData(1) = "03"
+        patchData(0) = "11"
+        patchData(1) = "02"
 
-        Call Patcher(frmMain.strITGameDir & "\Engine.dll", offset, patchData, bytes, Nothing, -1, False)
+        Call Patcher(frmMain.strITGameDir & "\Engine.dll", offset, originalData, patchData, Nothing, -1, False)
     End Sub
     ''' <summary>
     ''' Replays the RNG fix's MouseUp handler with Nothing arguments, but only while clearing and
