@@ -414,7 +414,7 @@ Partial Public Class frmMods
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Try
             tmrRefresh.Enabled = False
-            Dim tqhWindow As Long, getByte As Integer, patchname As String, tQVersion As String, pBytes(4) As Byte
+            Dim tqhWindow As Long, intCheckBytes As Integer, patchname As String, tQVersion As String, pBytes(4) As Byte
             ' FindWindow matches both the window class and the title. A nonzero handle means the
             ' game is running, so the file is left alone.
             tqhWindow = FindWindow("Titan Quest", "Titan Quest")
@@ -465,17 +465,17 @@ Partial Public Class frmMods
             If tQVersion = "1.30" Then
                 ' FileGet into an Integer reads four bytes starting at the 1-based byte position
                 ' &H3CB1, in little-endian order. The first byte at that position is therefore the
-                ' lowest byte of getByte.
-                FileGet(FN, getByte, &H3CB1)
+                ' lowest byte of intCheckBytes.
+                FileGet(FN, intCheckBytes, &H3CB1)
             ElseIf tQVersion = "1.20" Then
-                FileGet(FN, getByte, &H3CB1)
+                FileGet(FN, intCheckBytes, &H3CB1)
             End If
 
             ' The two accepted values differ only in their lowest byte: -19708 is &HFFFFB304 and
             ' -19712 is &HFFFFB300. Patching writes &H0 there, so the next run reads -19712 and
             ' offers to unpatch, which writes &H4 back. Any other value means the file matches
             ' neither state, and nothing is written.
-            Select Case getByte
+            Select Case intCheckBytes
                 Case -19708
                     patchname = "patch"
                     pBytes(0) = &H0
