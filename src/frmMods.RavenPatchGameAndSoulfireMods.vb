@@ -20,10 +20,10 @@ Partial Public Class frmMods
     ''' </summary>
     Private Sub chkRavenChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkRavenChanceMultiplier.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, bytes(8) As String, modifier As String
+        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, wildCards(8) As String, modifier As String
 
         ' offset(i) pairs with originalData(i) and patchData(i). offset(2) is also the base from
-        ' which the value addresses in bytes are derived. Only 1.30 and 1.20 have addresses, so
+        ' which the value addresses in wildCards are derived. Only 1.30 and 1.20 have addresses, so
         ' any other version stops here before anything is touched.
         If frmMain.TQChar.Version = "1.30" Then
             offset(0) = "&H7AF6D"
@@ -75,7 +75,7 @@ Partial Public Class frmMods
             ' the multiplier.
             chkRavenChanceMultiplier.Tag = modifier
         Else
-            ' The unchecked case uses 1 locally, so bytes(1) becomes (1 - 1) * 77 = 0. Tag is not
+            ' The unchecked case uses 1 locally, so wildCards(1) becomes (1 - 1) * 77 = 0. Tag is not
             ' touched and keeps the last accepted multiplier.
             modifier = 1
         End If
@@ -102,29 +102,29 @@ Partial Public Class frmMods
         patchData(2) = "83C0008945688B457083C000518BC8B800000000F7E103C159894570"
         patchData(2) &= "C38B45F850535152B94D0000008B55703BD17C24294D7083C00C408A10B32E38D3740AB35C38D375F18BC8EBED418A11B05583457001EB04B0018AD038D05A595B58C3"
 
-        ' bytes is read in triples of address, value and a third entry: 2 for the multiplier and 1
+        ' wildCards is read in triples of address, value and a third entry: 2 for the multiplier and 1
         ' for each item count. For 1.30 the base &H120F11 gives the addresses &H120F21, &H120F13
         ' and &H120F1C.
-        bytes(0) = "&H" & Hex(CLng(offset(2)) + 16)
+        wildCards(0) = "&H" & Hex(CLng(offset(2)) + 16)
         ' The value is stored as a decimal string. A multiplier of 3 gives (3 - 1) * 77 = 154, and
         ' the upper limit 50 gives 49 * 77 = 3773.
-        bytes(1) = CLng((CInt(modifier) - 1) * 77)
-        bytes(2) = "2"
-        bytes(3) = "&H" & Hex(CLng(offset(2)) + 2)
+        wildCards(1) = CLng((CInt(modifier) - 1) * 77)
+        wildCards(2) = "2"
+        wildCards(3) = "&H" & Hex(CLng(offset(2)) + 2)
         ' CInt of an unset Tag gives 0, so until the chest items box has accepted a value, both
         ' item-count entries are 0. The same count is written at base+2 and base+11.
-        bytes(4) = CByte(CInt(chkRavenChestItems.Tag))
-        bytes(5) = "1"
-        bytes(6) = "&H" & Hex(CLng(offset(2)) + 11)
-        bytes(7) = CByte(CInt(chkRavenChestItems.Tag))
-        bytes(8) = "1"
+        wildCards(4) = CByte(CInt(chkRavenChestItems.Tag))
+        wildCards(5) = "1"
+        wildCards(6) = "&H" & Hex(CLng(offset(2)) + 11)
+        wildCards(7) = CByte(CInt(chkRavenChestItems.Tag))
+        wildCards(8) = "1"
 
         ' Mode 0 is passed while either Raven box is checked, and mode 1 only when both are clear,
         ' because the shared regions serve both mods.
         If chkRavenChanceMultiplier.Checked = True Or chkRavenChestItems.Checked = True Then
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, wildCards, 0, False)
         Else
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 1, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, wildCards, 1, False)
         End If
     End Sub
 
@@ -143,13 +143,13 @@ Partial Public Class frmMods
 
     ''' <summary>
     ''' Mirrors the multiplier handler for the chest item increase. It writes the same three
-    ''' regions, but lists the bytes triples in the opposite order: item counts first, multiplier
+    ''' regions, but lists the wildCards triples in the opposite order: item counts first, multiplier
     ''' last. With a real sender it prompts for a value from 1 to 50. With Nothing it reuses Tag,
     ''' always patches in mode 0, and then shows the update message.
     ''' </summary>
     Sub chkRavenChestItems_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkRavenChestItems.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
-        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, bytes(8) As String, modifier As String = ""
+        Dim offset(2) As String, originalData(2) As String, patchData(2) As String, wildCards(8) As String, modifier As String = ""
 
         If frmMain.TQChar.Version = "1.30" Then
             offset(0) = "&H7AF6D"
@@ -231,31 +231,31 @@ Partial Public Class frmMods
         patchData(2) &= "C38B45F850535152B94D0000008B55703BD17C24294D7083C00C408A10B32E38D3740AB35C38D375F18BC8EBED418A11B05583457001EB04B0018AD038D05A595B58C3"
 
         ' These are the same addresses the multiplier handler uses. For 1.20 the base &H120E11
-        ' gives &H120E13, &H120E1C and &H120E21. A count of 4 puts 4 in both bytes(1) and
-        ' bytes(4).
-        bytes(0) = "&H" & Hex(CLng(offset(2)) + 2)
-        bytes(1) = CByte(CInt(modifier))
-        bytes(2) = "1"
-        bytes(3) = "&H" & Hex(CLng(offset(2)) + 11)
-        bytes(4) = CByte(CInt(modifier))
-        bytes(5) = "1"
-        bytes(6) = "&H" & Hex(CLng(offset(2)) + 16)
+        ' gives &H120E13, &H120E1C and &H120E21. A count of 4 puts 4 in both wildCards(1) and
+        ' wildCards(4).
+        wildCards(0) = "&H" & Hex(CLng(offset(2)) + 2)
+        wildCards(1) = CByte(CInt(modifier))
+        wildCards(2) = "1"
+        wildCards(3) = "&H" & Hex(CLng(offset(2)) + 11)
+        wildCards(4) = CByte(CInt(modifier))
+        wildCards(5) = "1"
+        wildCards(6) = "&H" & Hex(CLng(offset(2)) + 16)
         ' The multiplier comes from chkRavenChanceMultiplier.Tag. For example, a Tag of 5 gives (5
         ' - 1) * 77 = 308.
-        bytes(7) = CLng((CInt(chkRavenChanceMultiplier.Tag) - 1) * 77)
-        bytes(8) = "2"
+        wildCards(7) = CLng((CInt(chkRavenChanceMultiplier.Tag) - 1) * 77)
+        wildCards(8) = "2"
 
         ' After a mouse release, the mode follows both boxes exactly as in the multiplier handler.
         ' A Nothing sender skips that choice, always uses mode 0, and then reports the old mod as
         ' updated.
         If Not sender Is Nothing Then
             If chkRavenChestItems.Checked = True Or chkRavenChanceMultiplier.Checked = True Then
-                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
+                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, wildCards, 0, False)
             Else
-                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 1, False)
+                Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, wildCards, 1, False)
             End If
         Else
-            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, bytes, 0, False)
+            Call Patcher(frmMain.strGameDir & "\Game.dll", offset, originalData, patchData, wildCards, 0, False)
             MsgBox("Old version of [Corvin's Unique Chance Multiplier/Increase Chest Items] mod was detected, update with new code complete.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Old Mod Detected")
         End If
     End Sub
