@@ -17,10 +17,10 @@ Module modModsIT
         ' is held by this reader at a time.
         Dim fs As System.IO.FileStream = Nothing
         Dim br As System.IO.BinaryReader = Nothing
-        ' sh takes the single 16-bit read (the monster unique multiplier), b every single-byte
-        ' read, intTmp every 32-bit read, and tf the float that follows the freeze-time marker
+        ' shtMultiplier takes the single 16-bit read (the monster unique multiplier), b every single-byte
+        ' read, intTmp every 32-bit read, and sngFreezeTime the float that follows the freeze-time marker
         ' byte.
-        Dim sh As Short
+        Dim shtMultiplier As Short
         Dim intTmp As Integer
         ' intFpointer holds the legacy file number from FreeFile. It is used only for the FilePut
         ' writes into game.dll when the outdated mod is found.
@@ -32,7 +32,7 @@ Module modModsIT
         ' divisor byte of the two chest mods and the float of the freeze-time mod. A value of 0
         ' means the version has no such location.
         Dim lngPointer As Integer
-        Dim tf As Single
+        Dim sngFreezeTime As Single
 
         ' Outer handler for the whole scan. An exception that escapes the per-file blocks stops
         ' every remaining check and is reported once at the end. One example is the end-of-stream
@@ -766,21 +766,21 @@ Module modModsIT
 
                 If lngOffset > 0 Then
                     fs.Position = lngOffset
-                    ' ReadInt16 is signed and little-endian, so sh ranges from -32768 to 32767.
-                    sh = br.ReadInt16
+                    ' ReadInt16 is signed and little-endian, so shtMultiplier ranges from -32768 to 32767.
+                    shtMultiplier = br.ReadInt16
                     ' -4019 is the absent value, and any value from 1 to 30000 is taken as the
-                    ' multiplier itself. For example, sh = 5 checks the box. Zero, negatives other
+                    ' multiplier itself. For example, shtMultiplier = 5 checks the box. Zero, negatives other
                     ' than -4019 and values above 30000 disable it.
-                    If sh <> -4019 And sh >= 1 And sh <= 30000 Then
+                    If shtMultiplier <> -4019 And shtMultiplier >= 1 And shtMultiplier <= 30000 Then
                         frmMods.chkITBmanUniqueChanceMultiplier.Checked = True
                         frmMods.chkITBmanUniqueChanceMultiplier.Enabled = True
                         frmMods.chkITBmanUniqueChanceMultiplier.ForeColor = Color.Blue
-                        ' The caption shows the multiplier read from the file, so with sh = 5 it
+                        ' The caption shows the multiplier read from the file, so with shtMultiplier = 5 it
                         ' reads "Unique Chance Multiplier X5 (Monsters) (v1.10)". The other two
                         ' branches restore the plain caption, so no "X" figure from an earlier
                         ' scan remains.
-                        frmMods.chkITBmanUniqueChanceMultiplier.Text = "Unique Chance Multiplier X" & sh & " (Monsters) (v1.10)"
-                    ElseIf sh = -4019 Then
+                        frmMods.chkITBmanUniqueChanceMultiplier.Text = "Unique Chance Multiplier X" & shtMultiplier & " (Monsters) (v1.10)"
+                    ElseIf shtMultiplier = -4019 Then
                         frmMods.chkITBmanUniqueChanceMultiplier.Checked = False
                         frmMods.chkITBmanUniqueChanceMultiplier.Enabled = True
                         frmMods.chkITBmanUniqueChanceMultiplier.ForeColor = Color.Black
@@ -1263,11 +1263,11 @@ CloseGameDll:
                         ' IEEE single-precision value.
                         If lngPointer > 0 Then
                             fs.Position = lngPointer
-                            tf = br.ReadSingle
-                            ' Concatenating tf with & formats it using the current culture. A
+                            sngFreezeTime = br.ReadSingle
+                            ' Concatenating sngFreezeTime with & formats it using the current culture. A
                             ' value of 12.5 shows as "Freeze Time Of Day <12.5> (v1.10)" here, but
                             ' with a comma on locales that use a comma as the decimal separator.
-                            frmMods.chkITMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & tf & "> (v1.10)"
+                            frmMods.chkITMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & sngFreezeTime & "> (v1.10)"
                         End If
 
                     Else
