@@ -54,16 +54,13 @@ Module modPatcher
         frmMods.tmrRefresh.Enabled = False
 
         Dim Fstream As FileStream = Nothing
-        Dim Bwriter As BinaryWriter = Nothing
 
         Try
             Fstream = New FileStream(CleanStr(strFile), FileMode.Open, FileAccess.ReadWrite)
-            Bwriter = New BinaryWriter(Fstream)
         Catch ex As Exception
             ErrorEvent(ex, "Failed to open file.", "(Patcher() Error)")
             mod_status = 0
             If Fstream IsNot Nothing Then Fstream.Close()
-            If Bwriter IsNot Nothing Then Bwriter.Close()
             frmMods.tmrRefresh.Enabled = True
             Exit Function
         End Try
@@ -88,7 +85,6 @@ Module modPatcher
                         ' is written.
                         mod_status = 0
                         Fstream.Close()
-                        Bwriter.Close()
                         GoTo PatchFailed
                     End If
 
@@ -107,7 +103,6 @@ Module modPatcher
             ErrorEvent(ex, "Failed to enable/disable mod.", "(Patcher() Error)")
             mod_status = -1
             Fstream.Close()
-            Bwriter.Close()
             GoTo PatchFailed
         End Try
 
@@ -129,7 +124,7 @@ Module modPatcher
                     End If
                 Next i
                 ' Closing this writer also closes Fstream, but the Finally block still closes
-                ' both.
+                ' it.
                 newWrite.Close()
             End If
         Catch ex As Exception
@@ -138,7 +133,6 @@ Module modPatcher
             GoTo PatchFailed
         Finally
             Fstream.Close()
-            Bwriter.Close()
         End Try
 
         ' byte_code is 0 or 1 here, since any other value left through the label below.
