@@ -10,9 +10,8 @@ Partial Public Class frmMods
         ' Offset, expected bytes and replacement bytes are parallel arrays matched by index; here
         ' every array holds a single entry at index 0.
         Dim strOffset(0) As String
-        Dim strNewBytes() As String
+        Dim strNewBytes(0) As String
         Dim strOldBytes(0) As String
-        ReDim strNewBytes(0)
         ' Receives the value Patcher returns, which decides below whether the dependency mod gets
         ' turned on.
         Dim lngResult As Long
@@ -67,9 +66,8 @@ Partial Public Class frmMods
     Private Sub chkSSDisableZeusSpeech_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkSSDisableZeusSpeech.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
         Dim strOffset(0) As String
-        Dim strNewBytes() As String
+        Dim strNewBytes(0) As String
         Dim strOldBytes(0) As String
-        ReDim strNewBytes(0)
         If frmMain.TQChar.Version = "1.30" Then
             strOffset(0) = "&H752C9"
         ElseIf frmMain.TQChar.Version = "1.20" Then
@@ -103,9 +101,8 @@ Partial Public Class frmMods
         ' Gold drops take two independent patch sites, so every array has two slots and each
         ' version supplies both offsets.
         Dim strOffset(1) As String
-        Dim strNewBytes() As String
+        Dim strNewBytes(1) As String
         Dim strOldBytes(1) As String
-        ReDim strNewBytes(1)
 
         If frmMain.TQChar.Version = "1.30" Then
             strOffset(0) = "&H7AA64"
