@@ -693,8 +693,7 @@ Partial Public Class frmMods
     Private Sub chkITBmanPotionStacking_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITBmanPotionStacking.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
 
-        ' strHexOff holds the two offset strings and strHexOld the old byte strings; they go to
-        ' Patcher in the same argument positions as strHexOff and strHexOld in the
+        ' strHexOff holds the two offset strings and strHexOld the old byte strings, as in the
         ' show-hidden handler.
         Dim strHexOff(1), strHexNew(1), strHexOld(1) As String, bytOldPotion(5), bytNewPotion(2) As Byte, intFile As Integer, lngPosition As Long, bytByte As Byte, intCurr As Integer
 

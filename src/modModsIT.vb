@@ -17,9 +17,9 @@ Module modModsIT
         ' is held by this reader at a time.
         Dim fs As System.IO.FileStream = Nothing
         Dim br As System.IO.BinaryReader = Nothing
-        ' shtMultiplier takes the single 16-bit read (the monster unique multiplier), b every single-byte
-        ' read, intTmp every 32-bit read, and sngFreezeTime the float that follows the freeze-time marker
-        ' byte.
+        ' shtMultiplier takes the single 16-bit read (the monster unique multiplier), b every
+        ' single-byte read, intTmp every 32-bit read, and sngFreezeTime the float that follows the
+        ' freeze-time marker byte.
         Dim shtMultiplier As Short
         Dim intTmp As Integer
         ' intFpointer holds the legacy file number from FreeFile. It is used only for the FilePut
@@ -766,19 +766,20 @@ Module modModsIT
 
                 If lngOffset > 0 Then
                     fs.Position = lngOffset
-                    ' ReadInt16 is signed and little-endian, so shtMultiplier ranges from -32768 to 32767.
+                    ' ReadInt16 is signed and little-endian, so shtMultiplier ranges from -32768 to
+                    ' 32767.
                     shtMultiplier = br.ReadInt16
                     ' -4019 is the absent value, and any value from 1 to 30000 is taken as the
-                    ' multiplier itself. For example, shtMultiplier = 5 checks the box. Zero, negatives other
-                    ' than -4019 and values above 30000 disable it.
+                    ' multiplier itself. For example, shtMultiplier = 5 checks the box. Zero,
+                    ' negatives other than -4019 and values above 30000 disable it.
                     If shtMultiplier <> -4019 And shtMultiplier >= 1 And shtMultiplier <= 30000 Then
                         frmMods.chkITBmanUniqueChanceMultiplier.Checked = True
                         frmMods.chkITBmanUniqueChanceMultiplier.Enabled = True
                         frmMods.chkITBmanUniqueChanceMultiplier.ForeColor = Color.Blue
-                        ' The caption shows the multiplier read from the file, so with shtMultiplier = 5 it
-                        ' reads "Unique Chance Multiplier X5 (Monsters) (v1.10)". The other two
-                        ' branches restore the plain caption, so no "X" figure from an earlier
-                        ' scan remains.
+                        ' The caption shows the multiplier read from the file, so with
+                        ' shtMultiplier = 5 it reads "Unique Chance Multiplier X5 (Monsters) (v1.10)".
+                        ' The other two branches restore the plain caption, so no "X" figure from an
+                        ' earlier scan remains.
                         frmMods.chkITBmanUniqueChanceMultiplier.Text = "Unique Chance Multiplier X" & shtMultiplier & " (Monsters) (v1.10)"
                     ElseIf shtMultiplier = -4019 Then
                         frmMods.chkITBmanUniqueChanceMultiplier.Checked = False
@@ -1264,9 +1265,10 @@ CloseGameDll:
                         If lngPointer > 0 Then
                             fs.Position = lngPointer
                             sngFreezeTime = br.ReadSingle
-                            ' Concatenating sngFreezeTime with & formats it using the current culture. A
-                            ' value of 12.5 shows as "Freeze Time Of Day <12.5> (v1.10)" here, but
-                            ' with a comma on locales that use a comma as the decimal separator.
+                            ' Concatenating sngFreezeTime with & formats it using the current
+                            ' culture. A value of 12.5 shows as "Freeze Time Of Day <12.5> (v1.10)"
+                            ' here, but with a comma on locales that use a comma as the decimal
+                            ' separator.
                             frmMods.chkITMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & sngFreezeTime & "> (v1.10)"
                         End If
 
