@@ -102,9 +102,9 @@ Partial Public Class frmMods
         patchData(2) = "83C0008945688B457083C000518BC8B800000000F7E103C159894570"
         patchData(2) &= "C38B45F850535152B94D0000008B55703BD17C24294D7083C00C408A10B32E38D3740AB35C38D375F18BC8EBED418A11B05583457001EB04B0018AD038D05A595B58C3"
 
-        ' wildCards is read in triples of address, value and a third entry: 2 for the multiplier and 1
-        ' for each item count. For 1.30 the base &H120F11 gives the addresses &H120F21, &H120F13
-        ' and &H120F1C.
+        ' wildCards is read in triples of address, value and a third entry: 2 for the multiplier
+        ' and 1 for each item count. For 1.30 the base &H120F11 gives the addresses &H120F21,
+        ' &H120F13 and &H120F1C.
         wildCards(0) = "&H" & Hex(CLng(offset(2)) + 16)
         ' The value is stored as a decimal string. A multiplier of 3 gives (3 - 1) * 77 = 154, and
         ' the upper limit 50 gives 49 * 77 = 3773.
@@ -535,9 +535,9 @@ Partial Public Class frmMods
     End Sub
 
     ''' <summary>
-    ''' Makes two two-byte edits in the expansion's Game.dll. Each originalData string has the same hex
-    ''' length as its patchData entry. Patcher receives offset, originalData and patchData in its first three
-    ''' slots, followed by Nothing, mode -1 and False.
+    ''' Makes two two-byte edits in the expansion's Game.dll. Each originalData string has the
+    ''' same hex length as its patchData entry. Patcher receives offset, originalData and patchData
+    ''' in its first three slots, followed by Nothing, mode -1 and False.
     ''' </summary>
     Private Sub chkITSSIgnoreItemRequirements_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles chkITSSIgnoreItemRequirements.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub
@@ -566,7 +566,8 @@ Partial Public Class frmMods
 
     ''' <summary>
     ''' Patcher is called first with True as the last argument. If that returns 0, it is called
-    ''' again with a second value in originalData(0) and False, keeping the same offset and patchData.
+    ''' again with a second value in originalData(0) and False, keeping the same offset and
+    ''' patchData.
     ''' </summary>
     Private Sub chkITSSLesserFlyingBodies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkITSSLesserFlyingBodies.MouseUp
         If Not e Is Nothing AndAlso e.Button <> MouseButtons.Left Then Exit Sub

@@ -201,7 +201,8 @@ Partial Public Class frmSettings
             End If
 
 
-            ' If the backup file is gone, restoredCharacter stays False and the folder has no player.chr.
+            ' If the backup file is gone, restoredCharacter stays False and the folder has no
+            ' player.chr.
             If Exists(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex))) Then
                 FileCopy(CStr(lstBackupFiles.Items(lstBackups.SelectedIndex)), path & "\player.chr")
                 restoredCharacter = True
