@@ -29,6 +29,12 @@ Public Class MailerTests
         Throw New TimeoutException("SMTP sink did not start")
     End Function
 
+    ''' <summary>Ends the sink and waits until it has, so the next test's sink can take intPort.</summary>
+    Private Shared Sub StopSink(ByVal p As Process)
+        p.Kill()
+        p.WaitForExit()
+    End Sub
+
     ''' <summary>Sets the mailer up as modOther.ErrorEvent does after its message box.</summary>
     Private Shared Sub ShowReport(ByVal frm As TQDefilerNET.frmMailer, ByVal strProgramMessage As String)
         frm.Show(Nothing)
@@ -77,7 +83,7 @@ Public Class MailerTests
             Assert.Equal("Message:", frm.lblMessage.Text)
             Assert.False(frm.lblStackTrace.Visible)
         Finally
-            sink.Kill()
+            StopSink(sink)
         End Try
     End Sub
 
@@ -107,7 +113,7 @@ Public Class MailerTests
             Assert.DoesNotContain("Program Message", strMail)
             Assert.False(frm.Visible)
         Finally
-            sink.Kill()
+            StopSink(sink)
         End Try
     End Sub
 
@@ -134,7 +140,7 @@ Public Class MailerTests
             frm.cmdSend.PerformClick()
             Assert.Equal(2, Directory.GetFiles(strDir).Length)
         Finally
-            sink.Kill()
+            StopSink(sink)
         End Try
     End Sub
 
